@@ -1,0 +1,7 @@
+Namespace ReportDesigner
+Partial Class JURISDICTIONCOUNTYTABLEAdapter
+    Inherits Global.System.ComponentModel.Component
+
+
+End Class
+End Namespace

@@ -1,0 +1,3 @@
+Partial Public Class frmDocument
+    Inherits DocuproFormTemplate
+End Class

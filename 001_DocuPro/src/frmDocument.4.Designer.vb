@@ -1,0 +1,55 @@
+Partial Class frmDocument
+    Inherits DocuproFormTemplate
+
+    Friend WithEvents LegalDeleteMenuItem As System.Windows.Forms.MenuItem
+    Friend WithEvents LegalAddNewMenuItem As System.Windows.Forms.MenuItem
+    Friend WithEvents ReturnLabelsBatchCheckBox As System.Windows.Forms.CheckBox
+    Friend WithEvents BookPageLayoutPanel As System.Windows.Forms.TableLayoutPanel
+    Friend WithEvents VolCertLabel As System.Windows.Forms.Label
+    Friend WithEvents VolCertTextBox As System.Windows.Forms.TextBox
+    Friend WithEvents VolCertRelatesFromColumnHeader As System.Windows.Forms.ColumnHeader
+    Friend WithEvents VolCertRelatesToColumnHeader As System.Windows.Forms.ColumnHeader
+    Friend WithEvents SurveyNameTextBox As System.Windows.Forms.TextBox
+    Friend WithEvents AbstractNumberTextBox As System.Windows.Forms.TextBox
+    Friend WithEvents AbstractNumberColumnHeader As System.Windows.Forms.ColumnHeader
+    Friend WithEvents SurveyNameColumnHeader As System.Windows.Forms.ColumnHeader
+    Friend WithEvents tabBirth As DevExpress.XtraTab.XtraTabPage
+    Friend WithEvents tabDeath As DevExpress.XtraTab.XtraTabPage
+    Friend WithEvents Label37 As System.Windows.Forms.Label
+    Friend WithEvents BirthFathersNameTextBox As System.Windows.Forms.TextBox
+    Friend WithEvents Label36 As System.Windows.Forms.Label
+    Friend WithEvents BirthMothersNameTextBox As System.Windows.Forms.TextBox
+    Friend WithEvents Label26 As System.Windows.Forms.Label
+    Friend WithEvents Panel2 As System.Windows.Forms.Panel
+    Friend WithEvents BirthFemaleRadioButton As System.Windows.Forms.RadioButton
+    Friend WithEvents BirthMaleRadioButton As System.Windows.Forms.RadioButton
+    Friend WithEvents Label35 As System.Windows.Forms.Label
+    Friend WithEvents BirthCountyTextBox As System.Windows.Forms.TextBox
+    Friend WithEvents Label34 As System.Windows.Forms.Label
+    Friend WithEvents BirthCityTextBox As System.Windows.Forms.TextBox
+    Friend WithEvents BirthDatePicker As CustomDatePicker
+    Friend WithEvents Label20 As System.Windows.Forms.Label
+    Friend WithEvents BirthNameTextBox As System.Windows.Forms.TextBox
+    Friend WithEvents Label19 As System.Windows.Forms.Label
+    Friend WithEvents Label40 As System.Windows.Forms.Label
+    Friend WithEvents DeathDeathDatePicker As CustomDatePicker
+    Friend WithEvents Label45 As System.Windows.Forms.Label
+    Friend WithEvents Label38 As System.Windows.Forms.Label
+    Friend WithEvents DeathFathersNameTextBox As System.Windows.Forms.TextBox
+    Friend WithEvents Label39 As System.Windows.Forms.Label
+    Friend WithEvents DeathMothersNameTextBox As System.Windows.Forms.TextBox
+    Friend WithEvents Panel3 As System.Windows.Forms.Panel
+    Friend WithEvents DeathFemaleRadioButton As System.Windows.Forms.RadioButton
+    Friend WithEvents DeathMaleRadioButton As System.Windows.Forms.RadioButton
+    Friend WithEvents DeathBirthDatePicker As CustomDatePicker
+    Friend WithEvents Label43 As System.Windows.Forms.Label
+    Friend WithEvents DeathNameTextBox As System.Windows.Forms.TextBox
+    Friend WithEvents Label44 As System.Windows.Forms.Label
+    Friend WithEvents GroupBox4 As System.Windows.Forms.GroupBox
+    Friend WithEvents DeathReturnEditButton As System.Windows.Forms.Button
+    Friend WithEvents DeathReturnToLabel As System.Windows.Forms.Label
+    Friend WithEvents Label46 As System.Windows.Forms.Label
+    Friend WithEvents DeathSSNTextBox As System.Windows.Forms.MaskedTextBox
+    Friend WithEvents SearchGovernmentLotsButton As System.Windows.Forms.Button
+    Friend WithEvents DocumentDatePicker As CustomDatePicker
+End Class

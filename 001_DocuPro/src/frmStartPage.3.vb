@@ -1,0 +1,5 @@
+Partial Public Class frmStartPage
+    Inherits DocuproFormTemplate
+
+
+End Class

@@ -1,0 +1,3 @@
+Partial Public Class frmStartPage
+    Inherits DocuproFormTemplate
+End Class
