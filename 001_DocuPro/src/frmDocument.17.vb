@@ -11,7 +11,7 @@ Imports System.Text
 Imports System.Globalization
 Imports DevExpress.XtraBars
 Imports Atalasoft.Imaging.Barcoding.Reading
-Imports DocuPro.LegalUtil
+Imports BrateNo.LegalUtil
 Imports DocuProUtilities
 
 Partial Public Class frmDocument

@@ -3,7 +3,7 @@ Imports DocuPro.DocValidator
 Imports DocuPro.Localities
 Imports System.IO
 Imports System.Data.OleDb
-Imports DocuPro.LegalUtil
+Imports BrateNo.LegalUtil
 Imports Atalasoft.Imaging.WinControls.ThumbnailView
 Imports Atalasoft.Imaging.ImageProcessing
 Imports ImageExporter

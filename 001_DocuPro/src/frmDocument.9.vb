@@ -1,5 +1,5 @@
 Imports ImageEnhancer
-Imports DocuPro.LegalUtil
+Imports BrateNo.LegalUtil
 Imports Atalasoft.Imaging
 Imports Atalasoft.Imaging.WinControls
 Imports System.Deployment.Application
@@ -224,7 +224,7 @@ Partial Public Class frmDocument
                     mReturnTo = custInfo
                     lblReturnTo.Text = FormatAddress(mReturnTo)
                 Case DocCopyUtil.DocFieldEnum.Legals
-                    pattern = New LegalUtil.PatternProvider(LegalUtil.ResolutionModes.Internal)
+                    pattern = New LegalUtil.PatternProvider(LegalUtil.ResolutionModes.SixtyFourths)
 
                     table = util.GetLegals(PrevID)
 

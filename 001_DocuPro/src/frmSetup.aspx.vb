@@ -1,5 +1,5 @@
 Imports DocuPro.Import
-Imports DocuPro.LegalUtil
+Imports BrateNo.LegalUtil
 Imports DocuProUtilities
 Imports DevExpress.XtraEditors
 

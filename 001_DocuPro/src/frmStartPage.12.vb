@@ -8,7 +8,7 @@ Imports DocuPro.CustomLayouts
 Imports ERecordingModule.Model.Entities
 Imports Utilities.Contracts
 Imports MarriageLicenseModule
-Imports DocuPro.LegalUtil
+Imports BrateNo.LegalUtil
 
 Partial Public Class frmStartPage
     Inherits DocuproFormTemplate

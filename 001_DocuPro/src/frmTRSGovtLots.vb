@@ -10,7 +10,7 @@ Public Class frmTRSGovtLots
     ''' Uses sixty-fourth resolution to match the grid, which is set to sixty-fourth sections in the
     ''' designer.
     ''' </summary>
-    Private _patterns As New LegalUtil.PatternProvider(LegalUtil.ResolutionModes.Sixtyfourth)
+    Private _patterns As New LegalUtil.PatternProvider(LegalUtil.ResolutionModes.SixtyFourths)
     Public Property TRSID As Integer
     Public Property TRS As String 'for title only
 

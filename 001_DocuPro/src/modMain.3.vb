@@ -2,7 +2,7 @@ Option Explicit On
 
 Imports System.Data.Linq.SqlClient
 Imports DocuProUtilities.DocuProUtilities
-Imports DocuPro.LegalUtil
+Imports BrateNo.LegalUtil
 Imports System.Data.SqlClient
 Imports System.IO
 Imports System.IO.Directory

@@ -1,7 +1,7 @@
 Imports System.Data.OleDb
 Imports DocuProControlLibrary.CustomTags
 Imports CSA.Titles.Domain
-Imports DocuPro.LegalUtil
+Imports BrateNo.LegalUtil
 
 
 Partial Module modMain
@@ -692,7 +692,7 @@ Partial Module modMain
         ' The updates are collected first and run only after dbRead is closed, because this
         ' connection cannot run commands while the reader is open.
         Dim aSQL As New Collection
-        Dim PatternProvider As New PatternProvider(ResolutionModes.resolveAny)
+        Dim PatternProvider As New PatternProvider(ResolutionModes.SixtyFourths)
 
         dbConnection.ConnectionString = DBConStr
         dbConnection.Open()
