@@ -49,5 +49,20 @@ Partial Public Class DatabaseVersion
         Return vResult
     End Function
 
+    ''' <summary>
+    ''' Every versioned update command this class holds, oldest first; GetRequiredUpdates picks
+    ''' the ones above the stored db_ver. The AutoTorrens tables and the States entry/code
+    ''' statements carry no version, so they are not listed here (a new database has them from
+    ''' DocuPro.sql).
+    ''' </summary>
+    Private Function GetAllUpdates() As Collection
+        Dim vResult As New Collection
+
+        For Each dc As DataCommand In GetTitlesUpdates()
+            vResult.Add(dc)
+        Next
+
+        Return vResult
+    End Function
 
 End Class
