@@ -1,7 +1,7 @@
-Imports ZENRATOR.Titles
-Imports ZENRATOR.Titles.Domain
-Imports ZENRATOR.Titles.Data
-Imports ZENRATOR.Titles.Validation
+Imports CSA.Titles
+Imports CSA.Titles.Domain
+Imports CSA.Titles.Data
+Imports CSA.Titles.Validation
 
 Partial Public Class TitleForm
     Inherits DocuproFormTemplate

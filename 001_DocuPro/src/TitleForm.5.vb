@@ -1,4 +1,4 @@
-Imports ZENRATOR.Titles.Domain
+Imports CSA.Titles.Domain
 Imports DocuPro.Automation.Receipts
 
 Partial Public Class TitleForm
@@ -13,7 +13,7 @@ Partial Public Class TitleForm
 
         ' Val returns 0 for blank or non-numeric option text, and a document type of 0 or less
         ' skips the title or lien items.
-        Dim cashDrawer = Val(GetOption(ZENRATOR.Titles.Options.Keys.RecordedCashDrawer))
+        Dim cashDrawer = Val(GetOption(CSA.Titles.Options.Keys.RecordedCashDrawer))
         Dim titleDocType As Integer
         Dim titleDepartment As Integer
         Dim lienDocType As Integer
@@ -21,15 +21,15 @@ Partial Public Class TitleForm
         Dim lienReceiptItems As Dictionary(Of TitleLien, DocuPro.Automation.Receipts.ReceiptItem)
         Dim pages As Integer
 
-        titleDocType = Val(GetOption(ZENRATOR.Titles.Options.Keys.RecordedTitleDocType))
-        titleDepartment = Val(GetOption(ZENRATOR.Titles.Options.Keys.RecordedTitleDepartment))
-        lienDocType = Val(GetOption(ZENRATOR.Titles.Options.Keys.RecordedLienDocType))
-        lienDepartment = Val(GetOption(ZENRATOR.Titles.Options.Keys.RecordedLienDepartment))
+        titleDocType = Val(GetOption(CSA.Titles.Options.Keys.RecordedTitleDocType))
+        titleDepartment = Val(GetOption(CSA.Titles.Options.Keys.RecordedTitleDepartment))
+        lienDocType = Val(GetOption(CSA.Titles.Options.Keys.RecordedLienDocType))
+        lienDepartment = Val(GetOption(CSA.Titles.Options.Keys.RecordedLienDepartment))
 
-        Dim grantorName As String = GetOption(ZENRATOR.Titles.Options.Keys.RecordedGrantorName)
+        Dim grantorName As String = GetOption(CSA.Titles.Options.Keys.RecordedGrantorName)
         ' Options count as on only when they equal "yes" exactly; "Yes" or "YES" read as off.
-        Dim recFileNumber = GetOption(ZENRATOR.Titles.Options.Keys.RecordSalesTaxAsFileNumber) = "yes"
-        Dim recSeller = GetOption(ZENRATOR.Titles.Options.Keys.RecordSellerAsGrantor) = "yes"
+        Dim recFileNumber = GetOption(CSA.Titles.Options.Keys.RecordSalesTaxAsFileNumber) = "yes"
+        Dim recSeller = GetOption(CSA.Titles.Options.Keys.RecordSellerAsGrantor) = "yes"
 
         Dim receipt As Receipt
         receipt = New Receipt
@@ -138,7 +138,7 @@ Partial Public Class TitleForm
                 receiptItemLien.Document.DepartmentID = lienDepartment
                 receiptItemLien.Document.Consideration = lien.Amount
 
-                If GetOption(ZENRATOR.Titles.Options.Keys.RecordLienHolderAsDebtor) = "yes" Then
+                If GetOption(CSA.Titles.Options.Keys.RecordLienHolderAsDebtor) = "yes" Then
                     If Not String.IsNullOrWhiteSpace(lien.LienHolder) Then
                         receiptItemLien.Document.AddGrantee(lien.LienHolder)
                     End If
@@ -179,7 +179,7 @@ Partial Public Class TitleForm
             ' lien holder added as grantee; otherwise the roles are reversed. Each lien document
             ' is then saved again.
             For Each lienReceiptItem In lienReceiptItems
-                If GetOption(ZENRATOR.Titles.Options.Keys.RecordLienHolderAsDebtor) = "yes" Then
+                If GetOption(CSA.Titles.Options.Keys.RecordLienHolderAsDebtor) = "yes" Then
                     If Not String.IsNullOrWhiteSpace(_title.OwnerName) Then
                         lienReceiptItem.Value.Document.AddGrantor(_title.OwnerName)
                     End If
@@ -336,14 +336,14 @@ Partial Public Class TitleForm
         Dim lienReceiptItems As Dictionary(Of TitleLien, DocuPro.Automation.Receipts.ReceiptItem)
         Dim pages As Integer
 
-        titleDocType = Val(GetOption(ZENRATOR.Titles.Options.Keys.RecordedTitleDocType))
-        titleDepartment = Val(GetOption(ZENRATOR.Titles.Options.Keys.RecordedTitleDepartment))
-        lienDocType = Val(GetOption(ZENRATOR.Titles.Options.Keys.RecordedLienDocType))
-        lienDepartment = Val(GetOption(ZENRATOR.Titles.Options.Keys.RecordedLienDepartment))
+        titleDocType = Val(GetOption(CSA.Titles.Options.Keys.RecordedTitleDocType))
+        titleDepartment = Val(GetOption(CSA.Titles.Options.Keys.RecordedTitleDepartment))
+        lienDocType = Val(GetOption(CSA.Titles.Options.Keys.RecordedLienDocType))
+        lienDepartment = Val(GetOption(CSA.Titles.Options.Keys.RecordedLienDepartment))
 
-        Dim grantorName As String = GetOption(ZENRATOR.Titles.Options.Keys.RecordedGrantorName)
-        Dim recFileNumber = GetOption(ZENRATOR.Titles.Options.Keys.RecordSalesTaxAsFileNumber) = "yes"
-        Dim recSeller = GetOption(ZENRATOR.Titles.Options.Keys.RecordSellerAsGrantor) = "yes"
+        Dim grantorName As String = GetOption(CSA.Titles.Options.Keys.RecordedGrantorName)
+        Dim recFileNumber = GetOption(CSA.Titles.Options.Keys.RecordSalesTaxAsFileNumber) = "yes"
+        Dim recSeller = GetOption(CSA.Titles.Options.Keys.RecordSellerAsGrantor) = "yes"
 
         serverData = New ServerDataDC
 
@@ -462,7 +462,7 @@ Partial Public Class TitleForm
     Private Sub RunTitleReport(preview As Boolean, printerName As String, copies As Integer)
 
         Dim reportDesign As New ReportDesigner.ReportDefinition
-        Dim repo As ZENRATOR.Titles.Data.Repository
+        Dim repo As CSA.Titles.Data.Repository
         Dim titles As List(Of Title)
         Dim serverData = New ServerDataDC()
         ' Type 3 is the title report and type 4 the application. With no ordering, the database
@@ -476,7 +476,7 @@ Partial Public Class TitleForm
 
         If reports.Any Then
 
-            repo = New ZENRATOR.Titles.Data.Repository
+            repo = New CSA.Titles.Data.Repository
 
             titles = New List(Of Title)
 
@@ -511,13 +511,13 @@ Partial Public Class TitleForm
     Private Sub PrintApplication(preview As Boolean, printerName As String)
 
         Dim reportDesign As New ReportDesigner.ReportDefinition
-        Dim repo As ZENRATOR.Titles.Data.Repository
+        Dim repo As CSA.Titles.Data.Repository
         Dim serverData = New ServerDataDC()
         Dim reports = From r In serverData.ReportDefinitions Where r.ReportType = 4
 
         If reports.Any Then
 
-            repo = New ZENRATOR.Titles.Data.Repository
+            repo = New CSA.Titles.Data.Repository
 
             reportDesign.Open(reports.FirstOrDefault.ReportDefinitionID, ReportDesigner.ReportTypeEnum.TitleApplication)
 

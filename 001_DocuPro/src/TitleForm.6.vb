@@ -1,12 +1,12 @@
 Imports Atalasoft.dotImage
 Imports ActiveReports.Export.Pdf
-Imports ZENRATOR.Titles
-Imports ZENRATOR.Titles.Domain
-Imports ZENRATOR.Titles.Data
+Imports CSA.Titles
+Imports CSA.Titles.Domain
+Imports CSA.Titles.Data
 Imports DevExpress.XtraEditors.Controls
 Imports System.ComponentModel
 Imports DevExpress.XtraReports.Parameters
-Imports ZENRATOR.Titles.Extensions
+Imports CSA.Titles.Extensions
 
 Partial Public Class TitleForm
     Inherits DocuproFormTemplate
@@ -311,7 +311,7 @@ Partial Public Class TitleForm
         If _title.Cancelled Then
             MessageBox.Show("Cancelled titles cannot be printed.", "Preview Title", MessageBoxButtons.OK, MessageBoxIcon.Warning)
         Else
-            Dim printerName As String = GetPrinterName(ZENRATOR.Titles.Options.Keys.ApplicationPrinter)
+            Dim printerName As String = GetPrinterName(CSA.Titles.Options.Keys.ApplicationPrinter)
             PrintApplication(True, printerName)
         End If
     End Sub

@@ -1,4 +1,4 @@
-Imports ZENRATOR.Titles
+Imports CSA.Titles
 Imports DocuPro.Import
 Imports PureComponents.EntrySet
 

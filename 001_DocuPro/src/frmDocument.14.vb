@@ -9,7 +9,7 @@ Imports Telerik.WinControls.UI
 Imports System.Linq.Dynamic
 Imports Ascend.Linq.DataTypeExtensions
 Imports System.IO.File
-Imports Ixrolia.BirthAndDeath.Domain
+Imports Tyler.BirthAndDeath.Domain
 Imports System.Dynamic
 Partial Public Class frmDocument
     Inherits DocuproFormTemplate
@@ -267,7 +267,7 @@ Partial Public Class frmDocument
         If _birthDeath IsNot Nothing Then
             ' In birth/death mode the department comes from an option instead of the user. Val
             ' turns a missing or non-numeric option into 0.
-            deptID = Val(GetOption(Ixrolia.BirthAndDeath.Options.Keys.Department))
+            deptID = Val(GetOption(Tyler.BirthAndDeath.Options.Keys.Department))
         End If
         sSQL = "SELECT DocID FROM Documents WHERE DocNumber = '" & SQLSafe(txtDocID.Text.Trim, False) & "' AND DepartmentID = " & deptID
         oCommand.Connection = oConnection

@@ -34,13 +34,12 @@ Imports System.Transactions
 
 Partial Public Class frmDocument
     Inherits DocuproFormTemplate
-    Property OpeningOwner
 
 #Region " Properties & Declarations "
 
     Private ReadOnly Property BirthInstrument As String
         Get
-            If _birthInstrument Is Nothing Then _birthInstrument = GetOption(Ixrolia.BirthAndDeath.Options.Keys.BirthInstrument) & ""
+            If _birthInstrument Is Nothing Then _birthInstrument = GetOption(Tyler.BirthAndDeath.Options.Keys.BirthInstrument) & ""
             ' An empty option becomes "-1", so this property never returns an empty string; once
             ' set, the field is not Nothing and GetOption runs only once per form.
             If _birthInstrument & "" = "" Then _birthInstrument = -1
@@ -50,7 +49,7 @@ Partial Public Class frmDocument
 
     Private ReadOnly Property DeathInstrument As String
         Get
-            If _deathInstrument Is Nothing Then _deathInstrument = GetOption(Ixrolia.BirthAndDeath.Options.Keys.DeathInstrument) & ""
+            If _deathInstrument Is Nothing Then _deathInstrument = GetOption(Tyler.BirthAndDeath.Options.Keys.DeathInstrument) & ""
             ' An empty option becomes "-1", so this property never returns an empty string; once
             ' set, the field is not Nothing and GetOption runs only once per form.
             If _deathInstrument & "" = "" Then _deathInstrument = -1

@@ -6,13 +6,13 @@ Partial Public Class frmMain
     ''' InitializeComponent creates any control. MediaPlayer comes from the WPF media stack, not
     ''' from Windows Forms.
     ''' </summary>
-    Private _alertPlayer As New System.Windows.Media.MediaPlayer()
+    Private WithEvents _alertPlayer As New System.Windows.Media.MediaPlayer()
     ''' <summary>
     ''' DoWork runs on a thread-pool thread and must not touch the bar items. Results should go back
     ''' through RunWorkerCompleted, which is raised on the UI thread when the worker is started from
     ''' it.
     ''' </summary>
-    Private _quickSearcher As New System.ComponentModel.BackgroundWorker()
+    Private WithEvents _quickSearcher As New System.ComponentModel.BackgroundWorker()
     Private _windowManager As New WindowSaver()
 
     ''' <summary>

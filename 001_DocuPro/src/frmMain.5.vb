@@ -13,8 +13,6 @@ Imports System.Windows.Forms.ComponentModel.Com2Interop
 Partial Public Class frmMain
 
     Inherits System.Windows.Forms.Form
-    Private WithEvents _quickSearcher As BackgroundWorker
-    Private WithEvents _alertPlayer As System.Windows.Media.MediaPlayer
 
     ''' <summary>
     ''' Message 134 only reaches OnActivateApp once Loaded is set and UserCapsLockOn has a value. A

@@ -4,17 +4,17 @@ Imports ActiveReports.Export.Pdf.Section
 Imports AutoTorrensModule
 Imports AutoTorrensModule.Data
 Imports AutoTorrensModule.Domain
-Imports ZENRATOR.Titles
-Imports ZENRATOR.Titles.Data
-Imports ZENRATOR.Titles.Domain
-Imports ZENRATOR.Titles.Messages
+Imports CSA.Titles
+Imports CSA.Titles.Data
+Imports CSA.Titles.Domain
+Imports CSA.Titles.Messages
 Imports DevExpress.XtraBars
 Imports DevExpress.XtraEditors
 Imports DevExpress.XtraTab
 Imports DevExpress.XtraTabbedMdi
 Imports DocuPro.ReportDesigner
 Imports Infragistics.Win.UltraWinGrid
-Imports Ixrolia.BirthAndDeath
+Imports Tyler.BirthAndDeath
 
 Partial Public Class frmMain
     Inherits System.Windows.Forms.Form
@@ -29,6 +29,13 @@ Partial Public Class frmMain
         BatchScanning
         MarriageLicensing
         AutoTorrens
+        PeopleDocInfo
+        PubDocInfo
+        LegalDescLot
+        CityAndSub
+        BuildingInfo
+        Marriages = MarriageLicensing
+        Torrens = AutoTorrens
     End Enum
 
     Public Enum ToolbarMode
@@ -139,7 +146,7 @@ Partial Public Class frmMain
         Dim frmDesigner As New ReportDesigner.frmReportDesigner
         Dim report As New ReportDesigner.ReportDefinition()
         report.ReportType = ReportDesigner.ReportTypeEnum.Title
-        Dim managaer As New ZENRATOR.Titles.Data.Repository()
+        Dim managaer As New CSA.Titles.Data.Repository()
         report.DataSource = managaer.TitlesReports.GetDesignerDataSource
         frmDesigner.LoadDefinition(report)
         frmDesigner.Show()
@@ -159,7 +166,7 @@ Partial Public Class frmMain
 
         Dim frmDesigner As New ReportDesigner.frmReportDesigner
         Dim report As New ReportDesigner.ReportDefinition()
-        Dim managaer As New ZENRATOR.Titles.Data.Repository()
+        Dim managaer As New CSA.Titles.Data.Repository()
 
         ' The shared data connection is set up on first use; this must happen before the designer
         ' data source is fetched below.

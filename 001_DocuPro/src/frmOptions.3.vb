@@ -150,16 +150,6 @@ Partial Public Class frmOptions
         Me.navTitles.Tag = Me.tpTitles
     End Sub
 
-    ''' <summary>
-    ''' Gets or sets the default navigator page to show after LoadData
-    ''' </summary>
-    Public Property DefaultNavPage As NavigatorGroupSubitem
-
-    ''' <summary>
-    ''' Gets or sets the (override) default control to show after LoadData.
-    ''' </summary>
-    Public Property DefaultControl As Control
-
 #End Region
 
 #Region "Save Changes"

@@ -2,7 +2,7 @@ Imports Ascend.FileMerge
 Imports DocuPro.MarriageLicense
 Imports DocuPro.TitleXON
 Imports DocuPro.Owt
-Imports Ixrolia
+Imports Tyler
 
 Partial Public Class frmOptions
     Inherits DocuproFormTemplate
@@ -66,9 +66,9 @@ Partial Public Class frmOptions
         SetOption("volcert_display", VolCertDisplayTextEdit.Text)
 
         ' SelectedValue is passed as is, with no check for an empty selection.
-        SetOption(Ixrolia.BirthAndDeath.Options.Keys.Department, BirthDeathDepartmentComboBox.SelectedValue)
-        SetOption(Ixrolia.BirthAndDeath.Options.Keys.BirthInstrument, BirthInstrumentComboBox.SelectedValue)
-        SetOption(Ixrolia.BirthAndDeath.Options.Keys.DeathInstrument, DeathInstrumentComboBox.SelectedValue)
+        SetOption(Tyler.BirthAndDeath.Options.Keys.Department, BirthDeathDepartmentComboBox.SelectedValue)
+        SetOption(Tyler.BirthAndDeath.Options.Keys.BirthInstrument, BirthInstrumentComboBox.SelectedValue)
+        SetOption(Tyler.BirthAndDeath.Options.Keys.DeathInstrument, DeathInstrumentComboBox.SelectedValue)
 
         SetOption("use_email_disclaimer", If(EmailDisclaimerCheckBox.Checked, "yes", "no"))
         SetOption("email_disclaimer", EmailDisclaimerTextBox.Text)
@@ -430,62 +430,62 @@ Partial Public Class frmOptions
         SetOption(Utilities.Keys.eRecording.UseDefaultPackageTime, If(DefaultPackageTimeCheckBox.Checked, "yes", "no"))
 
         '--------------------------- Titles -----------------------------------
-        SetOption(ZENRATOR.Titles.Options.Keys.AutoNumberFormat, TitlesAutoNumberFormatText.Text)
+        SetOption(CSA.Titles.Options.Keys.AutoNumberFormat, TitlesAutoNumberFormatText.Text)
         ' The next title number is written as raw text, and only when the apply box is checked.
-        If TitlesApplyNextNumberCheckBox.Checked Then SetOption(ZENRATOR.Titles.Options.Keys.NextAutoNumber, TitlesNextAvailableNumberText.Text)
+        If TitlesApplyNextNumberCheckBox.Checked Then SetOption(CSA.Titles.Options.Keys.NextAutoNumber, TitlesNextAvailableNumberText.Text)
         ' Val makes the copy count numeric, so blank or non-numeric text stores 0.
-        SetOption(ZENRATOR.Titles.Options.Keys.TitlePrintCopies, Val(TitleCopiesText.Text))
-        SetOption(ZENRATOR.Titles.Options.Keys.RecordedTitleDocType, TitleDocTypeCombo.SelectedValue)
-        SetOption(ZENRATOR.Titles.Options.Keys.RecordedLienDocType, TitleLienDocTypeCombo.SelectedValue)
-        SetOption(ZENRATOR.Titles.Options.Keys.RecordedGrantorName, TitleGrantorName.Text)
-        SetOption(ZENRATOR.Titles.Options.Keys.RecordedCashDrawer, TitlesCashDrawerCombo.SelectedValue)
-        SetOption(ZENRATOR.Titles.Options.Keys.RecordedTitleDepartment, TitlesTitleDepartmentCombo.SelectedValue)
-        SetOption(ZENRATOR.Titles.Options.Keys.RecordedLienDepartment, TitlesLienDepartmentCombo.SelectedValue)
-        SetOption(ZENRATOR.Titles.Options.Keys.FTPServer, TitlesFTPServerText.Text)
-        SetOption(ZENRATOR.Titles.Options.Keys.FTPDirectory, TitlesFTPDirectoryText.Text)
-        SetOption(ZENRATOR.Titles.Options.Keys.FTPUsername, TitlesFTPUsernameText.Text)
-        SetOption(ZENRATOR.Titles.Options.Keys.FTPPassword, TitlesFTPPasswordText.Text)
+        SetOption(CSA.Titles.Options.Keys.TitlePrintCopies, Val(TitleCopiesText.Text))
+        SetOption(CSA.Titles.Options.Keys.RecordedTitleDocType, TitleDocTypeCombo.SelectedValue)
+        SetOption(CSA.Titles.Options.Keys.RecordedLienDocType, TitleLienDocTypeCombo.SelectedValue)
+        SetOption(CSA.Titles.Options.Keys.RecordedGrantorName, TitleGrantorName.Text)
+        SetOption(CSA.Titles.Options.Keys.RecordedCashDrawer, TitlesCashDrawerCombo.SelectedValue)
+        SetOption(CSA.Titles.Options.Keys.RecordedTitleDepartment, TitlesTitleDepartmentCombo.SelectedValue)
+        SetOption(CSA.Titles.Options.Keys.RecordedLienDepartment, TitlesLienDepartmentCombo.SelectedValue)
+        SetOption(CSA.Titles.Options.Keys.FTPServer, TitlesFTPServerText.Text)
+        SetOption(CSA.Titles.Options.Keys.FTPDirectory, TitlesFTPDirectoryText.Text)
+        SetOption(CSA.Titles.Options.Keys.FTPUsername, TitlesFTPUsernameText.Text)
+        SetOption(CSA.Titles.Options.Keys.FTPPassword, TitlesFTPPasswordText.Text)
         ' Stores "ftp" when the FTP radio button is checked and "file" otherwise.
-        SetOption(ZENRATOR.Titles.Options.Keys.ExportDestination, If(TitlesExportFtpRadioButton.Checked, "ftp", "file"))
+        SetOption(CSA.Titles.Options.Keys.ExportDestination, If(TitlesExportFtpRadioButton.Checked, "ftp", "file"))
 
-        SetOption(ZENRATOR.Titles.Options.Keys.RecordSalesTaxAsFileNumber, If(TitlesRecordSalesTaxCheckbox.Checked, "yes", "no"))
-        SetOption(ZENRATOR.Titles.Options.Keys.RecordSellerAsGrantor, If(TitlesRecordSellerCheckbox.Checked, "yes", "no"))
+        SetOption(CSA.Titles.Options.Keys.RecordSalesTaxAsFileNumber, If(TitlesRecordSalesTaxCheckbox.Checked, "yes", "no"))
+        SetOption(CSA.Titles.Options.Keys.RecordSellerAsGrantor, If(TitlesRecordSellerCheckbox.Checked, "yes", "no"))
 
         ' Val turns the text into a number that is held as text: "3" gives "3", and "" or "abc"
         ' gives "0". Zero is then stored as empty text, meaning no default page count.
         s = Val(TitlesDefaultPagesText.Text)
         If s = "0" Then s = String.Empty
-        SetOption(ZENRATOR.Titles.Options.Keys.DefaultPages, s)
-        SetOption(ZENRATOR.Titles.Options.Keys.UsedTitlePriorState, TitlesPriorStateComboBox.Text)
-        SetOption(ZENRATOR.Titles.Options.Keys.LienLine1Format, TitlesLienLine1FormatText.Text)
-        SetOption(ZENRATOR.Titles.Options.Keys.LienLine2Format, TitlesLienLine2FormatText.Text)
-        SetOption(ZENRATOR.Titles.Options.Keys.LienLine3Format, TitlesLienLine3FormatText.Text)
-        SetOption(ZENRATOR.Titles.Options.Keys.LienLine4Format, TitlesLienLine4FormatText.Text)
+        SetOption(CSA.Titles.Options.Keys.DefaultPages, s)
+        SetOption(CSA.Titles.Options.Keys.UsedTitlePriorState, TitlesPriorStateComboBox.Text)
+        SetOption(CSA.Titles.Options.Keys.LienLine1Format, TitlesLienLine1FormatText.Text)
+        SetOption(CSA.Titles.Options.Keys.LienLine2Format, TitlesLienLine2FormatText.Text)
+        SetOption(CSA.Titles.Options.Keys.LienLine3Format, TitlesLienLine3FormatText.Text)
+        SetOption(CSA.Titles.Options.Keys.LienLine4Format, TitlesLienLine4FormatText.Text)
 
-        SetOption(ZENRATOR.Titles.Options.Keys.AutoReleaseLiens, If(TitlesAutoReleaseLiensCheckbox.Checked, "yes", "no"))
-        SetOption(ZENRATOR.Titles.Options.Keys.IndexPriorTitle, If(TitlesIndexPriorTitleCheckBox.Checked, "yes", "no"))
-        SetOption(ZENRATOR.Titles.Options.Keys.DefaultCheckSameAsOwner, If(TitlesSameAsOwnerCheckBox.Checked, "yes", "no"))
-        SetOption(ZENRATOR.Titles.Options.Keys.IndexLienDocument, If(TitlesIndexLienDocumentCheckBox.Checked, "yes", "no"))
-        SetOption(ZENRATOR.Titles.Options.Keys.RecordLienHolderAsDebtor, If(TitlesLienHolderAsDebtorCheckBox.Checked, "yes", "no"))
-        SetOption(ZENRATOR.Titles.Options.Keys.PrintLabelsForOldTitles, If(TitlesPrintLabelsForOldTitlesCheckBox.Checked, "yes", "no"))
+        SetOption(CSA.Titles.Options.Keys.AutoReleaseLiens, If(TitlesAutoReleaseLiensCheckbox.Checked, "yes", "no"))
+        SetOption(CSA.Titles.Options.Keys.IndexPriorTitle, If(TitlesIndexPriorTitleCheckBox.Checked, "yes", "no"))
+        SetOption(CSA.Titles.Options.Keys.DefaultCheckSameAsOwner, If(TitlesSameAsOwnerCheckBox.Checked, "yes", "no"))
+        SetOption(CSA.Titles.Options.Keys.IndexLienDocument, If(TitlesIndexLienDocumentCheckBox.Checked, "yes", "no"))
+        SetOption(CSA.Titles.Options.Keys.RecordLienHolderAsDebtor, If(TitlesLienHolderAsDebtorCheckBox.Checked, "yes", "no"))
+        SetOption(CSA.Titles.Options.Keys.PrintLabelsForOldTitles, If(TitlesPrintLabelsForOldTitlesCheckBox.Checked, "yes", "no"))
 
-        SetOption(ZENRATOR.Titles.Options.Keys.AllowFutureDates, If(TitlesAllowFuturePurchaseCheckBox.Checked, "yes", "no"))
-        SetOption(ZENRATOR.Titles.Options.Keys.RequireBody, If(TitlesRequireBodyTypeCheckBox.Checked, "yes", "no"))
-        SetOption(ZENRATOR.Titles.Options.Keys.RequireOdometerFlag, If(TitlesRequireOdometerFlagCheckBox.Checked, "yes", "no"))
-        SetOption(ZENRATOR.Titles.Options.Keys.RequirePurchaseDateTimeFrame, If(TitlesRequirePurchaseDateCheckBox.Checked, "yes", "no"))
-        SetOption(ZENRATOR.Titles.Options.Keys.RequireSeller, If(TitlesRequireSellerNameCheckBox.Checked, "yes", "no"))
-        SetOption(ZENRATOR.Titles.Options.Keys.RequireUsedPriorState, If(TitlesRequireUsedPriorStateCheckBox.Checked, "yes", "no"))
-        SetOption(ZENRATOR.Titles.Options.Keys.RequireVesselLength, If(TitlesRequireVesselLengthCheckBox.Checked, "yes", "no"))
-        SetOption(ZENRATOR.Titles.Options.Keys.RequireVin, If(TitlesRequireVinCheckBox.Checked, "yes", "no"))
+        SetOption(CSA.Titles.Options.Keys.AllowFutureDates, If(TitlesAllowFuturePurchaseCheckBox.Checked, "yes", "no"))
+        SetOption(CSA.Titles.Options.Keys.RequireBody, If(TitlesRequireBodyTypeCheckBox.Checked, "yes", "no"))
+        SetOption(CSA.Titles.Options.Keys.RequireOdometerFlag, If(TitlesRequireOdometerFlagCheckBox.Checked, "yes", "no"))
+        SetOption(CSA.Titles.Options.Keys.RequirePurchaseDateTimeFrame, If(TitlesRequirePurchaseDateCheckBox.Checked, "yes", "no"))
+        SetOption(CSA.Titles.Options.Keys.RequireSeller, If(TitlesRequireSellerNameCheckBox.Checked, "yes", "no"))
+        SetOption(CSA.Titles.Options.Keys.RequireUsedPriorState, If(TitlesRequireUsedPriorStateCheckBox.Checked, "yes", "no"))
+        SetOption(CSA.Titles.Options.Keys.RequireVesselLength, If(TitlesRequireVesselLengthCheckBox.Checked, "yes", "no"))
+        SetOption(CSA.Titles.Options.Keys.RequireVin, If(TitlesRequireVinCheckBox.Checked, "yes", "no"))
 
-        SetOption(ZENRATOR.Titles.Options.Keys.WarnPurchaseDateIsOld, If(TitlesWarnOldPurchaseDateCheckBox.Checked, "yes", "no"))
+        SetOption(CSA.Titles.Options.Keys.WarnPurchaseDateIsOld, If(TitlesWarnOldPurchaseDateCheckBox.Checked, "yes", "no"))
         ' Blank or all-space text falls back to "6" months. Any other text is stored untrimmed, so
         ' " 12 " keeps its spaces.
-        SetOption(ZENRATOR.Titles.Options.Keys.WarnPurchaseDateMonths, If(TitlesWarnPurchaseDateMonthsTextBox.Text.Trim() = "", "6", TitlesWarnPurchaseDateMonthsTextBox.Text))
-        SetOption(ZENRATOR.Titles.Options.Keys.RequireVehicleYear, If(TitlesRequireVehicleYearCheckBox.Checked, "yes", "no"))
-        SetOption(ZENRATOR.Titles.Options.Keys.RequireOdometerReading, If(TitlesRequireOdometerReadingCheckBox.Checked, "yes", "no"))
-        SetOption(ZENRATOR.Titles.Options.Keys.WarnHINLessThan12Characters, If(TitlesWarnHINUnder12CheckBox.Checked, "yes", "no"))
-        SetOption(ZENRATOR.Titles.Options.Keys.WarnOdometerLessOnTransfer, If(TitlesWarnTransferOdometerCheckBox.Checked, "yes", "no"))
+        SetOption(CSA.Titles.Options.Keys.WarnPurchaseDateMonths, If(TitlesWarnPurchaseDateMonthsTextBox.Text.Trim() = "", "6", TitlesWarnPurchaseDateMonthsTextBox.Text))
+        SetOption(CSA.Titles.Options.Keys.RequireVehicleYear, If(TitlesRequireVehicleYearCheckBox.Checked, "yes", "no"))
+        SetOption(CSA.Titles.Options.Keys.RequireOdometerReading, If(TitlesRequireOdometerReadingCheckBox.Checked, "yes", "no"))
+        SetOption(CSA.Titles.Options.Keys.WarnHINLessThan12Characters, If(TitlesWarnHINUnder12CheckBox.Checked, "yes", "no"))
+        SetOption(CSA.Titles.Options.Keys.WarnOdometerLessOnTransfer, If(TitlesWarnTransferOdometerCheckBox.Checked, "yes", "no"))
         Return True
     End Function
 

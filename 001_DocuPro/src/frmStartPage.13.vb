@@ -1,5 +1,5 @@
 Imports System.Text
-Imports ZENRATOR.Titles.Domain
+Imports CSA.Titles.Domain
 Imports DevExpress.XtraGrid
 Imports DocuPro.Data.Criteria
 Imports DocuPro.ReceiptSearchControl.ReceiptSearch
@@ -368,7 +368,7 @@ Partial Public Class frmStartPage
         If tvwTitlesViews.SelectedNode IsNot Nothing Then
             ' Fresh criteria each time keep one view's dates from carrying into the next. An
             ' unrecognised tag leaves the criteria unset and still searches.
-            TitleCriteria = New ZENRATOR.Titles.Data.Criteria.TitleCriteria
+            TitleCriteria = New CSA.Titles.Data.Criteria.TitleCriteria
 
             Dim selectedView As String = tvwTitlesViews.SelectedNode.Tag
             Select Case selectedView
@@ -471,8 +471,8 @@ Partial Public Class frmStartPage
     Private Sub InitializeTitles()
         ' The connection is initialised once per process. The user is set here only on that first
         ' call.
-        If Not ZENRATOR.Titles.DataManager.ConnectionInitialized Then
-            ZENRATOR.Titles.DataManager.InitializeConnection(CurrentConnectionInfo.Server, CurrentConnectionInfo.Database)
+        If Not CSA.Titles.DataManager.ConnectionInitialized Then
+            CSA.Titles.DataManager.InitializeConnection(CurrentConnectionInfo.Server, CurrentConnectionInfo.Database)
             EventManager.CurrentUser = New DocuProUser(CurrentUser.UserName, CurrentUser.UserID, CurrentUser.FullName, CurrentUser.CurrentDept, CurrentUser.CurrentDeptID, CurrentUser.CashDrawerID)
         End If
     End Sub
@@ -480,9 +480,9 @@ Partial Public Class frmStartPage
     Private Sub InitializeBirthDeath()
         ' The birth and death data manager keeps its own connection and user, so it is initialised
         ' separately from titles.
-        If Not Ixrolia.BirthAndDeath.DataManager.ConnectionInitialized Then
-            Ixrolia.BirthAndDeath.DataManager.InitializeConnection(CurrentConnectionInfo.Server, CurrentConnectionInfo.Database)
-            Ixrolia.BirthAndDeath.Domain.EventManager.CurrentUser = New Ixrolia.BirthAndDeath.Domain.DocuProUser(CurrentUser.UserName, CurrentUser.UserID, CurrentUser.FullName, CurrentUser.CurrentDept, CurrentUser.CurrentDeptID, CurrentUser.CashDrawerID)
+        If Not Tyler.BirthAndDeath.DataManager.ConnectionInitialized Then
+            Tyler.BirthAndDeath.DataManager.InitializeConnection(CurrentConnectionInfo.Server, CurrentConnectionInfo.Database)
+            Tyler.BirthAndDeath.Domain.EventManager.CurrentUser = New Tyler.BirthAndDeath.Domain.DocuProUser(CurrentUser.UserName, CurrentUser.UserID, CurrentUser.FullName, CurrentUser.CurrentDept, CurrentUser.CurrentDeptID, CurrentUser.CashDrawerID)
         End If
     End Sub
 

@@ -7,7 +7,7 @@ Imports DevExpress.XtraGrid.Views.Base
 Imports DevExpress.Data
 Imports DevExpress.XtraEditors.Controls
 Imports DevExpress.XtraEditors.Repository
-Imports ZENRATOR.Titles.Data
+Imports CSA.Titles.Data
 Imports System.ComponentModel
 
 Partial Public Class frmStartPage
@@ -27,7 +27,7 @@ Partial Public Class frmStartPage
         InitializeBirthDeath()
         ' The birth and death module's user is built from the signed-in user before the first
         ' search runs.
-        Ixrolia.BirthAndDeath.Domain.EventManager.CurrentUser = New Ixrolia.BirthAndDeath.Domain.DocuProUser(modMain.CurrentUser.UserName, modMain.CurrentUser.UserID, modMain.CurrentUser.FullName, modMain.CurrentUser.CurrentDept, modMain.CurrentUser.CurrentDeptID, modMain.CurrentUser.CashDrawerID)
+        Tyler.BirthAndDeath.Domain.EventManager.CurrentUser = New Tyler.BirthAndDeath.Domain.DocuProUser(modMain.CurrentUser.UserName, modMain.CurrentUser.UserID, modMain.CurrentUser.FullName, modMain.CurrentUser.CurrentDept, modMain.CurrentUser.CurrentDeptID, modMain.CurrentUser.CashDrawerID)
         BirthDeathSearchBar.StartSearch(BirthDeathCriteria)
     End Sub
 
@@ -71,14 +71,14 @@ Partial Public Class frmStartPage
     End Sub
 
     Private Sub AddOlderRegularTitleLinkLabel_LinkClicked(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles AddOlderRegularTitleLinkLabel.LinkClicked
-        modMain.NewOlderTitle(ZENRATOR.Titles.Domain.TitleTypes.Regular)
+        modMain.NewOlderTitle(CSA.Titles.Domain.TitleTypes.Regular)
     End Sub
 
     Private Sub AddOlderWatercraftTitleLinkLabel_LinkClicked(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles AddOlderWatercraftTitleLinkLabel.LinkClicked
-        modMain.NewOlderTitle(ZENRATOR.Titles.Domain.TitleTypes.Watercraft)
+        modMain.NewOlderTitle(CSA.Titles.Domain.TitleTypes.Watercraft)
     End Sub
 
-    Private Sub TitleSearchBar_FoundTitles(titles As List(Of ZENRATOR.Titles.Domain.Title), newCriteria As Criteria.TitleCriteria) Handles TitleSearchBar.FoundTitles
+    Private Sub TitleSearchBar_FoundTitles(titles As List(Of CSA.Titles.Domain.Title), newCriteria As Criteria.TitleCriteria) Handles TitleSearchBar.FoundTitles
         TitleCriteria = newCriteria
 
         gridTitles.DataSource = titles
@@ -118,7 +118,7 @@ Partial Public Class frmStartPage
         ' With no row selected, nothing opens.
         If gvTitles.GetSelectedRows().Count > 0 Then
             Cursor = Cursors.WaitCursor
-            Dim row As ZENRATOR.Titles.Domain.Title = DirectCast(gvTitles.GetRow(gvTitles.GetSelectedRows()(0)), ZENRATOR.Titles.Domain.Title)
+            Dim row As CSA.Titles.Domain.Title = DirectCast(gvTitles.GetRow(gvTitles.GetSelectedRows()(0)), CSA.Titles.Domain.Title)
             OpenTitle(row.ID)
             Cursor = Cursors.Default
         End If
@@ -141,7 +141,7 @@ Partial Public Class frmStartPage
     Private Sub TransferTitleMenuItem_Click(sender As Object, e As EventArgs) Handles TransferTitleMenuItem.Click
         ' Transfer, duplicate and in-lieu-of each need both the tl_add and tl_edit rights.
         If modMain.CurrentUser.HasRights("tl_add") AndAlso modMain.CurrentUser.HasRights("tl_edit") Then
-            Dim selectedTitle As ZENRATOR.Titles.Domain.Title = DirectCast(gvTitles.GetRow(gvTitles.GetSelectedRows()(0)), ZENRATOR.Titles.Domain.Title)
+            Dim selectedTitle As CSA.Titles.Domain.Title = DirectCast(gvTitles.GetRow(gvTitles.GetSelectedRows()(0)), CSA.Titles.Domain.Title)
             ' Only transfer is refused while liens are active; duplicate and in-lieu-of do not
             ' check this.
             If selectedTitle.ActiveLienCount > 0 Then
@@ -162,7 +162,7 @@ Partial Public Class frmStartPage
 
     Private Sub DuplicateTitleMenuItem_Click(sender As Object, e As EventArgs) Handles DuplicateTitleMenuItem.Click
         If modMain.CurrentUser.HasRights("tl_add") AndAlso modMain.CurrentUser.HasRights("tl_edit") Then
-            Dim selectedTitle As ZENRATOR.Titles.Domain.Title = DirectCast(gvTitles.GetRow(gvTitles.GetSelectedRows()(0)), ZENRATOR.Titles.Domain.Title)
+            Dim selectedTitle As CSA.Titles.Domain.Title = DirectCast(gvTitles.GetRow(gvTitles.GetSelectedRows()(0)), CSA.Titles.Domain.Title)
             Cursor = Cursors.WaitCursor
             Dim frm As New TitleForm
             frm.NewTitleFromPrevious(selectedTitle.ID, TitleActionTypes.Duplicate)
@@ -176,7 +176,7 @@ Partial Public Class frmStartPage
 
     Private Sub InLieuOfTitleMenuItem_Click(sender As Object, e As EventArgs) Handles InLieuOfTitleMenuItem.Click
         If modMain.CurrentUser.HasRights("tl_add") AndAlso modMain.CurrentUser.HasRights("tl_edit") Then
-            Dim selectedTitle As ZENRATOR.Titles.Domain.Title = DirectCast(gvTitles.GetRow(gvTitles.GetSelectedRows()(0)), ZENRATOR.Titles.Domain.Title)
+            Dim selectedTitle As CSA.Titles.Domain.Title = DirectCast(gvTitles.GetRow(gvTitles.GetSelectedRows()(0)), CSA.Titles.Domain.Title)
             Cursor = Cursors.WaitCursor
             Dim frm As New TitleForm
             frm.NewTitleFromPrevious(selectedTitle.ID, TitleActionTypes.InLieuOf)
@@ -190,18 +190,18 @@ Partial Public Class frmStartPage
 
     Private Sub CancelTitleMenuItem_Click(sender As Object, e As EventArgs) Handles CancelTitleMenuItem.Click
         If CanCancelTitles Then
-            Dim selectedTitle As ZENRATOR.Titles.Domain.Title = DirectCast(gvTitles.GetRow(gvTitles.GetSelectedRows()(0)), ZENRATOR.Titles.Domain.Title)
-            selectedTitle.ObjectState = ZENRATOR.Titles.Domain.DomainObjectStates.Modified
+            Dim selectedTitle As CSA.Titles.Domain.Title = DirectCast(gvTitles.GetRow(gvTitles.GetSelectedRows()(0)), CSA.Titles.Domain.Title)
+            selectedTitle.ObjectState = CSA.Titles.Domain.DomainObjectStates.Modified
             ' Only a title not yet cancelled gets the cancel dialog. Cancelling needs a confirmed
             ' dialog, which supplies the date and reason passed on below.
             If selectedTitle.Cancelled.HasFalseOrNullValue Then
                 Dim frm As New TitleCancelForm
                 If frm.ShowDialog() = DialogResult.OK Then
-                    Dim rep As New ZENRATOR.Titles.Data.Repository
+                    Dim rep As New CSA.Titles.Data.Repository
                     ' The cancel is applied to a copy freshly loaded by ID from a new repository,
                     ' not to the grid's row object. The grid row only has its Cancelled flag set
                     ' after the save.
-                    Dim repTitle As ZENRATOR.Titles.Domain.Title = rep.Titles.GetByID(selectedTitle.ID)
+                    Dim repTitle As CSA.Titles.Domain.Title = rep.Titles.GetByID(selectedTitle.ID)
                     rep.Titles.CancelTitle(repTitle, frm.SelectedCancelDateTime, frm.CancelReasonText.Text)
                     rep.Titles.Save(repTitle)
                     ' Updating the grid's row keeps the right-click menu in step. On the next
@@ -235,13 +235,13 @@ Partial Public Class frmStartPage
 
     Private Sub ReActivateMenuItem_Click(sender As Object, e As EventArgs) Handles ReActivateMenuItem.Click
         If CanReactivateTitles Then
-            Dim selectedTitle As ZENRATOR.Titles.Domain.Title = DirectCast(gvTitles.GetRow(gvTitles.GetSelectedRows()(0)), ZENRATOR.Titles.Domain.Title)
-            selectedTitle.ObjectState = ZENRATOR.Titles.Domain.DomainObjectStates.Modified
+            Dim selectedTitle As CSA.Titles.Domain.Title = DirectCast(gvTitles.GetRow(gvTitles.GetSelectedRows()(0)), CSA.Titles.Domain.Title)
+            selectedTitle.ObjectState = CSA.Titles.Domain.DomainObjectStates.Modified
             If selectedTitle.Cancelled.HasTrueValue Then
-                Dim rep As New ZENRATOR.Titles.Data.Repository
+                Dim rep As New CSA.Titles.Data.Repository
                 ' Reactivation works like cancelling: the stored title is reloaded by ID, changed
                 ' and saved, and then the grid row is updated.
-                Dim repTitle As ZENRATOR.Titles.Domain.Title = rep.Titles.GetByID(selectedTitle.ID)
+                Dim repTitle As CSA.Titles.Domain.Title = rep.Titles.GetByID(selectedTitle.ID)
                 rep.Titles.ReactivateTitle(repTitle)
                 rep.Titles.Save(repTitle)
                 selectedTitle.Cancelled = False
@@ -261,7 +261,7 @@ Partial Public Class frmStartPage
             ' Menu visibility below follows the row under the pointer rather than the earlier
             ' selection.
             view.FocusedRowHandle = Info.RowHandle
-            Dim selectedTitle As ZENRATOR.Titles.Domain.Title = DirectCast(gvTitles.GetRow(Info.RowHandle), ZENRATOR.Titles.Domain.Title)
+            Dim selectedTitle As CSA.Titles.Domain.Title = DirectCast(gvTitles.GetRow(Info.RowHandle), CSA.Titles.Domain.Title)
             If selectedTitle IsNot Nothing Then
                 ' A title whose Cancelled value is not True takes the Else branch and is offered
                 ' the active-title actions.

@@ -1,16 +1,14 @@
-Imports Ixrolia.BirthAndDeath.Data
-Imports Ixrolia.BirthAndDeath.Domain
-Imports Ixrolia.BirthAndDeath.Enums
-Imports Ixrolia.BirthAndDeath.Service
+Imports Tyler.BirthAndDeath.Data
+Imports Tyler.BirthAndDeath.Domain
+Imports Tyler.BirthAndDeath.Enums
+Imports Tyler.BirthAndDeath.Service
 Imports DocuPro.Import
-Imports Ixrolia.BirthAndDeath
+Imports Tyler.BirthAndDeath
 
 Partial Public Class frmStartPage
     Inherits DocuproFormTemplate
 
 #Region "Properties"
-
-    Protected Property BirthDeathCriteria As SearchCriteria
 
 #End Region
 
@@ -19,7 +17,7 @@ Partial Public Class frmStartPage
     Private Sub LoadSelectedBirthDeathView()
         If Not Me.BirthDeathSelectorTreeView.SelectedNode Is Nothing Then
             'first load the criteria then pass it on
-            Me.BirthDeathCriteria = New SearchCriteria()
+            Me.BirthDeathCriteria = New Tyler.BirthAndDeath.SearchCriteria()
             Dim view As String = Me.BirthDeathSelectorTreeView.SelectedNode.Tag
             If view = "Today" Then
                 BirthDeathCriteria.RecDateFrom = Today
@@ -62,7 +60,7 @@ Partial Public Class frmStartPage
         Me.Cursor = Cursors.WaitCursor
         If Me.BirthDeathGridView.GetSelectedRows.Count > 0 Then
             ' Only the first selected row is opened.
-            Dim bd As Ixrolia.BirthAndDeath.Domain.BirthAndDeath = Me.BirthDeathGridView.GetRow(Me.BirthDeathGridView.GetSelectedRows(0))
+            Dim bd As Tyler.BirthAndDeath.Domain.BirthAndDeath = Me.BirthDeathGridView.GetRow(Me.BirthDeathGridView.GetSelectedRows(0))
             If Not modMain.CanOpenDoc(bd.Document.DocID) Then
                 MessageBox.Show("Document could not be opened because one or more images are in use.", "Open Document", MessageBoxButtons.OK, MessageBoxIcon.Error, MessageBoxDefaultButton.Button1)
                 ' Every early exit must reset the cursor that was set to wait at the top.
@@ -117,7 +115,7 @@ Partial Public Class frmStartPage
         Me.OpenSelectedBirthDeath()
     End Sub
 
-    Private Sub BirthDeathSearchBar_FoundBirthDeath(ByVal birthDeathRecords As List(Of Ixrolia.BirthAndDeath.Domain.BirthAndDeath), ByVal newCriteria As SearchCriteria) Handles BirthDeathSearchBar.FoundBirthDeath
+    Private Sub BirthDeathSearchBar_FoundBirthDeath(ByVal birthDeathRecords As List(Of Tyler.BirthAndDeath.Domain.BirthAndDeath), ByVal newCriteria As Tyler.BirthAndDeath.SearchCriteria) Handles BirthDeathSearchBar.FoundBirthDeath
         BirthDeathCriteria = newCriteria
 
         'actually set the data source
@@ -156,18 +154,18 @@ Partial Public Class frmStartPage
         Me.Cursor = Cursors.WaitCursor
         ' This lets the wait cursor appear before the possibly slow document creation starts.
         Application.DoEvents()
-        Dim doc As Ixrolia.BirthAndDeath.Domain.BirthAndDeath = New Ixrolia.BirthAndDeath.Domain.BirthAndDeath(Ixrolia.BirthAndDeath.Enums.Types.Birth)
+        Dim doc As Tyler.BirthAndDeath.Domain.BirthAndDeath = New Tyler.BirthAndDeath.Domain.BirthAndDeath(Tyler.BirthAndDeath.Enums.Types.Birth)
         NewBirthDeath(doc)
     End Sub
 
     Private Sub NewDeathLinkLabel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NewDeathLinkLabel.Click
         Me.Cursor = Cursors.WaitCursor
         Application.DoEvents()
-        Dim doc As Ixrolia.BirthAndDeath.Domain.BirthAndDeath = New Ixrolia.BirthAndDeath.Domain.BirthAndDeath(Ixrolia.BirthAndDeath.Enums.Types.Death)
+        Dim doc As Tyler.BirthAndDeath.Domain.BirthAndDeath = New Tyler.BirthAndDeath.Domain.BirthAndDeath(Tyler.BirthAndDeath.Enums.Types.Death)
         NewBirthDeath(doc)
     End Sub
 
-    Private Sub NewBirthDeath(ByRef birthDeath As Ixrolia.BirthAndDeath.Domain.BirthAndDeath)
+    Private Sub NewBirthDeath(ByRef birthDeath As Tyler.BirthAndDeath.Domain.BirthAndDeath)
         Dim f As New frmDocument
         f.BackIndexMode = True
         f.OpenedFrom = DocOpenSource.Grid
@@ -184,15 +182,13 @@ Partial Public Class frmStartPage
 
 #End Region
 
-    Private Structure CheckedOutMessage
-        Public Title As String
-        Public Message As String
-    End Structure
-
     Friend Enum DocGridViewEnum As Integer
         TRSView = 0
         CityView = 1
         PartyView = 2
+        TRS = TRSView
+        City = CityView
+        Party = PartyView
     End Enum
 
 End Class

@@ -12,16 +12,6 @@ Partial Module modMain
         Jet = 2
     End Enum
 
-    Public Enum DocOpenSource
-        Grid
-        Search
-        IndexQueue
-        ScanQueue
-        ValidationQueue
-        ReturnQueue
-        OtherWorkflow
-    End Enum
-
     Public Enum EventItemType As Integer
         None = 1
         Document = 2

@@ -265,6 +265,7 @@ Partial Module modMain
     End Sub
 
     Public Enum DocOpenSource
+        Grid = 0
         Search = 1
         Workflow = 2
         ScanQueue = 3

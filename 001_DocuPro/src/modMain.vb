@@ -10,7 +10,7 @@ Partial Module modMain
     Public Const ERR_DB_NOT_FOUND As Integer = -2147467259 'decimal -2147467259
     Public Const DocuProResourcePath As String = "resource_path"
 
-    Public MainForm As System.Windows.Forms.Form
+    Public MainForm As frmMain
     Public MyNotification As System.Windows.Forms.NotifyIcon
     Private _activates As Integer
     Private _deactivates As Integer

@@ -1,5 +1,3 @@
-Imports DocuPro
-Namespace Global.BrateNo
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class CancelledTitlesReport
     Inherits DataDynamics.ActiveReports.ActiveReport
@@ -451,4 +449,3 @@ Private Sub InitializeComponent()
 
     End Sub
 End Class
-End Namespace

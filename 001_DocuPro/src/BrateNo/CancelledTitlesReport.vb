@@ -1,7 +1,5 @@
-Imports DocuPro
 Imports DataDynamics.ActiveReports
 Imports DataDynamics.ActiveReports.Document
-Namespace Global.BrateNo
 Public Class CancelledTitlesReport
 
     Private mRow As Integer = 0
@@ -32,4 +30,3 @@ Public Class CancelledTitlesReport
         End If
     End Sub
 End Class
-End Namespace

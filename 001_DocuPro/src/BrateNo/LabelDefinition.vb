@@ -1,11 +1,9 @@
-Imports DocuPro
 Imports System.Text.RegularExpressions
 Imports ExpEval.mcCalc
 Imports System.Data.Linq.SqlClient
 Imports System.Runtime.Serialization
 Imports System.Xml.Serialization
 
-Namespace Global.BrateNo
 <Serializable()> _
 Partial Public Class LabelDefinition
     Private mDisplayName As String
@@ -723,4 +721,3 @@ Partial Public Class LabelDefinition
 
 End Class
 
-End Namespace

@@ -1,5 +1,3 @@
-Imports DocuPro
-Namespace Global.BrateNo
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class ReceiptSearchControl
     Inherits System.Windows.Forms.UserControl
@@ -30,8 +28,8 @@ Partial Class ReceiptSearchControl
         Me.Label2 = New System.Windows.Forms.Label()
         Me.TableLayoutPanel1 = New System.Windows.Forms.TableLayoutPanel()
         Me.CheckNumberTextBox = New System.Windows.Forms.TextBox()
-        Me.ToDatePicker = New BrateNo.CustomDatePicker()
-        Me.FromDatePicker = New BrateNo.CustomDatePicker()
+        Me.ToDatePicker = New DocuPro.CustomDatePicker()
+        Me.FromDatePicker = New DocuPro.CustomDatePicker()
         Me.TableLayoutPanel2 = New System.Windows.Forms.TableLayoutPanel()
         Me.MemoTextBox = New System.Windows.Forms.TextBox()
         Me.MemoSearchTypeComboBox = New System.Windows.Forms.ComboBox()
@@ -586,8 +584,8 @@ Partial Class ReceiptSearchControl
     Friend WithEvents ComboPanel As System.Windows.Forms.TableLayoutPanel
     Friend WithEvents TypeComboBox As System.Windows.Forms.ComboBox
     Friend WithEvents Label9 As System.Windows.Forms.Label
-    Friend WithEvents ToDatePicker As BrateNo.CustomDatePicker
-    Friend WithEvents FromDatePicker As BrateNo.CustomDatePicker
+    Friend WithEvents ToDatePicker As DocuPro.CustomDatePicker
+    Friend WithEvents FromDatePicker As DocuPro.CustomDatePicker
     Friend WithEvents Label11 As System.Windows.Forms.Label
     Friend WithEvents Label10 As System.Windows.Forms.Label
     Friend WithEvents TableLayoutPanel3 As System.Windows.Forms.TableLayoutPanel
@@ -600,4 +598,3 @@ Partial Class ReceiptSearchControl
     Friend WithEvents Label14 As System.Windows.Forms.Label
 
 End Class
-End Namespace

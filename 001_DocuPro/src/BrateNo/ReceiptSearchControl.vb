@@ -1,8 +1,6 @@
-Imports DocuPro
-Imports BrateNo.Data.Criteria
+Imports DocuPro.Data.Criteria
 Imports System.Data.Linq
 Imports System.ComponentModel
-Namespace Global.BrateNo
 Public Class ReceiptSearchControl
 
     Public Event FoundReceipts(ByVal receipts As List(Of ReceiptSearchResults))
@@ -257,4 +255,3 @@ Public Class ReceiptSearchControl
     End Sub
 
 End Class
-End Namespace

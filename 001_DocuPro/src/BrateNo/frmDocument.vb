@@ -1,17 +1,15 @@
-Imports DocuPro
 Imports System.Data.OleDb
 Imports System.Data.SqlClient
 Imports System.Runtime.Remoting.Messaging
 Imports System.Text.RegularExpressions
 Imports Telerik.Windows.Controls
 Imports Telerik.Windows.Data
-Imports Ixrolia.BirthAndDeath.Workflow
+Imports Tyler.BirthAndDeath.Workflow
 Imports Atalasoft.Imaging
 Imports Atalasoft.Imaging.ImageProcessing
 
-Namespace Global.BrateNo
 Partial Public Class frmDocument
-    Inherits BratenoFormTemplate
+    Inherits DocuproFormTemplate
 
     Sub OpenSelectedRelateFrom()
         Dim oCMD As New OleDbCommand
@@ -51,7 +49,7 @@ Partial Public Class frmDocument
             'search open windows
             For Each frm In Me.MdiParent.MdiChildren
                 'make sure it's a document window
-                If frm.GetType.ToString = "BrateNo.frmDocument" Then
+                If frm.GetType.ToString = "DocuPro.frmDocument" Then
                     ' The match uses the full type name as a string, so renaming the namespace or
                     ' the form class stops open windows from being found.
                     frmDoc = CType(frm, frmDocument)
@@ -322,7 +320,7 @@ Partial Public Class frmDocument
         lDeptID = CurrentUser.CurrentDeptID
         ' When _birthDeath is set, the department comes from the birth/death options instead of
         ' the user's current department.
-        If Not _birthDeath Is Nothing Then lDeptID = Val(GetOption(Ixrolia.BirthAndDeath.Options.Keys.Department))
+        If Not _birthDeath Is Nothing Then lDeptID = Val(GetOption(Tyler.BirthAndDeath.Options.Keys.Department))
 
         sSQL = "SELECT UseAutoNumber FROM Departments WHERE DeptID = " & lDeptID
         oCMD.CommandText = sSQL
@@ -727,4 +725,3 @@ Partial Public Class frmDocument
 
 
 End Class
-End Namespace

@@ -1,8 +1,6 @@
-Imports DocuPro
-Namespace Global.BrateNo
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class frmEmailImage
-    Inherits BratenoFormTemplate
+    Inherits DocuproFormTemplate
 
     'Form overrides dispose to clean up the component list.
     <System.Diagnostics.DebuggerNonUserCode()> _
@@ -342,4 +340,3 @@ Partial Class frmEmailImage
     Friend WithEvents BccButton As System.Windows.Forms.Button
     Friend WithEvents BccTextBox As System.Windows.Forms.TextBox
 End Class
-End Namespace

@@ -1,4 +1,3 @@
-Imports DocuPro
 Imports Atalasoft.Imaging.Codec
 Imports Atalasoft.Imaging
 Imports System.IO
@@ -7,7 +6,6 @@ Imports System.Text.RegularExpressions
 Imports System.Net.Mail
 Imports Atalasoft.Imaging.Codec.Pdf
 
-Namespace Global.BrateNo
 Public Class frmEmailImage
 
 	Dim WithEvents _SMTP As New Net.Mail.SmtpClient
@@ -344,7 +342,7 @@ Public Class frmEmailImage
 		Dim curGroupIndex As Integer = 0
 		Dim Creds As Net.NetworkCredential = Nothing
 
-		Dim clsSec As New BrateNoSecUtil.Security
+		Dim clsSec As New DocuProSecUtil.Security
 		Dim Pass As String
 
 		_SMTP.Host = GetOptionByUser("email_server", CurrentUser.UserID)
@@ -877,4 +875,3 @@ Public Class frmEmailImage
     Public Property ReportTitle As String
 
 End Class
-End Namespace

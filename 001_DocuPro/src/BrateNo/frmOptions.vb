@@ -1,7 +1,5 @@
-Imports DocuPro
-Namespace Global.BrateNo
 Partial Public Class frmOptions
-    Inherits BratenoFormTemplate
+    Inherits DocuproFormTemplate
 
 
 #Region " WINDOWS FORM DESIGNER GENERATED CODE "
@@ -618,4 +616,3 @@ Partial Public Class frmOptions
 #End Region
 
 End Class
-End Namespace

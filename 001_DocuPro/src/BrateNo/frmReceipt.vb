@@ -1,6 +1,5 @@
 Option Explicit On
 
-Imports DocuPro
 Imports DevExpress.XtraGrid.Views.Grid
 Imports System.Data.OleDb
 Imports DevExpress.XtraGrid
@@ -10,40 +9,19 @@ Imports DevExpress.XtraEditors.Controls
 Imports DevExpress.XtraEditors
 Imports System.Runtime.InteropServices
 
-Namespace Global.BrateNo
 Partial Public Class frmReceipt
-    Inherits BratenoFormTemplate
+    Inherits DocuproFormTemplate
 
-    Dim iNextPaymentID As Integer
-    Friend WithEvents ReceiptDatePicker As CustomDatePicker
-    Public dtCharges As DataTable
-    Public dtPayments As DataTable
-    Dim iDeptID As Integer
     Dim dReceiptTotal As Decimal
     Dim dPaymentTotal As Decimal
     Dim dProof As Decimal
-    Dim bEditMode As Boolean
     Dim bPrintReturnLabels As Boolean
     Dim bOverridePrintLabels As Boolean
-    Dim bSuspending As Boolean
-    Dim sAutoBook As String
-    Dim dReceiptAmount As Decimal
     Friend WithEvents lblCustomer As System.Windows.Forms.Label
     Friend WithEvents lblReturnTo As System.Windows.Forms.Label
     Friend WithEvents txtReceivedFrom As System.Windows.Forms.TextBox
-    Friend WithEvents txtReceiptTime As System.Windows.Forms.TextBox
 
-    Friend WithEvents cboCashDrawers As System.Windows.Forms.ComboBox
-    Friend WithEvents cboUser As System.Windows.Forms.ComboBox
-    Friend WithEvents gridEntries As DevExpress.XtraGrid.GridControl
-    Friend WithEvents gvEntries As DevExpress.XtraGrid.Views.Grid.GridView
-    Friend WithEvents cboInstrumentType As System.Windows.Forms.ComboBox
-    Friend WithEvents lblReceiptTotal As System.Windows.Forms.Label
-    Friend WithEvents lblPaymentTotal As System.Windows.Forms.Label
-    Friend WithEvents lblProof As System.Windows.Forms.Label
-    Friend WithEvents lvPayments As System.Windows.Forms.ListView
 
-    Friend ciCustomer As CustomerInfo
     Friend ciReturnTo As CustomerInfo
     Friend dChange As Decimal
     Friend sChangeType As String
@@ -720,4 +698,3 @@ Partial Public Class frmReceipt
 
 
 End Class
-End Namespace

@@ -1,4 +1,3 @@
-Imports DocuPro
 Imports System.Drawing.Printing
 Imports System.Data.OleDb
 Imports BrateNo.cPDFControl
@@ -25,12 +24,9 @@ Imports BrateNo.cImageFile
 Imports System.Collections.Generic
 
 
-Namespace Global.BrateNo
 
 Partial Module modMain
 #Region "Variables"
-    Public CurrentUser As cUser
-    Public MainForm As Form
 
 #End Region
 
@@ -209,7 +205,7 @@ Partial Module modMain
         For Each child In MainForm.MdiChildren
             ' Windows are matched by full type name, and only the first window for the DocID is
             ' closed.
-            If child.GetType().ToString = "BrateNo.frmDocument" Then
+            If child.GetType().ToString = "DocuPro.frmDocument" Then
                 docWindow = CType(child, frmDocument)
                 ' Verify the child form has the right data.
                 If docWindow.lDocID = DocID Then
@@ -542,4 +538,3 @@ Partial Module modMain
 
 #End Region
 End Module
-End Namespace

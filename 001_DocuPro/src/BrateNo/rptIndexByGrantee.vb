@@ -1,5 +1,3 @@
-Imports DocuPro
-Namespace Global.BrateNo
 ''' <summary>
 ''' Report listing recorded documents by grantee, grouped on the first letter of the grantee.
 ''' Detail_Format runs extra queries for each row to fill the party, related-document and legal
@@ -1254,4 +1252,3 @@ Public Class rptIndexByGrantee
 
     End Sub
 End Class
-End Namespace

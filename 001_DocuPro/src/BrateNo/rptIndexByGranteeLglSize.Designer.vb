@@ -1,5 +1,3 @@
-Imports DocuPro
-Namespace Global.BrateNo
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Public Class rptIndexByGranteeLglSize
     Inherits DataDynamics.ActiveReports.ActiveReport
@@ -864,4 +862,3 @@ Partial Public Class rptIndexByGranteeLglSize
     Friend WithEvents Label16 As DataDynamics.ActiveReports.Label
     Friend WithEvents Label17 As DataDynamics.ActiveReports.Label
 End Class
-End Namespace

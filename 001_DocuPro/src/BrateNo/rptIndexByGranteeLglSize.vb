@@ -1,5 +1,3 @@
-Imports DocuPro
-Namespace Global.BrateNo
 Public Class rptIndexByGranteeLglSize
 
     'Row counter:
@@ -348,4 +346,3 @@ Public Class rptIndexByGranteeLglSize
 
 
 End Class
-End Namespace

@@ -1,4 +1,3 @@
-Imports DocuPro
 'DDAR110
 #Region "DDAR Help"
 'Property	Description	Property	Description
@@ -24,7 +23,6 @@ Imports DocuPro
 'Width	width of the object	
 #End Region
 
-Namespace Global.BrateNo
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class rptIndexByGrantorLglSize
     Inherits DataDynamics.ActiveReports.ActiveReport
@@ -884,4 +882,3 @@ End Sub
     Private WithEvents lblVol As DataDynamics.ActiveReports.Label
     Private WithEvents txtVol As DataDynamics.ActiveReports.TextBox
 End Class
-End Namespace

@@ -1,5 +1,3 @@
-Imports DocuPro
-Namespace Global.BrateNo
 Partial Public Class rptIndexByGrantorLglSize
 
     Public PageBreakByLetter As Boolean
@@ -405,4 +403,3 @@ Partial Public Class rptIndexByGrantorLglSize
     End Sub
 
 End Class
-End Namespace

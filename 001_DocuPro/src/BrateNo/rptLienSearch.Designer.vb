@@ -1,7 +1,5 @@
-Imports DocuPro
 Imports System.Resources
 
-Namespace Global.BrateNo
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class rptLienSearch
     Inherits DataDynamics.ActiveReports.ActiveReport
@@ -816,4 +814,3 @@ Partial Class rptLienSearch
     Friend WithEvents GroupFooter1 As DataDynamics.ActiveReports.GroupFooter
     Friend WithEvents txtLienDisclaimer As DataDynamics.ActiveReports.TextBox
 End Class
-End Namespace

@@ -1,10 +1,8 @@
-Imports DocuPro
 Imports DataDynamics.ActiveReports
 Imports DataDynamics.ActiveReports.Document
 Imports System.Drawing.Printing
 Imports System.Windows.Forms
 
-Namespace Global.BrateNo
 Public Class rptLienSearch
 
     Private mRow As Integer = 0
@@ -157,4 +155,3 @@ Public Class rptLienSearch
 
   
 End Class
-End Namespace

@@ -1,5 +1,3 @@
-Imports DocuPro
-Namespace Global.BrateNo
 ''' <summary>
 ''' Groups on ePackageID, so rows of one package must arrive adjacent. The subtotals restart at each
 ''' package.
@@ -485,4 +483,3 @@ Public Class rptePackageDocumentDetails
         End If
     End Sub
 End Class
-End Namespace
