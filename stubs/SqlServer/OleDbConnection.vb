@@ -1,0 +1,235 @@
+' Stand-in for System.Data.OleDb.OleDbConnection: opens the SQLite file that stands for a SQL Server
+' database, written from the calls in DocuPro. "Data Source" is the folder that holds the databases
+' on this machine and "Initial Catalog" (or "Database") the database: <Data Source>/<Initial Catalog>.db.
+' Provider, security and pooling keys are ignored.
+Imports System.Data.Common
+Imports System.IO
+Imports Mono.Data.Sqlite
+
+Namespace Global.System.Data.OleDb
+
+    Public Class OleDbConnection
+        Inherits DbConnection
+
+        Private _connectionString As String = ""
+        Private _dataSource As String = ""
+        Private _catalog As String = ""
+        Private _inner As SqliteConnection
+
+        Public Sub New()
+        End Sub
+
+        Public Sub New(connectionString As String)
+            Me.ConnectionString = connectionString
+        End Sub
+
+        Public Overrides Property ConnectionString As String
+            Get
+                Return _connectionString
+            End Get
+            Set(value As String)
+                If State <> ConnectionState.Closed Then Throw New InvalidOperationException("The connection is open.")
+                _connectionString = If(value, "")
+                _dataSource = ""
+                _catalog = ""
+                For Each part As String In _connectionString.Split(";"c)
+                    Dim eq As Integer = part.IndexOf("="c)
+                    If eq < 0 Then Continue For
+                    Dim key As String = part.Substring(0, eq).Trim().ToLowerInvariant()
+                    Dim val As String = part.Substring(eq + 1).Trim().Trim(""""c, "'"c)
+                    Select Case key
+                        Case "data source", "server", "address", "addr", "network address" : _dataSource = val
+                        Case "initial catalog", "database" : _catalog = val
+                    End Select
+                Next
+            End Set
+        End Property
+
+        ''' <summary>The file that holds the database: the catalog (plus .db when it has no extension) in the Data Source folder.</summary>
+        Public ReadOnly Property FilePath As String
+            Get
+                If _catalog = "" Then Return _dataSource
+                Dim name As String = If(Path.HasExtension(_catalog), _catalog, _catalog & ".db")
+                Return Path.Combine(_dataSource, name)
+            End Get
+        End Property
+
+        Public Overrides ReadOnly Property Database As String
+            Get
+                Return _catalog
+            End Get
+        End Property
+
+        Public Overrides ReadOnly Property DataSource As String
+            Get
+                Return _dataSource
+            End Get
+        End Property
+
+        ' LINQ to SQL reads this to choose its dialect: SQL Server 2008.
+        Public Overrides ReadOnly Property ServerVersion As String
+            Get
+                Return "10.50.1600"
+            End Get
+        End Property
+
+        Public Overrides ReadOnly Property State As ConnectionState
+            Get
+                Return If(_inner Is Nothing, ConnectionState.Closed, ConnectionState.Open)
+            End Get
+        End Property
+
+        Friend ReadOnly Property Inner As SqliteConnection
+            Get
+                If _inner Is Nothing Then Throw New InvalidOperationException("ExecuteReader requires an open and available Connection. The connection's current state is closed.")
+                Return _inner
+            End Get
+        End Property
+
+        Friend Property CurrentTransaction As OleDbTransaction
+
+        Public Overrides Sub Open()
+            If _inner IsNot Nothing Then Throw New InvalidOperationException("The connection was not closed. The connection's current state is open.")
+            Dim file As String = FilePath
+            If file = "" OrElse Not System.IO.File.Exists(file) Then
+                Throw New OleDbException("Cannot open database """ & _catalog & """ requested by the login. The login failed. (no file " & file & ")")
+            End If
+            TSqlFunctions.Register()
+            Dim c As New SqliteConnection("Data Source=" & file & ";Version=3;FailIfMissing=True;Journal Mode=WAL;Default Timeout=15")
+            Try
+                c.Open()
+                Using cmd As SqliteCommand = c.CreateCommand()
+                    cmd.CommandText = "PRAGMA busy_timeout=15000;"
+                    cmd.ExecuteNonQuery()
+                End Using
+            Catch ex As SqliteException
+                c.Dispose()
+                Throw New OleDbException(ex.Message, ex)
+            End Try
+            _inner = c
+            OnStateChange(New StateChangeEventArgs(ConnectionState.Closed, ConnectionState.Open))
+        End Sub
+
+        Public Overrides Sub Close()
+            If _inner Is Nothing Then Return
+            If CurrentTransaction IsNot Nothing Then CurrentTransaction.Rollback()
+            _inner.Dispose()
+            _inner = Nothing
+            OnStateChange(New StateChangeEventArgs(ConnectionState.Open, ConnectionState.Closed))
+        End Sub
+
+        Public Overrides Sub ChangeDatabase(databaseName As String)
+            Dim wasOpen As Boolean = State = ConnectionState.Open
+            Close()
+            _catalog = databaseName
+            If wasOpen Then Open()
+        End Sub
+
+        Public Shadows Function BeginTransaction() As OleDbTransaction
+            Return BeginTransaction(IsolationLevel.ReadCommitted)
+        End Function
+
+        Public Shadows Function BeginTransaction(isolationLevel As IsolationLevel) As OleDbTransaction
+            Return DirectCast(BeginDbTransaction(isolationLevel), OleDbTransaction)
+        End Function
+
+        Protected Overrides Function BeginDbTransaction(isolationLevel As IsolationLevel) As DbTransaction
+            If CurrentTransaction IsNot Nothing Then Throw New InvalidOperationException("OleDbConnection does not support parallel transactions.")
+            Try
+                CurrentTransaction = New OleDbTransaction(Me, Inner.BeginTransaction(), isolationLevel)
+            Catch ex As SqliteException
+                Throw New OleDbException(ex.Message, ex)
+            End Try
+            Return CurrentTransaction
+        End Function
+
+        Public Shadows Function CreateCommand() As OleDbCommand
+            Return New OleDbCommand("", Me)
+        End Function
+
+        Protected Overrides Function CreateDbCommand() As DbCommand
+            Return CreateCommand()
+        End Function
+
+        Protected Overrides Sub Dispose(disposing As Boolean)
+            If disposing Then Close()
+            MyBase.Dispose(disposing)
+        End Sub
+    End Class
+
+    Public Class OleDbTransaction
+        Inherits DbTransaction
+
+        Private ReadOnly _connection As OleDbConnection
+        Private _inner As SqliteTransaction
+        Private ReadOnly _level As IsolationLevel
+
+        Friend Sub New(connection As OleDbConnection, inner As SqliteTransaction, level As IsolationLevel)
+            _connection = connection
+            _inner = inner
+            _level = level
+        End Sub
+
+        Public Shadows ReadOnly Property Connection As OleDbConnection
+            Get
+                Return If(_inner Is Nothing, Nothing, _connection)
+            End Get
+        End Property
+
+        Protected Overrides ReadOnly Property DbConnection As DbConnection
+            Get
+                Return Connection
+            End Get
+        End Property
+
+        Public Overrides ReadOnly Property IsolationLevel As IsolationLevel
+            Get
+                Return _level
+            End Get
+        End Property
+
+        Public Overrides Sub Commit()
+            If _inner Is Nothing Then Throw New InvalidOperationException("This OleDbTransaction has completed; it is no longer usable.")
+            Try
+                _inner.Commit()
+            Catch ex As SqliteException
+                Throw New OleDbException(ex.Message, ex)
+            Finally
+                Finish()
+            End Try
+        End Sub
+
+        Public Overrides Sub Rollback()
+            If _inner Is Nothing Then Throw New InvalidOperationException("This OleDbTransaction has completed; it is no longer usable.")
+            Try
+                _inner.Rollback()
+            Finally
+                Finish()
+            End Try
+        End Sub
+
+        Private Sub Finish()
+            _inner.Dispose()
+            _inner = Nothing
+            If _connection.CurrentTransaction Is Me Then _connection.CurrentTransaction = Nothing
+        End Sub
+
+        Protected Overrides Sub Dispose(disposing As Boolean)
+            If disposing AndAlso _inner IsNot Nothing Then Rollback()
+            MyBase.Dispose(disposing)
+        End Sub
+    End Class
+
+    Public Class OleDbException
+        Inherits DbException
+
+        Public Sub New(message As String)
+            MyBase.New(message)
+        End Sub
+
+        Public Sub New(message As String, inner As Exception)
+            MyBase.New(message, inner)
+        End Sub
+    End Class
+
+End Namespace
