@@ -1,0 +1,58 @@
+' Utilities.Contracts: the small contracts the notification pieces share (an event argument that
+' carries one value, the base of an alert that may play a sound), and the per-user option keys of
+' the alerts (Utilities.Keys.Alerts).
+
+Namespace Global.Utilities.Contracts
+
+    ''' <summary>
+    ''' Event data that carries one value of type T (a deleted document, a notification, a count).
+    ''' </summary>
+    Public Class TypeEventArgs(Of T)
+        Inherits EventArgs
+
+        Public Sub New(ByVal value As T)
+            Me.Value = value
+        End Sub
+
+        Public ReadOnly Property Value As T
+    End Class
+
+    ''' <summary>
+    ''' An alert that can play a sound file. FileLocation is the sound's path; ShouldPlaySound is
+    ''' False when no file is set or the file is missing, so the player is never asked to open
+    ''' nothing.
+    ''' </summary>
+    Public MustInherit Class AAlert
+
+        Public Property FileLocation As String = ""
+
+        Public Overridable Function ShouldPlaySound() As Boolean
+            Return Not String.IsNullOrEmpty(FileLocation) AndAlso System.IO.File.Exists(FileLocation)
+        End Function
+
+        ''' <summary>
+        ''' A per-user toast setting is on when it reads yes, true or 1.
+        ''' </summary>
+        Protected Shared Function IsOn(ByVal optionValue As String) As Boolean
+            Select Case (If(optionValue, "")).Trim.ToLower
+                Case "yes", "true", "1"
+                    Return True
+            End Select
+            Return False
+        End Function
+    End Class
+
+End Namespace
+
+Namespace Global.Utilities.Keys
+
+    ''' <summary>
+    ''' Per-user alert options (Options rows with a UserID): the toast setting is yes or no,
+    ''' the sound setting is the path of the sound file to play (empty for none).
+    ''' </summary>
+    Public NotInheritable Class Alerts
+        Public Const ToastForERecording As String = "alert_erecording_toast"
+        Public Const SoundForERecording As String = "alert_erecording_sound"
+    End Class
+
+End Namespace
