@@ -187,6 +187,7 @@ Partial Public Class frmMain
                                                                     Dim obj As Object = NotificationConnection.CurrentConnection.ConnectionId
                                                                     DocuProNotifier.QueueEntry()
                                                                     client.Subscribe(obj)
+                                                                    _notificationServiceManager = New NotificationConnectionManager
                                                                 End Sub))
             ' A background thread does not keep the process alive after the main form closes.
             notificationThread.IsBackground = True

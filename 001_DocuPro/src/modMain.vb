@@ -424,7 +424,7 @@ Partial Module modMain
         connection.Dispose()
     End Sub
 
-    Public Sub LogEvent(ByVal Title As String, ByVal Details As String, ByVal ItemType As EventItemType, ByVal ItemID As Integer, ByVal con As Data.Common.DbConnection, ByVal trans As OleDbTransaction)
+    Public Sub LogEvent(ByVal Title As String, ByVal Details As String, ByVal ItemType As EventItemType, ByVal ItemID As Integer, ByVal con As System.Data.Common.DbConnection, ByVal trans As OleDbTransaction)
         Dim cmd As New OleDbCommand
         Dim MySqlEvent As String
         Dim sSqlTime As String = Now.ToString()
