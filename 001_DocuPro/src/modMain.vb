@@ -350,8 +350,7 @@ Partial Module modMain
         Dim oDefaultConnection As DatabaseConnectionInfo = oConnections.GetDefaultConnection()
 
         ' A saved default connection wins. Otherwise DataStore and Database from the options file
-        ' become a saved default connection for the next start. CurrentConnectionInfo is set only
-        ' in the first case.
+        ' become a saved default connection for the next start. Either one is CurrentConnectionInfo.
         If oDefaultConnection IsNot Nothing Then
             _currentConnection = oDefaultConnection
             DataStore = oDefaultConnection.Server
@@ -375,6 +374,7 @@ Partial Module modMain
 
                 oConnect.Connections.Add(oConnectionInfo)
                 oConnect.Save()
+                _currentConnection = oConnectionInfo
             End If
         End If
 
