@@ -697,7 +697,7 @@ CREATE TABLE [BirthAndDeath] (
     [DeathDate] DATETIME,
     [CityBirth] VARCHAR(50) COLLATE NOCASE,
     [CountyBirth] VARCHAR(50) COLLATE NOCASE,
-    [RecordType] INT
+    [RecordType] VARCHAR(10) COLLATE NOCASE
 );
 
 CREATE TABLE [MarriageLicenses] (
