@@ -710,7 +710,12 @@ CREATE TABLE [ePackage] (
     [ePackageID] INTEGER PRIMARY KEY AUTOINCREMENT,
     [eVendorID] INT,
     [PackageNumber] VARCHAR(50) COLLATE NOCASE,
-    [SubmitterName] VARCHAR(100) COLLATE NOCASE
+    [SubmitterName] VARCHAR(100) COLLATE NOCASE,
+    [ReceivedDateTime] DATETIME,
+    [StatusID] INT NOT NULL DEFAULT 1,
+    [StatusDateTime] DATETIME,
+    [CurrentQueueID] INT NOT NULL DEFAULT 0,
+    [ReceiptID] INT
 );
 
 CREATE TABLE [ePackageDocuments] (
@@ -1122,3 +1127,84 @@ INSERT INTO [UserDept] ([UserID], [DeptID], [Default]) VALUES (1, 1, 1);
 INSERT INTO [UserWorkflowTasks] ([UserID], [TaskID], [DefaultView]) SELECT 1, [TaskID], 0 FROM [WorkflowTasks] WHERE [Type] = 1;
 
 COMMIT;
+
+-- eRecording packages: documents, parties, images, status history, errors, rejection reasons, check-outs
+CREATE TABLE [eRecordDocuments] (
+    [eRecordDocumentID] INTEGER PRIMARY KEY AUTOINCREMENT,
+    [ePackageID] INT NOT NULL DEFAULT 0,
+    [Sequence] INT NOT NULL DEFAULT 0,
+    [InstrumentCode] VARCHAR(20) COLLATE NOCASE,
+    [DepartmentValue] INT,
+    [Consideration] MONEY,
+    [MortgageConsideration] MONEY,
+    [IsApproved] BIT,
+    [DocID] INT
+);
+
+-- PartyType 1 grantor, 2 grantee.
+CREATE TABLE [eRecordDocumentParties] (
+    [eRecordDocumentPartyID] INTEGER PRIMARY KEY AUTOINCREMENT,
+    [eRecordDocumentID] INT NOT NULL DEFAULT 0,
+    [PartyType] INT NOT NULL DEFAULT 1,
+    [FullName] VARCHAR(255) COLLATE NOCASE,
+    [SortOrder] INT
+);
+
+-- One multi-page TIFF each: the document pages (IsPrimary 1) and helper pages (IsPrimary 0).
+CREATE TABLE [eRecordDocumentImages] (
+    [eRecordDocumentImageID] INTEGER PRIMARY KEY AUTOINCREMENT,
+    [eRecordDocumentID] INT NOT NULL DEFAULT 0,
+    [IsPrimary] BIT,
+    [Image] BLOB
+);
+
+-- HistoryType: StatusHistoryType (0 received, 1 moved, 2 recorded, 4 rejected, 5 reset, 6 voided).
+CREATE TABLE [eStatusHistory] (
+    [StatusHistoryID] INTEGER PRIMARY KEY AUTOINCREMENT,
+    [ePackageID] INT NOT NULL DEFAULT 0,
+    [HistoryType] INT NOT NULL DEFAULT 0,
+    [QueueID] INT,
+    [UserID] INT,
+    [EntryDateTime] DATETIME
+);
+
+-- Errors and rejection reasons of a package; Active ones are the current ones.
+CREATE TABLE [ePackageErrors] (
+    [ePackageErrorID] INTEGER PRIMARY KEY AUTOINCREMENT,
+    [ePackageID] INT NOT NULL DEFAULT 0,
+    [StatusHistoryID] INT,
+    [eRecordDocumentID] INT,
+    [PRIADocumentIndex] INT,
+    [RejectionReasonID] INT,
+    [IsRejection] BIT,
+    [Message] TEXT COLLATE NOCASE,
+    [Active] BIT
+);
+
+-- FilterType: TypeDefinition.ValidationFilterType (0 any, 1 package, 2 document).
+CREATE TABLE [eRejectionReasons] (
+    [RejectionReasonID] INTEGER PRIMARY KEY AUTOINCREMENT,
+    [Reason] VARCHAR(255) COLLATE NOCASE,
+    [IsRejection] BIT,
+    [IsActive] BIT,
+    [SortOrder] INT,
+    [FilterType] INT NOT NULL DEFAULT 0
+);
+
+CREATE TABLE [ePackageCheckouts] (
+    [ePackageCheckoutID] INTEGER PRIMARY KEY AUTOINCREMENT,
+    [ePackageID] INT NOT NULL DEFAULT 0,
+    [UserID] INT NOT NULL DEFAULT 0,
+    [Workstation] VARCHAR(50) COLLATE NOCASE,
+    [CheckOutDateTime] DATETIME,
+    [CheckedIn] BIT
+);
+
+-- The e-recording queues (WorkflowTasks.Type 2, in ReportSort order; the last records).
+INSERT INTO [WorkflowTasks] ([TaskID], [TaskKey], [TaskName], [Type], [ReportSort]) VALUES (20, 20, 'Review', 2, 1);
+INSERT INTO [WorkflowTasks] ([TaskID], [TaskKey], [TaskName], [Type], [ReportSort]) VALUES (21, 21, 'Accept', 2, 2);
+INSERT INTO [WorkflowSteps] ([Name], [Instance]) VALUES ('Check Annotations', 'ERecordingModule.Workflow.CheckAnnotations');
+
+
+INSERT INTO [Keys] ([KeyID], [KeyName]) VALUES ('eRecording_AllowResetPackage', 'eRecording_AllowResetPackage');
+INSERT INTO [RoleKeys] ([RoleID], [KeyID]) VALUES (1, 'eRecording_AllowResetPackage');
