@@ -823,7 +823,14 @@ CREATE TABLE [Titles] (
     [HullType] VARCHAR(1) COLLATE NOCASE,
     [PropType] VARCHAR(1) COLLATE NOCASE,
     [EngineType] VARCHAR(1) COLLATE NOCASE,
-    [PhoneNumber] VARCHAR(22) COLLATE NOCASE
+    [PhoneNumber] VARCHAR(22) COLLATE NOCASE,
+    [IssuedBy] INT,
+    [NoCharge] BIT,
+    [SellerName2] VARCHAR(40) COLLATE NOCASE,
+    [SellerCustomerId] INT,
+    [InspectionType] VARCHAR(20) COLLATE NOCASE,
+    [ReturnToCustomerId] INT,
+    [ReturnDate] DATETIME
 );
 
 CREATE TABLE [TitleLiens] (
@@ -837,7 +844,11 @@ CREATE TABLE [TitleLiens] (
     [Released] BIT,
     [ReleaseDateTime] DATETIME,
     [Notes] VARCHAR(80) COLLATE NOCASE,
-    [DocID] INT
+    [DocID] INT,
+    [LienHolder] VARCHAR(100) COLLATE NOCASE,
+    [Amount] MONEY,
+    [NumberOfTitles] INT,
+    [Pages] INT
 );
 
 CREATE TABLE [TitleBodyTypes] (
