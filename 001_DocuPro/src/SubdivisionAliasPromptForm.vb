@@ -229,5 +229,35 @@ Public Class SubdivisionAliasPromptForm
     Private Sub CancelButton_Click(sender As System.Object, e As System.EventArgs) Handles CancelButton.Click
         Me.Close()
     End Sub
+    ''' <summary>Valid when the found text is ignored or a subdivision is chosen for it.</summary>
+    Private Function IsFormValid() As Boolean
+        If IgnoreCheckBox.Checked Then Return True
+        If Val(AssignSubdivisionComboBox.SelectedValue & "") > 0 Then Return True
+        SelectSubdivisionWarningLabel.Visible = True
+        Return False
+    End Function
+
+    ''' <summary>
+    ''' Saves the choice for the first waiting prompt: a SubdivisionAlias for its found text (unless
+    ''' ignored), the prompt marked handled, and, with "apply updates", the choice for its legal in
+    ''' AddedAliases (SubdivisionId -1 when ignored). The prompt then leaves the list.
+    ''' </summary>
+    Private Sub SaveCurrentAlias()
+        Dim prompt As AutoIndexPrompt = SubdivisionPrompts(0)
+        Dim chosen As Subdivision = If(IgnoreCheckBox.Checked, Nothing, TryCast(AssignSubdivisionComboBox.SelectedItem, Subdivision))
+        If chosen IsNot Nothing Then
+            _dataContext.SubdivisionAlias.InsertOnSubmit(New SubdivisionAlias With {.SubdivisionID = chosen.SubdivisionID, .AliasText = prompt.ValueFound})
+        End If
+        Dim stored As AutoIndexPrompt = _dataContext.AutoIndexPrompts.FirstOrDefault(Function(p) p.PromptID = prompt.PromptID)
+        If stored IsNot Nothing Then stored.Handled = True
+        prompt.Handled = True
+        _dataContext.SubmitChanges()
+        If ApplyUpdatesCheckBox.Checked AndAlso prompt.AutoIndexFieldEntry IsNot Nothing Then
+            _addedAliases(prompt.AutoIndexFieldEntry.ItemID) = New SelectedAlias With {
+                .SubdivisionId = If(chosen Is Nothing, -1, chosen.SubdivisionID), .SubdivisionName = If(chosen Is Nothing, "", chosen.SubdivisionName),
+                .CityId = If(chosen Is Nothing, -1, chosen.CityID.GetValueOrDefault), .CityName = CityComboBox.Text}
+        End If
+        SubdivisionPrompts.RemoveAt(0)
+    End Sub
 #End Region
 End Class

@@ -16,7 +16,7 @@ Partial Public Class frmDocument
 
     Private Function HandleAutoIndexPrompts(Optional ByVal legalId As Integer? = Nothing) As Dictionary(Of Integer, SubdivisionAliasPromptForm.SelectedAlias)
         Dim db As New ServerDataDC
-        Dim options As New Data.Linq.DataLoadOptions
+        Dim options As New System.Data.Linq.DataLoadOptions
 
         options.LoadWith(Of AutoIndexPrompt)(Function(prompt) prompt.AutoIndexFieldEntry)
         options.LoadWith(Of AutoIndexPrompt)(Function(prompt) prompt.AutoIndexPromptType)

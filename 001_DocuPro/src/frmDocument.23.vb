@@ -62,7 +62,7 @@ Partial Public Class frmDocument
             Next
 
             Dim aipList As List(Of AutoIndexPrompt) = (From aip In _autoIndexing
-                                                       Select aip.AutoIndexPrompt.AutoIndexPrompt1).ToList()
+                                                       Select aip.Prompts).ToList()
 
             For Each autoIndex In _autoIndexing
                 For Each aip As AutoIndexPrompt In aipList

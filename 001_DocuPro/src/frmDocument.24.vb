@@ -51,8 +51,8 @@ Partial Public Class frmDocument
     ''' call. Once the connection is initialized, later calls leave the earlier user in place.
     ''' </summary>
     Private Sub InitializeBirthDeath()
-        If DataManager.ConnectionInitialized = False Then
-            DataManager.InitializeConnection(CurrentConnectionInfo.Server, CurrentConnectionInfo.Database)
+        If Tyler.BirthAndDeath.DataManager.ConnectionInitialized = False Then
+            Tyler.BirthAndDeath.DataManager.InitializeConnection(CurrentConnectionInfo.Server, CurrentConnectionInfo.Database)
             Tyler.BirthAndDeath.Domain.EventManager.CurrentUser = New Tyler.BirthAndDeath.Domain.DocuProUser(CurrentUser.UserName, CInt(CurrentUser.UserID), CurrentUser.FullName, CurrentUser.CurrentDept, CInt(CurrentUser.CurrentDeptID), CurrentUser.CashDrawerID)
         End If
     End Sub

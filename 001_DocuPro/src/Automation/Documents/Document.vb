@@ -271,7 +271,7 @@ Public Class Document
         For Each assrNbr In _assessorNumbers
             Dim dbAssessor As New DocuPro.AssessorNumber With
                 {.DocID = _DocID,
-                    .AssessorNbr = assrNbr.Number,
+                    .AssessorNbr = assrNbr.AssessorNumber,
                     .FromReceipt = assrNbr.FromReceipt}
             db.AssessorNumbers.InsertOnSubmit(dbAssessor)
         Next
