@@ -316,7 +316,7 @@ Public Class frmTorrensCertificate : Inherits DocuPro.DocuproFormTemplate : Impl
     End Sub
 
     Private Sub DisplayReport(ByVal sender As Object, ByVal e As TorrensReportEventArgs)
-
+        ReportPrint(If(e.Preview, Preview, Print))
     End Sub
 
     ''' <summary>
@@ -511,7 +511,7 @@ Public Class frmTorrensCertificate : Inherits DocuPro.DocuproFormTemplate : Impl
         toolcode("ViewDetails")
     End Sub
 
-    Private Sub btnPrintCert_ItemClick(ByVal sender As System.Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles btnPrintCert.ItemClick
+    Private Sub btnPrintCert_ItemClick(ByVal sender As System.Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles btnPrintCert.ItemClick, btnPrint.ItemClick
         toolcode(Print)
     End Sub
     Private Sub btnPreview_ItemClick(ByVal sender As System.Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles btnPreview.ItemClick
@@ -657,7 +657,7 @@ Public Class frmTorrensCertificate : Inherits DocuPro.DocuproFormTemplate : Impl
                 ReportPrint(Preview)
 
 
-            Case "ViewDetails"
+            Case "ViewDetails", "ViewTorrensInfo"
                 infoform = New frmDocInfo(EventLogItemType.Torrens, TorrensCertificateControl.TorrensCertificate.Id, Nothing)
                 infoform.StartPosition = FormStartPosition.CenterScreen
                 infoform.Show(Me)

@@ -913,7 +913,10 @@ CREATE TABLE [TorrensCertificates] (
     [Status] INT NOT NULL DEFAULT 1,
     [CancelledDate] DATETIME,
     [CancelledByUser] INT,
-    [CancelledByCertifcateID] INT
+    [CancelledByCertifcateID] INT,
+    [RecordedDocID] INT NOT NULL DEFAULT 0,
+    [FileNumber] VARCHAR(50) COLLATE NOCASE,
+    [RecordDate] DATETIME
 );
 
 CREATE TABLE [TorrensMemorials] (
@@ -927,7 +930,17 @@ CREATE TABLE [TorrensMemorials] (
     [Consideration] DECIMAL(18,2),
     [RunningFavor] TEXT COLLATE NOCASE,
     [Signature] VARCHAR(150) COLLATE NOCASE,
-    [SortOrder] INT
+    [SortOrder] INT,
+    [Notes] TEXT COLLATE NOCASE
+);
+
+-- The module's lookup lists (Manage > Torrens Certificates): LookupType 1 = certificate types
+-- (each with the ReportDefinitions row that prints it), 2 = consideration types.
+CREATE TABLE [TorrensLookups] (
+    [LookupID] INTEGER PRIMARY KEY AUTOINCREMENT,
+    [LookupType] INT NOT NULL,
+    [Name] VARCHAR(150) COLLATE NOCASE,
+    [ReportDefinitionID] INT NOT NULL DEFAULT 0
 );
 
 CREATE TABLE [TorrensTransfers] (
