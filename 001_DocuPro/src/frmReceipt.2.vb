@@ -4,7 +4,7 @@ Partial Public Class frmReceipt
     Inherits DocuproFormTemplate
 
     Private bEditMode As Boolean
-    Private colDocsToDelete As Collection
+    Private colDocsToDelete As New Collection
 
     Private bSuspending As Boolean
     Private bSuspended As Boolean

@@ -436,7 +436,7 @@ Partial Public Class frmReceipt
         ' One label definition is reused. It is reopened for each printable label before printing.
         Dim j As New LabelDefinition
 
-        For Each docid In colDocuments
+        For Each docid As Integer In colDocuments
             For Each lab As LabelContract In _
                 LabelController.GetForCurrentReceipt(docid)
 

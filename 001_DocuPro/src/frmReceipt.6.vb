@@ -26,7 +26,7 @@ Partial Public Class frmReceipt
 
     Dim bVoided As Boolean
     Dim bElectronicRecording As Boolean
-    Dim colRemovedItems As Collection
+    Dim colRemovedItems As New Collection
 
     Dim sVoidMemo As String
 
@@ -252,7 +252,7 @@ Partial Public Class frmReceipt
 #End Region
 
 #End Region
-    Private Sub frmReceipt_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs)
+    Private Sub frmReceipt_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles Me.Closing
 
         ' Show the save prompt if the receipt is in editable mode
         If bDirty = True Then
@@ -304,12 +304,12 @@ Partial Public Class frmReceipt
         gvEntries.Columns("Sort").SortOrder = ColumnSortOrder.Ascending
     End Sub
 
-    Private Sub txtReceiptTime_Leave(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub txtReceiptTime_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtReceiptTime.Leave
         txtReceiptTime.Text = AutoFormatTime(txtReceiptTime.Text, False)
         cboInstrumentType.Focus()
     End Sub
 
-    Private Sub frmReceipt_Activated(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub frmReceipt_Activated(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Activated
         UpdateToolbar()
         LoadInstruments()
     End Sub

@@ -37,7 +37,7 @@ Partial Public Class frmReceipt
 
     ''--This needs to be public.  It is used in frmCashDrawers.vb
 
-    Private dtTransactions As DataTable
+    Private dtTransactions As New DataTable
     Private bPaidInFull As Boolean
     Private bPaymentsApplied As Boolean
     Private bPaidByMultiplePOAs As Boolean
@@ -276,7 +276,7 @@ Partial Public Class frmReceipt
     End Sub
 
     Private Sub cboCashDrawers_SelectionChangeCommitted _
-    (ByVal sender As Object, ByVal e As System.EventArgs)
+    (ByVal sender As Object, ByVal e As System.EventArgs) Handles cboCashDrawers.SelectionChangeCommitted
 
         Dim iID As Integer
 
@@ -290,11 +290,11 @@ Partial Public Class frmReceipt
     End Sub
 
     Private Sub frmReceipt_Layout _
-    (ByVal sender As Object, ByVal e As System.Windows.Forms.LayoutEventArgs)
+    (ByVal sender As Object, ByVal e As System.Windows.Forms.LayoutEventArgs) Handles Me.Layout
 
     End Sub
 
-    Private Sub cboUser_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub cboUser_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cboUser.SelectedIndexChanged
         Call DoLogin()
     End Sub
 
@@ -347,11 +347,11 @@ Partial Public Class frmReceipt
 
     End Sub
 
-    Private Sub btnSuspend_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnSuspend_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSuspend.Click
         SuspendReceipt()
     End Sub
 
-    Private Sub chkPrintReceipt_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub chkPrintReceipt_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkPrintReceipt.CheckedChanged
 
         Me.btnSave.Focus()
 
@@ -363,7 +363,7 @@ Partial Public Class frmReceipt
 
     End Sub
 
-    Private Sub chkPrintLabels_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub chkPrintLabels_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkPrintLabels.CheckedChanged
 
         Me.btnSave.Focus()
 
@@ -375,7 +375,7 @@ Partial Public Class frmReceipt
 
     End Sub
 
-    Private Sub gridEntries_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub gridEntries_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles gridEntries.DoubleClick
         EditEntry()
     End Sub
 
@@ -729,7 +729,7 @@ Partial Public Class frmReceipt
 
     End Function
 
-    Private Sub lblPOA_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub lblPOA_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lblPOA.Click
     End Sub
 
     Private Sub linkDetails_LinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles linkDetails.LinkClicked

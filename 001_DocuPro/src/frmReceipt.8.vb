@@ -33,7 +33,7 @@ Partial Public Class frmReceipt
     ''' Draws each entry's stored Sort value in the row indicator, centred on a grey fill, instead
     ''' of the grid's default row marker.
     ''' </summary>
-    Private Sub gvEntries_CustomDrawRowIndicator(ByVal sender As Object, ByVal e As DevExpress.XtraGrid.Views.Grid.RowIndicatorCustomDrawEventArgs)
+    Private Sub gvEntries_CustomDrawRowIndicator(ByVal sender As Object, ByVal e As DevExpress.XtraGrid.Views.Grid.RowIndicatorCustomDrawEventArgs) Handles gvEntries.CustomDrawRowIndicator
 
         If gvEntries.IsValidRowHandle(e.RowHandle) Then
             ' The number shown comes from the Sort column, so it follows the saved entry order
@@ -63,7 +63,7 @@ Partial Public Class frmReceipt
 
     End Sub
 
-    Private Sub gvEntries_SelectionChanged(sender As Object, e As DevExpress.Data.SelectionChangedEventArgs)
+    Private Sub gvEntries_SelectionChanged(sender As Object, e As DevExpress.Data.SelectionChangedEventArgs) Handles gvEntries.SelectionChanged
 
         UpdateEntryButtons()
         ShowSelectedItemCount(-1)
@@ -109,7 +109,7 @@ Partial Public Class frmReceipt
 
     Private Sub tbbViewDetails_ItemClick(ByVal sender As System.Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles tbbViewDetails.ItemClick
 
-        Dim frmDocInfo As New frmDocInfo(EventLogItemType.Receipt, iReceiptID, Nothing)
+        Dim frmDocInfo As New frmDocInfo(EventItemType.Receipt, iReceiptID, Nothing)
         frmDocInfo.StartPosition = FormStartPosition.CenterScreen
         frmDocInfo.Show(Me)
 
@@ -154,7 +154,7 @@ Partial Public Class frmReceipt
         End If
     End Sub
 
-    Private Sub deReceiptDate_Leave(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub deReceiptDate_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles ReceiptDatePicker.Leave
 
         ' Only new receipts get a default time, and it comes from the server clock, not the
         ' workstation.
@@ -185,7 +185,7 @@ Partial Public Class frmReceipt
 
     End Sub
 
-    Private Sub gridEntries_ProcessGridKey(sender As Object, e As KeyEventArgs)
+    Private Sub gridEntries_ProcessGridKey(sender As Object, e As KeyEventArgs) Handles gridEntries.KeyDown
 
         ' Tab past the last cell, or Shift+Tab before the first, leaves the grid for the entry
         ' buttons instead of wrapping inside it.

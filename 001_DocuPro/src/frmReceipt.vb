@@ -26,7 +26,8 @@ Partial Public Class frmReceipt
     Dim bViewMode As Boolean
     Dim bDirty As Boolean
     Dim iUserID As Integer
-    Dim colAddedItems As Collection
+    Dim colAddedItems As New Collection
+    Dim colDocuments As New Collection
     Dim bNew As Boolean
     Dim dReceiptAmount As Decimal
 
@@ -195,11 +196,11 @@ Partial Public Class frmReceipt
 #End Region
 
 #Region "Events"
-    Private Sub frmReceipt_FormClosing(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosingEventArgs)
+    Private Sub frmReceipt_FormClosing(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         ClearData()
     End Sub
 
-    Private Sub frmReceipt_Load(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub frmReceipt_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
         Dim tttooltip As ToolTip
         ' New entries get negative IDs: -1, -2 and so on. Each add uses the current value, then
         ' moves it down one.
@@ -496,8 +497,10 @@ Partial Public Class frmReceipt
                     dtRow("InstrumentID") = selectedInstrument.InstrumentID
                     dtRow("DocNumber") = ""
                     dtRow("DepartmentID") = iDeptID
-                    dtRow("Active") = CInt(1)
                     dtCharges.Rows.Add(dtRow)
+                    For Each fee As FeeItemBinding In recitd.ReceiptItem.FeeItems
+                        dtFees.Rows.Add(iNextEntryID, fee.Name, fee.Formula, fee.FeeAmount, fee.FeeItemID, fee.AccountID)
+                    Next
 
                     SortEntries()
 

@@ -1,0 +1,28 @@
+' A short text printed as one page inside a box of PrintWidth x PrintHeight (hundredths of an inch)
+' at the given margins: the check endorsement on an Epson slip printer (modMain.5.vb SendValidationText).
+Imports System.Drawing.Printing
+
+Public Class PrintText
+    Inherits PrintDocument
+
+    Public Property Text As String
+    Public Property PrintWidth As Integer = 275
+    Public Property PrintHeight As Integer = 300
+    Public Property LeftMargin As Integer
+    Public Property TopMargin As Integer
+    Public Property RightMargin As Integer
+    Public Property BottomMargin As Integer
+    Public Property Font As New Font("Courier New", 10)
+
+    Public Sub New(ByVal text As String)
+        Me.Text = text
+        DocumentName = "Endorsement"
+    End Sub
+
+    Protected Overrides Sub OnPrintPage(ByVal e As PrintPageEventArgs)
+        MyBase.OnPrintPage(e)
+        Dim box As New RectangleF(LeftMargin, TopMargin, PrintWidth - LeftMargin - RightMargin, PrintHeight - TopMargin - BottomMargin)
+        e.Graphics.DrawString(Text, Font, Brushes.Black, box)
+        e.HasMorePages = False
+    End Sub
+End Class
