@@ -92,7 +92,7 @@ Partial Public Class TitleForm
             Else
                 Dim inputs = CType(VinInspectionTypeComboBox.DataSource, List(Of FeeInput))
 
-                For Each input In inputs
+                For Each input As FeeInput In inputs
                     receiptItemTitle.SetInput(input.Code, If(_title.InspectionType = input.Code, 1, 0))
                 Next
             End If
