@@ -5678,6 +5678,8 @@ Partial Public Class RelatedDoc
 	
 	Private _SortOrder As System.Nullable(Of Integer)
 	
+	Private _RelationID As System.Nullable(Of Integer)
+	
 	Public Sub New()
 		MyBase.New
 	End Sub
@@ -5832,6 +5834,20 @@ Partial Public Class RelatedDoc
 				Me.SendPropertyChanging
 				Me._SortOrder = value
 				Me.SendPropertyChanged("SortOrder")
+			End If
+		End Set
+	End Property
+	
+	<Global.System.Data.Linq.Mapping.ColumnAttribute(Storage:="_RelationID", DbType:="Int")>  _
+	Public Property RelationID() As System.Nullable(Of Integer)
+		Get
+			Return Me._RelationID
+		End Get
+		Set
+			If (Me._RelationID.Equals(value) = false) Then
+				Me.SendPropertyChanging
+				Me._RelationID = value
+				Me.SendPropertyChanged("RelationID")
 			End If
 		End Set
 	End Property

@@ -363,7 +363,8 @@ CREATE TABLE [RelatedDocs] (
     [PartialRelease] BIT,
     [FullRelease] BIT,
     [Released] BIT,
-    [SortOrder] INT
+    [SortOrder] INT,
+    [RelationID] INT
 );
 
 CREATE TABLE [Collateral] (
@@ -395,8 +396,8 @@ CREATE TABLE [Transactions] (
     [PaymentReference] VARCHAR(100) COLLATE NOCASE,
     [RefTransID] INT,
     [POAReceiptID] INT,
-    [ReceiptVoid] BIT,
-    [Void] BIT,
+    [ReceiptVoid] BIT DEFAULT 0,
+    [Void] BIT DEFAULT 0,
     [CreatedDateStamp] DATETIME
 );
 
@@ -421,10 +422,10 @@ CREATE TABLE [Receipts] (
     [CashDrawerID] INT,
     [Type] VARCHAR(20) COLLATE NOCASE,
     [Memo] TEXT COLLATE NOCASE,
-    [Changed] BIT,
-    [Void] BIT,
-    [Printed] BIT,
-    [eRecorded] BIT
+    [Changed] BIT DEFAULT 0,
+    [Void] BIT DEFAULT 0,
+    [Printed] BIT DEFAULT 0,
+    [eRecorded] BIT DEFAULT 0
 );
 
 CREATE TABLE [ReceiptItems] (
