@@ -79,7 +79,7 @@ Partial Public Class frmStartPage
         ' A row can carry only a license number, with no ID. In that case the ID is looked up by
         ' number first. With no positive ID and an empty number, nothing opens.
         If nextLicenseId <= 0 AndAlso Not String.IsNullOrEmpty(e.LicenseNumber) Then
-            nextLicenseId = Data.MarriageDataFactory.GetSingleLicense(e.LicenseNumber).Id
+            nextLicenseId = MarriageLicenseModule.Data.MarriageDataFactory.GetSingleLicense(e.LicenseNumber).Id
         End If
         ' Only a positive ID opens a window. Otherwise the frmMarriageLicense created above is
         ' never shown.

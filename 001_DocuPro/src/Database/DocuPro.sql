@@ -703,8 +703,67 @@ CREATE TABLE [BirthAndDeath] (
 
 CREATE TABLE [MarriageLicenses] (
     [MarriageLicenseID] INTEGER PRIMARY KEY AUTOINCREMENT,
+    [LicenseNumber] VARCHAR(30) COLLATE NOCASE,
+    [Status] INT NOT NULL DEFAULT 0,
+    [ApplicationDate] DATETIME,
+    [IssueDate] DATETIME,
+    [ExpirationDate] DATETIME,
+    [MarriageDate] DATETIME,
+    [CeremonyCity] VARCHAR(50) COLLATE NOCASE,
+    [CeremonyCounty] VARCHAR(50) COLLATE NOCASE,
+    [OfficiantName] VARCHAR(100) COLLATE NOCASE,
+    [OfficiantTitle] VARCHAR(50) COLLATE NOCASE,
+    [Notes] TEXT COLLATE NOCASE,
+    [Applicant1FirstName] VARCHAR(50) COLLATE NOCASE,
+    [Applicant1MiddleName] VARCHAR(50) COLLATE NOCASE,
+    [Applicant1LastName] VARCHAR(50) COLLATE NOCASE,
+    [Applicant1NewLastName] VARCHAR(50) COLLATE NOCASE,
+    [Applicant1BirthDate] DATETIME,
+    [Applicant1BirthPlace] VARCHAR(50) COLLATE NOCASE,
+    [Applicant1Address] VARCHAR(100) COLLATE NOCASE,
+    [Applicant1City] VARCHAR(50) COLLATE NOCASE,
+    [Applicant1State] VARCHAR(20) COLLATE NOCASE,
+    [Applicant1Zip] VARCHAR(10) COLLATE NOCASE,
+    [Applicant1RaceID] INT,
+    [Applicant1PreviousMarriages] INT,
+    [Applicant1EndReasonID] INT,
+    [Applicant1EndDate] DATETIME,
+    [Applicant1ProofID] INT,
+    [Applicant1ProofNumber] VARCHAR(50) COLLATE NOCASE,
+    [Applicant2FirstName] VARCHAR(50) COLLATE NOCASE,
+    [Applicant2MiddleName] VARCHAR(50) COLLATE NOCASE,
+    [Applicant2LastName] VARCHAR(50) COLLATE NOCASE,
+    [Applicant2NewLastName] VARCHAR(50) COLLATE NOCASE,
+    [Applicant2BirthDate] DATETIME,
+    [Applicant2BirthPlace] VARCHAR(50) COLLATE NOCASE,
+    [Applicant2Address] VARCHAR(100) COLLATE NOCASE,
+    [Applicant2City] VARCHAR(50) COLLATE NOCASE,
+    [Applicant2State] VARCHAR(20) COLLATE NOCASE,
+    [Applicant2Zip] VARCHAR(10) COLLATE NOCASE,
+    [Applicant2RaceID] INT,
+    [Applicant2PreviousMarriages] INT,
+    [Applicant2EndReasonID] INT,
+    [Applicant2EndDate] DATETIME,
+    [Applicant2ProofID] INT,
+    [Applicant2ProofNumber] VARCHAR(50) COLLATE NOCASE,
+    [ReceiptID] INT,
     [DocID] INT,
-    [RecordedDocID] INT
+    [RecordedDocID] INT,
+    [Exported] INT NOT NULL DEFAULT 0,
+    [ExportedDate] DATETIME,
+    [EnteredBy] INT,
+    [EnteredDate] DATETIME,
+    [ModifiedBy] INT,
+    [ModifiedDate] DATETIME
+);
+
+-- LookupType: 1 race, 2 end reason (how a previous marriage ended), 3 proof of age and identity.
+CREATE TABLE [MarriageLookups] (
+    [MarriageLookupID] INTEGER PRIMARY KEY AUTOINCREMENT,
+    [LookupType] INT NOT NULL DEFAULT 0,
+    [Code] VARCHAR(10) COLLATE NOCASE,
+    [Description] VARCHAR(100) COLLATE NOCASE,
+    [Inactive] INT NOT NULL DEFAULT 0
 );
 
 CREATE TABLE [ePackage] (
