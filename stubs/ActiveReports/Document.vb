@@ -142,9 +142,9 @@ Namespace DataDynamics.ActiveReports.Document
         Inherits System.Collections.ObjectModel.Collection(Of Page)
     End Class
 
-    ''' <summary>The printer a document prints to.</summary>
+    ''' <summary>The printer a document prints to: a PrintDocument, as callers cast it.</summary>
     Public Class Printer
-        Public Property PrinterSettings As New PrinterSettings
+        Inherits PrintDocument
         Public Property PrinterName As String
             Get
                 Return PrinterSettings.PrinterName
