@@ -1292,3 +1292,14 @@ INSERT INTO [WorkflowSteps] ([Name], [Instance]) VALUES ('Check Annotations', 'E
 
 INSERT INTO [Keys] ([KeyID], [KeyName]) VALUES ('eRecording_AllowResetPackage', 'eRecording_AllowResetPackage');
 INSERT INTO [RoleKeys] ([RoleID], [KeyID]) VALUES (1, 'eRecording_AllowResetPackage');
+
+-- The printing log the Printing Statistics reports read (frmPrintImage writes it).
+CREATE TABLE [UserPrints] (
+    [UserPrintID] INTEGER PRIMARY KEY AUTOINCREMENT,
+    [UserID] INT,
+    [DocID] INT,
+    [DocNumber] VARCHAR(50) COLLATE NOCASE,
+    [Page] INT,
+    [Workstation] VARCHAR(50) COLLATE NOCASE,
+    [DateStamp] DATETIME
+);
