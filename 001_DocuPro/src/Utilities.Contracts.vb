@@ -1,6 +1,7 @@
 ' Utilities.Contracts: the small contracts the notification pieces share (an event argument that
-' carries one value, the base of an alert that may play a sound), and the per-user option keys of
-' the alerts (Utilities.Keys.Alerts).
+' carries one value, the base of an alert that may play a sound), the per-user option keys of
+' the alerts (Utilities.Keys.Alerts), and the global option keys of eRecording (taxes, package
+' splitting, package time) and of party-name formatting that the options window edits.
 
 Namespace Global.Utilities.Contracts
 
@@ -53,6 +54,30 @@ Namespace Global.Utilities.Keys
     Public NotInheritable Class Alerts
         Public Const ToastForERecording As String = "alert_erecording_toast"
         Public Const SoundForERecording As String = "alert_erecording_sound"
+    End Class
+
+    ''' <summary>
+    ''' Global eRecording options: the tax formulas and the PRIA descriptions they are posted
+    ''' under, where a split package's blank page goes ("front" or "back"), and whether an
+    ''' accepted package takes the default package time ("no" turns it off).
+    ''' </summary>
+    Public NotInheritable Class eRecording
+        Public Const DeedTaxFormula As String = "eRecording_DeedTaxFormula"
+        Public Const DeedTaxPRIADescription As String = "eRecording_DeedTaxPRIADescription"
+        Public Const MortgageTaxFormula As String = "eRecording_MortgageTaxFormula"
+        Public Const MortgageTaxPRIADescription As String = "eRecording_MortgageTaxPRIADescription"
+        Public Const PublicTrustTaxFormula As String = "eRecording_PublicTrustTaxFormula"
+        Public Const PublicTrustTaxPRIADescription As String = "eRecording_PublicTrustTaxPRIADescription"
+        Public Const BlankPageInFrontOrBack As String = "eRecording_BlankPageInFrontOrBack"
+        Public Const UseDefaultPackageTime As String = "eRecording_UseDefaultPackageTime"
+    End Class
+
+    ''' <summary>
+    ''' Formatting options: the order of the name parts in an eRecording party name
+    ''' (GrantorGranteeNameFormatControl's tokens, e.g. "[Last], [First] [Middle] [Suffix]").
+    ''' </summary>
+    Public NotInheritable Class Formatting
+        Public Const eRecordingNameFormat As String = "eRecording_NameFormat"
     End Class
 
 End Namespace

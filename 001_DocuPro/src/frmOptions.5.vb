@@ -272,7 +272,7 @@ Partial Public Class frmOptions
         'Collateral
         SetOption("prowest_url", txtWebfusionURL.Text)
 
-        SetOption(DocuPro.Utilities.OptionKeys.AKeys(Of Utilities.OptionKeys.GlobalKeys).Instance.UseSixtyFourthSections, IIf(chkAllowQQQDescriptions.Checked, "yes", "no"))
+        SetOption(Utilities.OptionKeys.AKeys(Of Utilities.OptionKeys.GlobalKeys).Instance.UseSixtyFourthSections, IIf(chkAllowQQQDescriptions.Checked, "yes", "no"))
 
         SetOption("di_bypass_workflow", IIf(chkWorkflowBypass.Checked, "yes", "no"))
         SetOption("di_record_time_now", IIf(radDIRecTimeNow.Checked, "yes", "no"))
@@ -311,6 +311,7 @@ Partial Public Class frmOptions
         SetOption("bx_lbl_sec", txtBxSecHeader.Text) 'Schedule B Section
 
         SetOption("bx_lbl_legal", txtBxLegalHeader.Text) 'Schedule B legal Description Label
+        SetOption("bx_lbl_notes", txtBxNotesHeader.Text) 'Schedule B Notes Label
         SetOption("bxLegalFormat", txtBxLegalFormat.Text) 'Schedule B legal Description
         SetOption("bxAdditionalLegal", txtBxAdditionalDesc.Text) 'Schedule B Additional Description to Prepend
 
@@ -365,7 +366,7 @@ Partial Public Class frmOptions
             SetCapsLockOn = SetCapsOnCheckBox.Checked
         End If
 
-        Dim d As modMain.Department
+        Dim d As Department
 
         ' An empty selection gives Nothing and leaves the stored drawer unchanged. A selected
         ' value that is not a CashDrawer makes DirectCast throw InvalidCastException.
@@ -373,7 +374,7 @@ Partial Public Class frmOptions
 
         If c IsNot Nothing Then SetOption("erecording_cash_drawer", c.CashDrawerID.ToString)
 
-        d = DirectCast(cboDepartments.SelectedValue, modMain.Department)
+        d = DirectCast(cboDepartments.SelectedValue, Department)
         If d IsNot Nothing Then SetOption("erecording_department", d.DeptID.ToString)
 
         ' If neither radio button is checked, the stored casing option is left as it was.

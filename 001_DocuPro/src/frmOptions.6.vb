@@ -2,6 +2,7 @@ Imports System.ComponentModel
 Imports DocuPro.DocuProCore.IndexingRedaction
 Imports System.Reflection
 Imports Utilities
+Imports Keys = System.Windows.Forms.Keys
 Imports FTPClientProxy
 Imports System.Linq.Expressions
 Imports DevExpress.XtraEditors
