@@ -160,7 +160,7 @@ Public Class SearchResults
       ' give -1.
       Dim doc = From pi As System.Reflection.PropertyInfo In selItem.GetType().GetProperties()
                 Where pi.Name = "DocID"
-                Select pi.GetValue(selItem, Nothing).ToString
+                Select s = pi.GetValue(selItem, Nothing).ToString
       If doc.Any Then
         docID = CInt(doc.FirstOrDefault.ToString)
       End If

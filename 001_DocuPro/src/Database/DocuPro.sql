@@ -120,6 +120,13 @@ CREATE TABLE [InstrumentGroups] (
     [Name] VARCHAR(100) COLLATE NOCASE
 );
 
+-- Which instruments an instrument group holds (the document search filters by group).
+CREATE TABLE [InstrumentGroupMembers] (
+    [ID] INTEGER PRIMARY KEY AUTOINCREMENT,
+    [GroupID] INT NOT NULL DEFAULT 0,
+    [InstrumentID] INT NOT NULL DEFAULT 0
+);
+
 CREATE TABLE [Departments] (
     [DeptID] INTEGER PRIMARY KEY AUTOINCREMENT,
     [DeptName] VARCHAR(100) COLLATE NOCASE,
