@@ -255,7 +255,8 @@ CREATE TABLE [CashDrawers] (
     [CashDrawerID] INTEGER PRIMARY KEY AUTOINCREMENT,
     [Name] VARCHAR(50) COLLATE NOCASE,
     [Active] BIT,
-    [DeptID] INT
+    [DeptID] INT,
+    [Workstation] VARCHAR(50) COLLATE NOCASE
 );
 
 CREATE TABLE [States] (
@@ -657,6 +658,13 @@ CREATE TABLE [SubdivisionUnits] (
     [Block] VARCHAR(20) COLLATE NOCASE,
     [Lot] VARCHAR(20) COLLATE NOCASE,
     [Notes] VARCHAR(255) COLLATE NOCASE
+);
+
+-- Fee structures: the named sets of fee items (FeeItems.FeeStructureID) that a department's
+-- instrument link (DeptInstruments.FeeStructureID) charges on a receipt.
+CREATE TABLE [FeeStructures] (
+    [FeeStructureID] INTEGER PRIMARY KEY AUTOINCREMENT,
+    [Name] VARCHAR(100) COLLATE NOCASE
 );
 
 CREATE TABLE [FeeItems] (
