@@ -1,4 +1,6 @@
 Imports System.ComponentModel
+Imports System.Windows
+Imports System.Windows.Controls
 Imports System.Windows.Media.Animation
 Imports DocuPro.DocImaging
 Imports Atalasoft.Imaging
@@ -12,6 +14,7 @@ Imports System.Windows.Interop
 Imports System.Runtime.InteropServices
 Imports System.IO
 Imports System.Text.RegularExpressions
+Imports ERecordingModule
 
 Partial Public Class ImageEditor
     Implements IeImageEditor

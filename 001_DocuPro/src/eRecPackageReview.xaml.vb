@@ -693,7 +693,7 @@ Partial Public Class eRecPackageReview
 
     End Sub
 
-    Private Sub ApprovalFailed(ByVal sender As Object, ByVal e As RoutedEventArgs)
+    Private Sub ApprovalFailed(ByVal sender As Object, ByVal e As RoutedEventArgs) Handles DocList.ApprovalFailed
 
         Dim prompt As New eRecDialog
         prompt.MessageText.Text = "You must complete each action item before approving this document."

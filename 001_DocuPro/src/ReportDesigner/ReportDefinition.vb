@@ -136,6 +136,7 @@ Public Class ReportDefinition
         If rd IsNot Nothing Then
             LoadDefinition(rd)
         End If
+        Return rd IsNot Nothing
 
     End Function
 
@@ -150,6 +151,7 @@ Public Class ReportDefinition
         If rd IsNot Nothing Then
             LoadDefinition(rd)
         End If
+        Return rd IsNot Nothing
     End Function
 
     Public Function Save() As Boolean
@@ -220,6 +222,8 @@ Public Class ReportDefinition
             rsd.ReportDefinitionID = _DefinitionID
             rsd.Save()
         Next
+
+        Return True
 
     End Function
 
