@@ -96,12 +96,12 @@ Partial Public Class frmMain
         ' Toast and sound settings are per user and come from the logged-in user. The e-recording
         ' access right is read once, at load.
         _alertProvider = New ePackageStatusAlert(GetOptionByUser(Utilities.Keys.Alerts.ToastForERecording, CurrentUser.UserID), GetOptionByUser(Utilities.Keys.Alerts.SoundForERecording, CurrentUser.UserID), CurrentUser.HasRights("er_access"))
-        _alertProvider.AttachEvent(DocuProNotifier)
+        _alertProvider.AttachEvent(modMain.DocuProNotifier)
         ' These events may be raised off the UI thread. ShowMessage and PlayAlertSound therefore
         ' marshal to the form's thread before touching the tray icon or the player.
         AddHandler _alertProvider.PlayingSound, AddressOf PlayAlertSound
         AddHandler _alertProvider.RaisingToastMessage, AddressOf ShowMessage
-        AddHandler DocuProNotifier.BroadcastNotification, AddressOf HandleDocuProBroadcastMessage
+        AddHandler modMain.DocuProNotifier.BroadcastNotification, AddressOf HandleDocuProBroadcastMessage
 
 
 
@@ -185,7 +185,7 @@ Partial Public Class frmMain
             Dim notificationThread = New Thread(New ThreadStart(Sub()
                                                                     Dim client = New DocProBroadcast.TyDocProBroadcastClient("NetTcpBinding_ITyDocProBroadcast")
                                                                     Dim obj As Object = NotificationConnection.CurrentConnection.ConnectionId
-                                                                    DocuProNotifier.QueueEntry()
+                                                                    modMain.DocuProNotifier.QueueEntry()
                                                                     client.Subscribe(obj)
                                                                     _notificationServiceManager = New NotificationConnectionManager
                                                                 End Sub))

@@ -627,10 +627,10 @@ Partial Public Class frmMain
 #Region "Report Designer"
     Private Sub tbbTorrensDesigner_ItemClick(ByVal sender As Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles tbbTorrensDesigner.ItemClick
         Dim repF As frmReportDesigner
-        Dim repD As ReportDefinition
+        Dim repD As ReportDesigner.ReportDefinition
 
         repF = New frmReportDesigner()
-        repD = New ReportDefinition()
+        repD = New ReportDesigner.ReportDefinition()
         repD.ReportType = ReportTypeEnum.Torrens
         ' All Torrens records are read and converted before the designer opens, so the designer
         ' starts with its data source already filled.

@@ -170,8 +170,8 @@ Partial Public Class frmMain
 
         ' The shared data connection is set up on first use; this must happen before the designer
         ' data source is fetched below.
-        If Not DataManager.ConnectionInitialized Then
-            DataManager.InitializeConnection(CurrentConnectionInfo.Server, CurrentConnectionInfo.Database)
+        If Not CSA.Titles.DataManager.ConnectionInitialized Then
+            CSA.Titles.DataManager.InitializeConnection(CurrentConnectionInfo.Server, CurrentConnectionInfo.Database)
         End If
 
         report.DataSource = managaer.TitlesReports.GetApplicationDesignerDataSource

@@ -115,7 +115,7 @@ Partial Public Class frmStartPage
             ' This runs for both a reused and a new window, so the export right always reflects
             ' the current user's rights.
             nextChild.CanExportLicense = CurrentUser.HasRights("ml_export_single")
-            nextChild.AttachEvent(DocuProNotifier)
+            nextChild.AttachEvent(modMain.DocuProNotifier)
         End If
     End Sub
 
@@ -130,7 +130,7 @@ Partial Public Class frmStartPage
             AddHandler .FormClosing, AddressOf RefreshLicenseGrid
             .Show()
             .Activate()
-            .AttachEvent(DocuProNotifier)
+            .AttachEvent(modMain.DocuProNotifier)
         End With
     End Sub
 
@@ -389,7 +389,7 @@ Partial Public Class frmStartPage
                     .Activate()
                     ' Only a newly opened window gets AttachEvent and the UpdateGrid refresh. A
                     ' reused window keeps its existing subscriptions.
-                    .AttachEvent(DocuProNotifier)
+                    .AttachEvent(modMain.DocuProNotifier)
                     AddHandler .UpdateGrid, AddressOf RefreshTorrensGrid
                 End With
             End If
