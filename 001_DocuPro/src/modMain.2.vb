@@ -266,6 +266,7 @@ Partial Module modMain
 
     Public Enum DocOpenSource
         Grid = 0
+        None = 0
         Search = 1
         Workflow = 2
         ScanQueue = 3
