@@ -118,6 +118,10 @@ Namespace Global.System.Data.OleDb
             OnStateChange(New StateChangeEventArgs(ConnectionState.Open, ConnectionState.Closed))
         End Sub
 
+        ''' <summary>Brings State up to date after a network change: a database file never drops, so it is.</summary>
+        Public Sub ResetState()
+        End Sub
+
         Public Overrides Sub ChangeDatabase(databaseName As String)
             Dim wasOpen As Boolean = State = ConnectionState.Open
             Close()
