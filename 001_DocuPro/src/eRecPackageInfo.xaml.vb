@@ -13,9 +13,7 @@ Partial Public Class eRecPackageInfo
     End Sub
     
     ' HANDLERS
-    Private Sub Accept_Event(sender As Object, e As MouseButtonEventArgs)
-
-    End Sub
+    ' A click on the process button asks the review to process the package.
     Private Sub ProcessButton_MouseDown(sender As Object, e As MouseButtonEventArgs) Handles ProcessButton.MouseDown
         RaiseEvent ProcessPackage()
     End Sub

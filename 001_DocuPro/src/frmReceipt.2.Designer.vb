@@ -7,7 +7,7 @@ Partial Class frmReceipt
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
         Me.components = New System.ComponentModel.Container()
-        Dim resources As System.ComponentModel.ComponentResourceManager = New BlankResources()
+        Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(frmReceipt))
         Me.GroupBox1 = New System.Windows.Forms.GroupBox()
         Me.lblCustomer = New System.Windows.Forms.Label()
         Me.GroupBox3 = New System.Windows.Forms.GroupBox()
@@ -287,7 +287,7 @@ Partial Class frmReceipt
         '
         'imlSmall
         '
-        DirectCast(resources, BlankResources).LoadImages(Me.imlSmall, "imlSmall.ImageStream", 7)
+        Me.imlSmall.ImageStream = CType(resources.GetObject("imlSmall.ImageStream"), System.Windows.Forms.ImageListStreamer)
         Me.imlSmall.TransparentColor = System.Drawing.Color.Empty
         Me.imlSmall.Images.SetKeyName(0, "labels")
         Me.imlSmall.Images.SetKeyName(1, "labels_gray")
@@ -633,7 +633,7 @@ Partial Class frmReceipt
         '
         'ImlGr
         '
-        DirectCast(resources, BlankResources).LoadImages(Me.ImlGr, "ImlGr.ImageStream", 1)
+        Me.ImlGr.ImageStream = CType(resources.GetObject("ImlGr.ImageStream"), System.Windows.Forms.ImageListStreamer)
         Me.ImlGr.TransparentColor = System.Drawing.Color.Fuchsia
         Me.ImlGr.Images.SetKeyName(0, "OK.bmp")
         '

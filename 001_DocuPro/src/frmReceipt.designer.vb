@@ -53,30 +53,4 @@ Partial Class frmReceipt
     Public Sub New()
         InitializeComponent()
     End Sub
-
-    ' The form's .resx is missing: a resource not found is a blank placeholder.
-    Private Class BlankResources
-        Inherits System.ComponentModel.ComponentResourceManager
-        Public Sub New()
-            MyBase.New(GetType(frmReceipt))
-        End Sub
-        Public Overrides Function GetObject(ByVal name As String) As Object
-            Try
-                Return MyBase.GetObject(name)
-            Catch ex As System.Resources.MissingManifestResourceException
-                Return Nothing
-            End Try
-        End Function
-        ' The image list's stored images, or count blank 16x16 images when there are none.
-        Public Sub LoadImages(ByVal list As System.Windows.Forms.ImageList, ByVal name As String, ByVal count As Integer)
-            Dim stream = TryCast(GetObject(name), System.Windows.Forms.ImageListStreamer)
-            If stream IsNot Nothing Then
-                list.ImageStream = stream
-            Else
-                For i As Integer = 1 To count
-                    list.Images.Add(New System.Drawing.Bitmap(16, 16))
-                Next
-            End If
-        End Sub
-    End Class
 End Class

@@ -25,6 +25,7 @@ Namespace Global.ERecordingModule
     Public Class TextStampTag
         <XmlAttribute()> Public Property Tag As String = ""
         <XmlAttribute()> Public Property Value As String = ""
+        <XmlIgnore()> Public Property Caption As String = ""
     End Class
 
     ''' <summary>A label file placed on a page, in page pixels.</summary>

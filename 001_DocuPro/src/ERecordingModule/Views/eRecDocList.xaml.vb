@@ -1,6 +1,7 @@
 ' eRecDocList: the documents of the package under review (DataContext: PackageBinding). Selecting a
-' document loads it; Approve and Reject decide it. Approval needs every action item of the
-' document validated, or ApprovalFailed is raised instead.
+' document loads it, and the first is selected as soon as the documents arrive; Approve and Reject
+' decide it. Approval needs every action item of the document validated, or ApprovalFailed is
+' raised instead.
 
 Imports System.Windows
 Imports System.Windows.Controls

@@ -315,7 +315,7 @@ Namespace eRecording.UI
                 ' User and department are passed wrapped in double quotes, the same form GetLabels
                 ' uses for its inputs.
                 _receiptItem.SetInput("[user]", """" + modMain.CurrentUser.UserName + """")
-                _receiptItem.SetInput("[dept]", """" + LabelController.GetDepartmentNameByDeptId(_document.Id) + """")
+                _receiptItem.SetInput("[dept]", """" + LabelController.GetDepartmentNameByDeptId(deptID) + """")
                 ' Torrens is decided by a case-insensitive comparison of the department name.
                 _receiptItem.SetInput("[torrens]", LabelController.GetDepartmentNameByDeptId(deptID).ToLower = "torrens")
             Catch ex As System.NullReferenceException
@@ -646,7 +646,7 @@ Namespace eRecording.UI
             ' An absent mortgage amount is passed as -1.
             inputs.Add("[mtgamount]", If(Me.Document.MortgageConsideration, -1))
             inputs.Add("[user]", """" + modMain.CurrentUser.UserName + """")
-            inputs.Add("[dept]", """" + LabelController.GetDepartmentNameByDeptId(_document.Id) + """")
+            inputs.Add("[dept]", """" + Me.DepartmentName + """")
 
             Dim labelDefs = LabelController.GetForCurrentInstrument(_InstrumentID, inputs)
             For Each labelDef As LabelContract In labelDefs

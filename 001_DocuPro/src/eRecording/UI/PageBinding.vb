@@ -217,7 +217,7 @@ Public Class PageBinding
                 End If
             Next
 
-            Dim bmp As New Drawing.Bitmap(label.Width * dpi, label.Height * dpi)
+            Dim bmp As New Drawing.Bitmap(CInt(label.Width * dpi), CInt(label.Height * dpi))
             bmp.SetResolution(dpi, dpi)
             Using g As Drawing.Graphics = Drawing.Graphics.FromImage(bmp)
                 Select Case style
