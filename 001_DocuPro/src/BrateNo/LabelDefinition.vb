@@ -237,7 +237,7 @@ Partial Public Class LabelDefinition
 
                         ' Image paths are relative to the layout file's folder. A missing file is
                         ' skipped without an error.
-                        Dim labelImageFilename As String = ImagePath & "\" & itm.ImageFile
+                        Dim labelImageFilename As String = IO.Path.Combine(ImagePath, itm.ImageFile)
                         If IO.File.Exists(labelImageFilename) Then
                             Dim img As New Bitmap(labelImageFilename)
                             rf = New Rectangle(itm.Left * g.DpiX, itm.Top * g.DpiY, itm.Width * g.DpiX, itm.Height * g.DpiY)
@@ -357,12 +357,10 @@ Partial Public Class LabelDefinition
     ''' </summary>
     Private Sub LoadSettings()
         With mSettingsFields
-            Dim k As New ServerDataDC
-            Utilities.Repository.CreateConnectionString(k.Connection.ConnectionString)
-            .Add(New NameValuePair("[CountyName]", Utilities.Repository.Options.GetValueFromOptions("county_name")))
-            .Add(New NameValuePair("[CountySeat]", Utilities.Repository.Options.GetValueFromOptions("county_seat")))
-            .Add(New NameValuePair("[ClerkName]", Utilities.Repository.Options.GetValueFromOptions("clerk_name")))
-            If Utilities.Repository.Options.GetValueFromOptions("use_long_time_format") = "yes" Then
+            .Add(New NameValuePair("[CountyName]", GetOption("county_name")))
+            .Add(New NameValuePair("[CountySeat]", GetOption("county_seat")))
+            .Add(New NameValuePair("[ClerkName]", GetOption("clerk_name")))
+            If GetOption("use_long_time_format") = "yes" Then
                 _longTimeFormat = True
             End If
         End With
@@ -383,8 +381,9 @@ Partial Public Class LabelDefinition
         With dc
             ' The left join on Receipts keeps documents without a receipt, whose customer fields
             ' are then null. Only the primary instrument row is used.
-            Dim doc = (From di In .DocInstruments _
-            Group Join r In .Receipts On di.Document.ReceiptID Equals r.ReceiptID Into g = Group _
+            ' Documents is joined by its column, so the receipt join is a plain LEFT JOIN.
+            Dim doc = (From di In .DocInstruments Join dd In .Documents On di.DocID Equals dd.DocID _
+            Group Join r In .Receipts On dd.ReceiptID Equals r.ReceiptID Into g = Group _
             From r In g.DefaultIfEmpty() Where _
              di.DocID = DocID And di.IsPrimary _
             Select DocNumber = di.Document.DocNumber, _
@@ -527,6 +526,30 @@ Partial Public Class LabelDefinition
         Return AddLabelFees(col, DocID, dc)
     End Function
 
+    ''' <summary>
+    ''' Every fee item label code gets two entries, "fee: CODE" and "[fee:CODE]", holding this
+    ''' document's charges for the fee items with that code ("0.00" when none).
+    ''' </summary>
+    Public Function AddLabelFees(ByVal col As Collection, ByVal DocID As Integer, ByVal dc As ServerDataDC) As Collection
+        Dim fees As New Dictionary(Of String, Decimal)(StringComparer.OrdinalIgnoreCase)
+        Using cn As New System.Data.OleDb.OleDbConnection(DBConStr), cmd As New System.Data.OleDb.OleDbCommand("SELECT FeeItems.LabelCode, Transactions.Amount FROM FeeItems LEFT JOIN Transactions ON Transactions.FeeItemID = FeeItems.FeeItemID AND Transactions.DocumentID = ? AND Transactions.PaymentType = 'Charge' AND Transactions.Void = 0 WHERE ISNULL(FeeItems.LabelCode, '') <> ''", cn)
+            cmd.Parameters.AddWithValue("?", DocID)
+            cn.Open()
+            Using r = cmd.ExecuteReader()
+                While r.Read()
+                    Dim code As String = r("LabelCode") & ""
+                    If Not fees.ContainsKey(code) Then fees(code) = 0
+                    fees(code) += Val(r("Amount") & "")
+                End While
+            End Using
+        End Using
+        For Each kv In fees
+            col.Add(New NameValuePair("fee: " & kv.Key, Format(Math.Abs(kv.Value), "0.00")))
+            col.Add(New NameValuePair("[fee:" & kv.Key & "]", Format(Math.Abs(kv.Value), "0.00")))
+        Next
+        Return col
+    End Function
+
     Public Function AddReceiptInputFees(ByVal col As Collection, ByVal DocID As Integer) As Collection
         Dim dc As New ServerDataDC
         Return AddReceiptInputFees(col, DocID, dc)
@@ -541,8 +564,7 @@ Partial Public Class LabelDefinition
         ' ToList is required: the loop below changes Value on these objects, and re-running the
         ' query would produce fresh ones with empty values. VB anonymous-type properties without
         ' Key are writable.
-        Dim InputFees = (From fi In dc.FeeInputs
-                Select Code = fi.Code, ID = fi.FeeInputID, Value = "").ToList
+        Dim InputFees = dc.FeeInputs.ToList.Select(Function(fi) New With {.Code = fi.Code, .ID = fi.FeeInputID, .Value = ""}).ToList
 
         Dim ReceiptInputFees = (From fi In dc.ReceiptInputs
                 Where fi.ReceiptItem.DocID = DocID
@@ -712,9 +734,7 @@ Partial Public Class LabelDefinition
         If Not String.IsNullOrEmpty(_filename) Then
             Return IO.Path.GetDirectoryName(_filename)
         Else
-            Dim labelPath As String
-            labelPath = Utilities.Repository.Paths.DocurProResourcePath
-            Return labelPath & Utilities.Keys.Resources.LabelsSubPath
+            Return GetOption(DocuProResourcePath) & "\Labels"
         End If
 
     End Function

@@ -1318,3 +1318,24 @@ CREATE TABLE [UserPrints] (
     [Workstation] VARCHAR(50) COLLATE NOCASE,
     [DateStamp] DATETIME
 );
+
+-- Label layouts (files in the Labels folder) and which label prints for which instrument and department.
+CREATE TABLE [LabelDefinitions] (
+    [DefinitionID] INTEGER PRIMARY KEY AUTOINCREMENT,
+    [DisplayName] VARCHAR(100) COLLATE NOCASE,
+    [FileName] VARCHAR(255) COLLATE NOCASE
+);
+
+-- LabelContracts: print DefinitionID's label on PrinterType (0 document label printer, 1 second
+-- document label printer, 2 return label printer) for InstrumentID and DeptID (NULL or 0: any)
+-- when Condition holds (an expression over fee input codes like a fee formula, e.g.
+-- [dept] = "Torrens" or [pages] > 3; empty: always). Only Active rows count.
+CREATE TABLE [LabelContracts] (
+    [ContractID] INTEGER PRIMARY KEY AUTOINCREMENT,
+    [DefinitionID] INT NOT NULL DEFAULT 0,
+    [InstrumentID] INT,
+    [DeptID] INT,
+    [PrinterType] INT NOT NULL DEFAULT 0,
+    [Condition] TEXT COLLATE NOCASE,
+    [Active] BIT NOT NULL DEFAULT 1
+);
