@@ -86,6 +86,12 @@ Partial Public Class ServerDataDC
 		End Get
 	End Property
 	
+	Public ReadOnly Property eVendors() As System.Data.Linq.Table(Of eVendor)
+		Get
+			Return Me.GetTable(Of eVendor)
+		End Get
+	End Property
+	
 	Public ReadOnly Property Departments() As System.Data.Linq.Table(Of Department)
 		Get
 			Return Me.GetTable(Of Department)
@@ -2145,6 +2151,67 @@ Partial Public Class InstrumentGroup
 				Me.SendPropertyChanging
 				Me._Name = value
 				Me.SendPropertyChanged("Name")
+			End If
+		End Set
+	End Property
+	
+	Public Event PropertyChanging As PropertyChangingEventHandler Implements System.ComponentModel.INotifyPropertyChanging.PropertyChanging
+	
+	Public Event PropertyChanged As PropertyChangedEventHandler Implements System.ComponentModel.INotifyPropertyChanged.PropertyChanged
+	
+	Protected Overridable Sub SendPropertyChanging()
+		If ((Me.PropertyChangingEvent Is Nothing) _
+					= false) Then
+			RaiseEvent PropertyChanging(Me, emptyChangingEventArgs)
+		End If
+	End Sub
+	
+	Protected Overridable Sub SendPropertyChanged(ByVal propertyName As [String])
+		If ((Me.PropertyChangedEvent Is Nothing) _
+					= false) Then
+			RaiseEvent PropertyChanged(Me, New PropertyChangedEventArgs(propertyName))
+		End If
+	End Sub
+End Class
+
+<Global.System.Data.Linq.Mapping.TableAttribute(Name:="dbo.eVendors")>  _
+Partial Public Class eVendor
+	Implements System.ComponentModel.INotifyPropertyChanging, System.ComponentModel.INotifyPropertyChanged
+	
+	Private Shared emptyChangingEventArgs As PropertyChangingEventArgs = New PropertyChangingEventArgs(String.Empty)
+	
+	Private _eVendorID As Integer
+	
+	Private _VendorName As String
+	
+	Public Sub New()
+		MyBase.New
+	End Sub
+	
+	<Global.System.Data.Linq.Mapping.ColumnAttribute(Storage:="_eVendorID", AutoSync:=AutoSync.OnInsert, DbType:="Int NOT NULL IDENTITY", IsPrimaryKey:=true, IsDbGenerated:=true)>  _
+	Public Property eVendorID() As Integer
+		Get
+			Return Me._eVendorID
+		End Get
+		Set
+			If (Me._eVendorID.Equals(value) = false) Then
+				Me.SendPropertyChanging
+				Me._eVendorID = value
+				Me.SendPropertyChanged("eVendorID")
+			End If
+		End Set
+	End Property
+	
+	<Global.System.Data.Linq.Mapping.ColumnAttribute(Storage:="_VendorName", DbType:="VarChar(100)")>  _
+	Public Property VendorName() As String
+		Get
+			Return Me._VendorName
+		End Get
+		Set
+			If (String.Equals(Me._VendorName, value) = false) Then
+				Me.SendPropertyChanging
+				Me._VendorName = value
+				Me.SendPropertyChanged("VendorName")
 			End If
 		End Set
 	End Property
@@ -4633,6 +4700,12 @@ Partial Public Class TRS
 	
 	Private _Section As String
 	
+	Private _Parcel_Township As System.Nullable(Of Integer)
+	
+	Private _Parcel_Range As System.Nullable(Of Integer)
+	
+	Private _Parcel_Section As System.Nullable(Of Integer)
+	
 	Public Sub New()
 		MyBase.New
 	End Sub
@@ -4747,6 +4820,27 @@ Partial Public Class TRS
 				Me.SendPropertyChanged("Section")
 			End If
 		End Set
+	End Property
+	
+	<Global.System.Data.Linq.Mapping.ColumnAttribute(Storage:="_Parcel_Township", DbType:="Int", IsDbGenerated:=true, UpdateCheck:=UpdateCheck.Never)>  _
+	Public ReadOnly Property Parcel_Township() As System.Nullable(Of Integer)
+		Get
+			Return Me._Parcel_Township
+		End Get
+	End Property
+	
+	<Global.System.Data.Linq.Mapping.ColumnAttribute(Storage:="_Parcel_Range", DbType:="Int", IsDbGenerated:=true, UpdateCheck:=UpdateCheck.Never)>  _
+	Public ReadOnly Property Parcel_Range() As System.Nullable(Of Integer)
+		Get
+			Return Me._Parcel_Range
+		End Get
+	End Property
+	
+	<Global.System.Data.Linq.Mapping.ColumnAttribute(Storage:="_Parcel_Section", DbType:="Int", IsDbGenerated:=true, UpdateCheck:=UpdateCheck.Never)>  _
+	Public ReadOnly Property Parcel_Section() As System.Nullable(Of Integer)
+		Get
+			Return Me._Parcel_Section
+		End Get
 	End Property
 	
 	Public Event PropertyChanging As PropertyChangingEventHandler Implements System.ComponentModel.INotifyPropertyChanging.PropertyChanging

@@ -300,7 +300,11 @@ CREATE TABLE [TRS] (
     [Range] VARCHAR(10) COLLATE NOCASE,
     [RgeFrac] VARCHAR(10) COLLATE NOCASE,
     [RgeDir] VARCHAR(2) COLLATE NOCASE,
-    [Section] VARCHAR(10) COLLATE NOCASE
+    [Section] VARCHAR(10) COLLATE NOCASE,
+    -- township, range and section as numbers, which the legal tab matches against
+    [Parcel_Township] INT GENERATED ALWAYS AS (CAST([Township] AS INTEGER)) VIRTUAL,
+    [Parcel_Range] INT GENERATED ALWAYS AS (CAST([Range] AS INTEGER)) VIRTUAL,
+    [Parcel_Section] INT GENERATED ALWAYS AS (CAST([Section] AS INTEGER)) VIRTUAL
 );
 
 CREATE TABLE [GovernmentLots] (
