@@ -9,7 +9,7 @@ bin=001_DocuPro/src/bin/Debug/net48
 mkdir -p "$data"
 [ -e "$data/docupro.db" ] || sqlite3 "$data/docupro.db" < 001_DocuPro/src/Database/DocuPro.sql
 dotnet build 001_DocuPro/src/DocuPro.vbproj
-for part in PresentationFramework WindowsFormsIntegration; do dotnet build "stubs/Wpf/$part/$part.vbproj"; done
+for part in Wpf/PresentationFramework Wpf/WindowsFormsIntegration ClickOnce/System.Deployment; do dotnet build "stubs/$part/${part#*/}.vbproj"; done
 [ -e "$bin/DocuPro.ini" ] || printf 'DataStore=%s\nDatabase=docupro\n' "$data" > "$bin/DocuPro.ini"
-wpf=stubs/Wpf/PresentationCore/bin/Debug/net48:stubs/Wpf/PresentationFramework/bin/Debug/net48:stubs/Wpf/WindowsFormsIntegration/bin/Debug/net48
-MONO_PATH="$wpf" exec xvfb-run -a mono "$bin/DocuPro.exe" "$@"
+runtime=stubs/Wpf/PresentationCore/bin/Debug/net48:stubs/Wpf/PresentationFramework/bin/Debug/net48:stubs/Wpf/WindowsFormsIntegration/bin/Debug/net48:stubs/ClickOnce/System.Deployment/bin/Debug/net48
+MONO_PATH="$runtime" exec xvfb-run -a mono "$bin/DocuPro.exe" "$@"

@@ -5,7 +5,7 @@ Public Class frmAbout
 
     Private Sub frmAbout_Load(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Load
         If System.Deployment.Application.ApplicationDeployment.IsNetworkDeployed Then
-            lblVersion.Text = "Version " & My.Application.Deployment.CurrentVersion.ToString
+            lblVersion.Text = "Version " & System.Deployment.Application.ApplicationDeployment.CurrentDeployment.CurrentVersion.ToString
         Else
             lblVersion.Text = "Version " & Application.ProductVersion
         End If

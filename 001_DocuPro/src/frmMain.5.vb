@@ -117,7 +117,7 @@ Partial Public Class frmMain
 
 
         If ApplicationDeployment.IsNetworkDeployed Then
-            siMain.Caption = "Welcome to Document Pro " & My.Application.Deployment.CurrentVersion.Major & "." & My.Application.Deployment.CurrentVersion.Minor
+            siMain.Caption = "Welcome to Document Pro " & ApplicationDeployment.CurrentDeployment.CurrentVersion.Major & "." & ApplicationDeployment.CurrentDeployment.CurrentVersion.Minor
         Else
             siMain.Caption = "Welcome to Document Pro " & Application.ProductVersion
         End If
