@@ -71,3 +71,12 @@ Namespace System.Windows.Controls
     End Class
 
 End Namespace
+
+Namespace System.Windows.Markup
+
+    ''' <summary>What the compiled views implement to connect styled elements' events.</summary>
+    Public Interface IStyleConnector
+        Sub Connect(ByVal connectionId As Integer, ByVal target As Object)
+    End Interface
+
+End Namespace
