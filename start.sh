@@ -3,7 +3,7 @@
 # made from the schema when none exists; DocuPro.ini beside the program points DataStore at that folder.
 set -euo pipefail
 cd "$(dirname "$0")"
-export MONO_IOMAP=all
+export MONO_IOMAP=all LANG=en_US.UTF-8
 data="${DOCUPRO_DATA:-$PWD/data}"
 bin=001_DocuPro/src/bin/Debug/net48
 mkdir -p "$data"
