@@ -3,6 +3,9 @@
 ' (UseAutoLookup). DataSource is the party table the window loads and saves (PartyID, PartyName,
 ' FirstName, LastName, Address1, Address2, City, State, Zip, SortOrder, RekeyValid). GridView1 is
 ' the grid's view as the window uses it (rows, focus, colours, format conditions).
+' The grid is filled from the table and writes its edits back (each grid row's Tag is its
+' DataRow), rather than being data-bound: Mono's bound DataGridView doubles its new-row line when
+' the table is refilled and then fails on the first cell focused.
 Imports System.Data.OleDb
 
 Public Class PartyListEdit
@@ -56,7 +59,7 @@ Public Class PartyListEdit
         gridParty.AutoSizeColumnsMode = DataGridViewAutoSizeColumnsMode.Fill
         For Each f In {"PartyName|Name|40", "Address1|Address|20", "Address2|Address 2|12", "City|City|12", "State|St|6", "Zip|Zip|10"}
             Dim p() As String = f.Split("|"c)
-            gridParty.Columns.Add(New DataGridViewTextBoxColumn With {.Name = p(0), .DataPropertyName = p(0), .HeaderText = p(1), .FillWeight = CInt(p(2))})
+            gridParty.Columns.Add(New DataGridViewTextBoxColumn With {.Name = p(0), .DataPropertyName = p(0), .HeaderText = p(1), .FillWeight = CInt(p(2)), .SortMode = DataGridViewColumnSortMode.NotSortable})
         Next
         Controls.Add(gridParty)
         Controls.Add(buttons)
@@ -94,11 +97,41 @@ Public Class PartyListEdit
             If value Is Nothing Then value = NewPartyTable()
             _table = value
             _table.DefaultView.Sort = If(_table.Columns.Contains("SortOrder"), "SortOrder", "")
-            ' Bound afresh, so rows added to the table while it was bound are shown with all their cells.
-            gridParty.DataSource = Nothing
-            gridParty.DataSource = _table.DefaultView
+            FillGrid()
         End Set
     End Property
+
+    ''' <summary>Shows the table's rows in SortOrder, each grid row tagged with its DataRow.</summary>
+    Private Sub FillGrid()
+        _raising = True
+        Try
+            gridParty.Rows.Clear()
+            For Each v As DataRowView In _table.DefaultView
+                Dim i As Integer = gridParty.Rows.Add()
+                gridParty.Rows(i).Tag = v.Row
+                ShowRow(i)
+            Next
+        Finally
+            _raising = False
+        End Try
+    End Sub
+
+    ''' <summary>Puts a table row's values into its grid row.</summary>
+    Private Sub ShowRow(ByVal index As Integer)
+        Dim row As DataRow = TryCast(gridParty.Rows(index).Tag, DataRow)
+        If row Is Nothing Then Exit Sub
+        Dim was As Boolean = _raising
+        _raising = True
+        For Each c As DataGridViewColumn In gridParty.Columns
+            gridParty.Rows(index).Cells(c.Index).Value = row(c.DataPropertyName)
+        Next
+        _raising = was
+    End Sub
+
+    ''' <summary>Rows the window adds to the table itself (copy from the previous document) are shown.</summary>
+    Private Sub _table_RowChanged(sender As Object, e As DataRowChangeEventArgs) Handles _table.RowChanged
+        If Not _raising AndAlso e.Action = DataRowAction.Add Then FillGrid()
+    End Sub
 
     Public Property UseAutoLookup As Boolean
         Get
@@ -148,9 +181,11 @@ Public Class PartyListEdit
     ''' <summary>Numbers the rows 1, 2, ... in the order shown.</summary>
     Private Sub Renumber()
         Dim rows = _table.DefaultView.Cast(Of DataRowView).Select(Function(v) v.Row).ToList
+        _raising = True
         For i As Integer = 0 To rows.Count - 1
             If Not rows(i)("SortOrder").Equals(i + 1) Then rows(i)("SortOrder") = i + 1
         Next
+        _raising = False
     End Sub
 
     Private Sub Move(ByVal delta As Integer)
@@ -161,10 +196,12 @@ Public Class PartyListEdit
         Dim count As Integer = _table.DefaultView.Count
         If i >= count OrElse j < 0 OrElse j >= count Then Exit Sub
         Renumber()
+        Dim col As Integer = gridParty.CurrentCell.ColumnIndex
         Dim a As DataRow = _table.DefaultView(i).Row, b As DataRow = _table.DefaultView(j).Row
         a("SortOrder") = j + 1
         b("SortOrder") = i + 1
-        gridParty.CurrentCell = gridParty.Rows(j).Cells(gridParty.CurrentCell.ColumnIndex)
+        FillGrid()
+        gridParty.CurrentCell = gridParty.Rows(j).Cells(col)
     End Sub
 
     Private Sub btnMoveUp_Click(sender As Object, e As EventArgs) Handles btnMoveUp.Click
@@ -189,6 +226,7 @@ Public Class PartyListEdit
         row.Delete()
         _table.AcceptChanges()
         Renumber()
+        FillGrid()
         If Not IsDBNull(id) AndAlso CInt(id) > 0 Then RaiseEvent DeletedParty(CInt(id))
     End Sub
 
@@ -198,20 +236,51 @@ Public Class PartyListEdit
     End Sub
 
     Private Sub gridParty_CellValueChanged(sender As Object, e As DataGridViewCellEventArgs) Handles gridParty.CellValueChanged
-        If _raising OrElse e.RowIndex < 0 OrElse gridParty.Columns(e.ColumnIndex).Name <> "PartyName" Then Exit Sub
+        SyncRow(e.RowIndex)
+    End Sub
+
+    ''' <summary>
+    ''' Writes a grid row's cells into its DataRow (a row typed into the new-row line gets a new
+    ''' DataRow and raises RowAdded; a changed name raises RowChanged). Mono gives a new row its
+    ''' typed value only after the edit events, so this also runs when the focus moves on.
+    ''' </summary>
+    Private Sub SyncRow(ByVal index As Integer)
+        If _raising OrElse index < 0 OrElse index >= gridParty.Rows.Count OrElse gridParty.Rows(index).IsNewRow Then Exit Sub
+        Dim gridRow As DataGridViewRow = gridParty.Rows(index)
+        Dim row As DataRow = TryCast(gridRow.Tag, DataRow)
+        Dim isNew As Boolean = row Is Nothing
+        If isNew AndAlso gridRow.Cells.Cast(Of DataGridViewCell).All(Function(c) (c.Value & "") = "") Then Exit Sub
         _raising = True
         Try
-            Dim value As String = gridParty.Rows(e.RowIndex).Cells(e.ColumnIndex).Value & ""
-            Dim drv As DataRowView = TryCast(gridParty.Rows(e.RowIndex).DataBoundItem, DataRowView)
-            If drv IsNot Nothing AndAlso drv.IsNew Then RaiseEvent RowAdded(e.RowIndex + 1)
-            RaiseEvent RowChanged(e.RowIndex + 1, value)
-            If _useAutoLookup AndAlso value.Trim <> "" AndAlso Not _lookup.Contains(value) Then
+            If isNew Then
+                row = _table.NewRow
+                _table.Rows.Add(row)
+                gridRow.Tag = row
+            End If
+            Dim nameChanged As Boolean = False
+            For Each c As DataGridViewColumn In gridParty.Columns
+                Dim v As Object = gridRow.Cells(c.Index).Value
+                If (row(c.DataPropertyName) & "") = (v & "") Then Continue For
+                row(c.DataPropertyName) = If((v & "") = "", DBNull.Value, v)
+                If c.Name = "PartyName" Then nameChanged = True
+            Next
+            Dim value As String = row("PartyName") & ""
+            If isNew Then RaiseEvent RowAdded(index + 1)
+            If nameChanged Then RaiseEvent RowChanged(index + 1, value)
+            If nameChanged AndAlso _useAutoLookup AndAlso value.Trim <> "" AndAlso Not _lookup.Contains(value) Then
                 _lookup.Add(value)
                 RaiseEvent LookupAdded()
             End If
         Finally
             _raising = False
         End Try
+        ShowRow(index)
+    End Sub
+
+    Private Sub SyncRows()
+        For i As Integer = 0 To gridParty.Rows.Count - 1
+            SyncRow(i)
+        Next
     End Sub
 
     Private Sub gridParty_CellBeginEdit(sender As Object, e As DataGridViewCellCancelEventArgs) Handles gridParty.CellBeginEdit
@@ -231,6 +300,7 @@ Public Class PartyListEdit
     End Sub
 
     Private Sub gridParty_CurrentCellChanged(sender As Object, e As EventArgs) Handles gridParty.CurrentCellChanged
+        SyncRows()
         If gridParty.CurrentCell Is Nothing Then Exit Sub
         Dim row As DataRow = GridView1.GetDataRow(gridParty.CurrentCell.RowIndex)
         Dim id As Integer = 0
@@ -239,6 +309,7 @@ Public Class PartyListEdit
     End Sub
 
     Private Sub gridParty_Leave(sender As Object, e As EventArgs) Handles gridParty.Leave
+        SyncRows()
         RaiseEvent RowLostFocus()
     End Sub
 
@@ -319,8 +390,7 @@ Public Class PartyListEdit
 
         Public Function GetDataRow(ByVal rowHandle As Integer) As DataRow
             If rowHandle < 0 OrElse rowHandle >= Grid.Rows.Count Then Return Nothing
-            Dim drv As DataRowView = TryCast(Grid.Rows(rowHandle).DataBoundItem, DataRowView)
-            Return If(drv Is Nothing, Nothing, drv.Row)
+            Return TryCast(Grid.Rows(rowHandle).Tag, DataRow)
         End Function
 
         ''' <summary>The focused row (one at most).</summary>
@@ -348,10 +418,7 @@ Public Class PartyListEdit
 
         Public Sub UpdateCurrentRow()
             If Grid.IsCurrentCellInEditMode Then Grid.EndEdit()
-            If Grid.CurrentRow IsNot Nothing AndAlso Grid.IsCurrentRowDirty Then
-                Dim drv As DataRowView = TryCast(Grid.CurrentRow.DataBoundItem, DataRowView)
-                If drv IsNot Nothing Then drv.EndEdit()
-            End If
+            _owner.SyncRows()
             Grid.Refresh()
         End Sub
 
@@ -368,6 +435,7 @@ Public Class PartyListEdit
                 Finally
                     _owner._raising = False
                 End Try
+                _owner.ShowRow(Grid.CurrentCell.RowIndex)
             End If
         End Sub
 
@@ -386,6 +454,7 @@ Public Class PartyListEdit
             Finally
                 _owner._raising = False
             End Try
+            _owner.ShowRow(Grid.CurrentCell.RowIndex)
             Grid.InvalidateRow(Grid.CurrentCell.RowIndex)
         End Sub
     End Class

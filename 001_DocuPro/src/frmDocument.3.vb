@@ -96,7 +96,11 @@ Partial Public Class frmDocument
                 SaveCollateral(con, trans)
                 If IsLicensedFor("XF") Then SaveCustomFieldValues(con, trans)
             End If
-            If Not bSkipImageSave Then SaveImages(con, trans)
+            If Not bSkipImageSave Then
+                ' The page on screen keeps what was drawn on it since it was loaded.
+                If iCurrentImage > 0 Then CacheCurrentAnnotations(iCurrentImage)
+                SaveImages(con, trans)
+            End If
 
             Select Case If(wasNew, DocOpenSource.Grid, OpenedFrom)
                 Case DocOpenSource.IndexQueue

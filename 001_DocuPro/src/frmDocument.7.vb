@@ -137,7 +137,7 @@ Partial Public Class frmDocument
             ' these as they were.
             If tInstrument.Primary = True Then
                 sMainInstrument = tInstrument.Instrument
-                cboInstrument.SelectedValue = tInstrument.InstrumentID
+                cboInstrument.SelectedValue = CInt(tInstrument.InstrumentID)
                 txtBook.Text = tInstrument.Book
                 VolCertTextBox.Text = tInstrument.VolCert
                 ' A stored page of "0" means no page and is shown blank.

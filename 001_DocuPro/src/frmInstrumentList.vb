@@ -12,7 +12,7 @@ Public Class frmInstrumentList
 
     Protected Overrides Function BuildReport() As DataDynamics.ActiveReports.ActiveReport
         PreviewTitle = "Instrument Type List Preview"
-        Dim dt = ReportTable("SELECT Instruments.Name, Instruments.Code, BookTypes.Name AS BookType, Instruments.Party1, Instruments.Party2, " &
+        Dim dt = ReportTable("SELECT Instruments.Name, Instruments.Code, BookTypes.TypeName AS BookType, Instruments.Party1, Instruments.Party2, " &
             "CASE WHEN Instruments.Active = <TRUE /> THEN 'Yes' ELSE 'No' END AS ActiveText, " &
             "CASE WHEN Instruments.Restricted = <TRUE /> THEN 'Yes' ELSE 'No' END AS RestrictedText FROM Instruments " &
             "LEFT JOIN BookTypes ON Instruments.BookTypeID = BookTypes.BookTypeID " &

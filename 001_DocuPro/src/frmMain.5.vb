@@ -66,7 +66,9 @@ Partial Public Class frmMain
             ' Cancel closes the main form and leaves Load. Nothing after this runs, so no
             ' notification subscription or alert handlers are set up.
             If login.ShowDialog(Me) = Windows.Forms.DialogResult.Cancel Then
-                Me.Close()
+                ' Closed once Load has returned: Mono disposes a form closed inside Load and then
+                ' fails to show it.
+                BeginInvoke(New MethodInvoker(AddressOf Close))
                 Exit Sub
             End If
             UpdateStatusBar()

@@ -47,7 +47,8 @@ Partial Public Class frmMain
         tbbQuickSearchButton.Enabled = fStart.navDocuments.Enabled
         fStart.linkWelcomeFindDocs.Enabled = fStart.navDocuments.Enabled
 
-        fStart.navWorkflow.Enabled = CurrentUser.HasRights("wf_access")
+        ' Unlicensed, the pane stays as LicenseCheck left it, also when a change of user runs this again.
+        fStart.navWorkflow.Enabled = CurrentUser.HasRights("wf_access") And IsLicensedFor("WF")
         fStart.navWorkflow.Listed = fStart.navWorkflow.Enabled
         tbbViewWorkflow.Enabled = fStart.navWorkflow.Enabled
 

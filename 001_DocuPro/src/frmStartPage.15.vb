@@ -138,6 +138,12 @@ Partial Public Class frmStartPage
         ShowWaiting(BirthDeathSearchingControl, BirthDeathGrid)
     End Sub
 
+    Private Sub BirthDeathSearchBar_BarResize(ByVal height As Integer) Handles BirthDeathSearchBar.BarResize
+        ' The grid docked below the bar moves as the bar opens or closes; an overlay showing over
+        ' the grid moves with it.
+        If BirthDeathSearchingControl.Visible Then ShowWaiting(BirthDeathSearchingControl, BirthDeathGrid)
+    End Sub
+
     Private Sub SearchBirthDeathLinkLabel_LinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles SearchBirthDeathLinkLabel.LinkClicked
         BirthDeathSearchBar.ShowBar()
         ' Clearing the view selection means a refresh keeps the search criteria instead of a date

@@ -699,7 +699,7 @@ Namespace DevExpress.XtraGrid.Views.Base
         ''' <summary>Creates one visible column per field of the data source, replacing the columns there were.</summary>
         Public Overrides Sub PopulateColumns()
             If mRows Is Nothing Then ResolveSource()
-            PopulateColumns(mRows)
+            PopulateColumns(If(mSourceList, mRows))
         End Sub
 
         ''' <summary>Creates one visible column per field of a data source (table, view or list), replacing the columns there were.</summary>

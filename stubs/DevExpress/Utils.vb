@@ -88,7 +88,7 @@ Namespace DevExpress.Utils
         End Property
         Public Property Font As Font
             Get
-                Return mFont
+                Return If(mFont, Control.DefaultFont)
             End Get
             Set(ByVal value As Font)
                 mFont = value

@@ -1,7 +1,7 @@
 ' Stand-in for System.Data.OleDb.OleDbCommand and its parameters, written from the calls in DocuPro:
 ' translates the T-SQL (TSqlTranslator), binds ? markers by position and @name markers by name, and
-' runs it on the connection's SQLite database. Dates bind as text in TSqlTranslator.DateFormat,
-' booleans as 1/0, decimals as doubles.
+' runs it on the connection's SQLite database. Dates, and text that SQL Server would read as a date,
+' bind as text in TSqlTranslator.DateFormat; booleans as 1/0, decimals as doubles.
 Imports System.Collections.Generic
 Imports System.Data.Common
 Imports System.Globalization
@@ -146,6 +146,7 @@ Namespace Global.System.Data.OleDb
             If TypeOf v Is Boolean Then Return If(CBool(v), 1L, 0L)
             If TypeOf v Is Decimal Then Return CDbl(v)
             If TypeOf v Is Char Then Return CStr(v)
+            If TypeOf v Is String Then Return TSqlTranslator.NormalizeDateText(CStr(v))
             If TypeOf v Is Guid Then Return v.ToString()
             If TypeOf v Is [Enum] Then Return Convert.ToInt64(v)
             If v.GetType().FullName = "System.Data.Linq.Binary" Then Return v.GetType().GetMethod("ToArray").Invoke(v, Nothing)

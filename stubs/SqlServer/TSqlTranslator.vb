@@ -128,15 +128,22 @@ Namespace Global.System.Data.OleDb
         ' A date written in a string literal as SQL Server reads it (m/d/yyyy [h:mm[:ss] [AM]] or
         ' yyyy-mm-dd [hh:mm[:ss]]) becomes the stored date form; other literals stay.
         Private Function NormalizeDateLiteral(lit As String) As String
-            Dim body As String = lit.Substring(1, lit.Length - 2).Trim()
+            Dim body As String = lit.Substring(1, lit.Length - 2)
+            Dim d As String = NormalizeDateText(body)
+            Return If(d Is body, lit, "'" & d & "'")
+        End Function
+
+        ' The same for a text parameter's value: SQL Server converts it when it meets a datetime.
+        Friend Function NormalizeDateText(text As String) As String
+            Dim body As String = text.Trim()
             Dim d As DateTime
             If UsDate.IsMatch(body) AndAlso DateTime.TryParse(body, CultureInfo.GetCultureInfo("en-US"), DateTimeStyles.None, d) Then
-                Return "'" & d.ToString(DateFormat, CultureInfo.InvariantCulture) & "'"
+                Return d.ToString(DateFormat, CultureInfo.InvariantCulture)
             End If
             If IsoDate.IsMatch(body) AndAlso DateTime.TryParse(body, CultureInfo.InvariantCulture, DateTimeStyles.None, d) Then
-                Return "'" & d.ToString(DateFormat, CultureInfo.InvariantCulture) & "'"
+                Return d.ToString(DateFormat, CultureInfo.InvariantCulture)
             End If
-            Return lit
+            Return text
         End Function
 
         Private Function IsText(t As Token, isTextParameter As Func(Of String, Boolean)) As Boolean

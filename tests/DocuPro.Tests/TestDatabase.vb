@@ -25,6 +25,12 @@ Friend Module TestDatabase
         program.GetType("DocuPro.modMain").GetField("_sharedConnection", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static).SetValue(Nothing, Activator.CreateInstance(program.GetType("System.Data.OleDb.OleDbConnection")))
         modMain.CurrentUser = New cUser
         modMain.ConnectedToDB = modMain.SetDatabase(folder, "docupro")
+        modMain.CurrentConnectionInfo = New DatabaseConnectionInfo With {.Name = "Test", .Server = folder, .Database = "docupro", .IsDefault = True}
+        ' The start page joins each module to the database the program connected to.
+        CSA.Titles.DataManager.InitializeConnection(folder, "docupro")
+        Tyler.BirthAndDeath.DataManager.InitializeConnection(folder, "docupro")
+        MarriageLicenseModule.EntityDataManager.InitializeConnection(folder, "docupro")
+        AutoTorrensModule.Model.Data.DataManager.InitializeConnection(folder, "docupro")
         modMain.CurrentUser.Login("docupro", "", False)
         Return folder
     End Function

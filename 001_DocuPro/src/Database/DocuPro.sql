@@ -1219,7 +1219,7 @@ INSERT INTO [Keys] ([KeyID], [KeyName]) VALUES ('x_userman', 'x_userman');
 INSERT INTO [RoleKeys] ([RoleID], [KeyID]) SELECT 1, [KeyID] FROM [Keys];
 
 -- One department and one cash drawer, so documents and receipts can be entered.
-INSERT INTO [Departments] ([DeptID], [DeptName], [DeptCode], [Active], [DocNumberFormat], [UseAutoNumber], [UseAutoNumberDirectIndex], [NextAvailNumber]) VALUES (1, 'Recording', 'REC', 1, '[inc]', 1, 1, 1);
+INSERT INTO [Departments] ([DeptID], [DeptName], [DeptCode], [Active], [DocNumberFormat], [UseAutoNumber], [UseAutoNumberDirectIndex], [NextAvailNumber], [ExportToNDRIN]) VALUES (1, 'Recording', 'REC', 1, '[inc]', 1, 1, 1, 0);
 INSERT INTO [CashDrawers] ([CashDrawerID], [Name], [Active], [DeptID]) VALUES (1, 'Drawer 1', 1, 1);
 
 -- The administrator "docupro". Passwords are stored as GetMD5Hash of the entered text; an empty

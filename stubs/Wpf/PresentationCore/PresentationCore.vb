@@ -1,6 +1,7 @@
 ' Run-time stand-in for WPF's PresentationCore on Mono (which has none): a plain, inert UIElement/Visual
-' base for hosted WPF elements and the alert sound player that frmMain makes (frmMain.2.vb, frmMain.5.vb
-' accessPlayer: Open, Position, Play). Put on MONO_PATH at run time only; never referenced by the build.
+' base for hosted WPF elements, the routed-event and brush types their fields and handlers name, and the
+' alert sound player that frmMain makes (frmMain.2.vb, frmMain.5.vb accessPlayer: Open, Position, Play).
+' Put on MONO_PATH at run time only; never referenced by the build.
 
 <Assembly: System.Reflection.AssemblyVersion("4.0.0.0")>
 <Assembly: System.Reflection.AssemblyFileVersion("4.0.0.0")>
@@ -52,6 +53,85 @@ Namespace System.Windows
         Inherits System.Windows.Media.Visual
 
         Public Property Visibility As Visibility = Visibility.Visible
+        Public Property IsEnabled As Boolean = True
+
+        Public Event GotFocus As RoutedEventHandler
+        Public Event LostFocus As RoutedEventHandler
+        Public Event KeyDown As System.Windows.Input.KeyEventHandler
+        Public Event PreviewKeyDown As System.Windows.Input.KeyEventHandler
+        Public Event MouseUp As System.Windows.Input.MouseButtonEventHandler
+        Public Event MouseDown As System.Windows.Input.MouseButtonEventHandler
+        Public Event MouseLeftButtonUp As System.Windows.Input.MouseButtonEventHandler
+
+        Public Function Focus() As Boolean
+            Return False
+        End Function
+    End Class
+
+    Public Enum TextWrapping
+        WrapWithOverflow
+        NoWrap
+        Wrap
+    End Enum
+
+    Public Enum TextTrimming
+        None
+        CharacterEllipsis
+        WordEllipsis
+    End Enum
+
+    ''' <summary>Names a routed event; nothing is routed here.</summary>
+    Public NotInheritable Class RoutedEvent
+    End Class
+
+    Public Class RoutedEventArgs
+        Inherits EventArgs
+
+        Public Sub New()
+        End Sub
+
+        Public Sub New(routedEvent As RoutedEvent)
+            Me.RoutedEvent = routedEvent
+        End Sub
+
+        Public Sub New(routedEvent As RoutedEvent, source As Object)
+            Me.RoutedEvent = routedEvent
+            Me.Source = source
+        End Sub
+
+        Public Property RoutedEvent As RoutedEvent
+        Public Property Source As Object
+        Public Property Handled As Boolean
+    End Class
+
+    Public Delegate Sub RoutedEventHandler(sender As Object, e As RoutedEventArgs)
+
+End Namespace
+
+Namespace System.Windows.Input
+
+    Public Class KeyEventArgs
+        Inherits System.Windows.RoutedEventArgs
+    End Class
+
+    Public Delegate Sub KeyEventHandler(sender As Object, e As KeyEventArgs)
+
+    Public Class MouseEventArgs
+        Inherits System.Windows.RoutedEventArgs
+    End Class
+
+    Public Class MouseButtonEventArgs
+        Inherits MouseEventArgs
+    End Class
+
+    Public Delegate Sub MouseButtonEventHandler(sender As Object, e As MouseButtonEventArgs)
+
+End Namespace
+
+Namespace System.Windows.Media
+
+    Public MustInherit Class Brush
+        Inherits System.Windows.DependencyObject
     End Class
 
 End Namespace

@@ -1,8 +1,9 @@
 ' Run-time stand-in for WPF's PresentationFramework on Mono (which has none): plain, inert element types
-' (FrameworkElement, Control, ContentControl, UserControl, ItemsControl, ListBox) and
+' (FrameworkElement, the controls, panels and text elements the views name) and
 ' Application.LoadComponent, so that a WPF user control hosted in a Windows Forms window (the start
-' page's NewsList, frmStartPage.2.Designer.vb) can be constructed and its list given items
-' (frmStartPage.6.vb LoadNews). Put on MONO_PATH at run time only; never referenced by the build.
+' page's NewsList, frmStartPage.2.Designer.vb; the document search's views, frmDocSearch.Designer.vb)
+' can be constructed and given its items and values (frmStartPage.6.vb LoadNews, Vroosl.BuildCells).
+' Put on MONO_PATH at run time only; never referenced by the build.
 
 <Assembly: System.Reflection.AssemblyVersion("4.0.0.0")>
 <Assembly: System.Reflection.AssemblyFileVersion("4.0.0.0")>
@@ -11,6 +12,73 @@ Namespace System.Windows
 
     Public Class FrameworkElement
         Inherits UIElement
+
+        Public Event Loaded As RoutedEventHandler
+
+        Public Property Name As String = ""
+        Public Property DataContext As Object
+        Public Property Margin As Thickness
+        Public Property Width As Double = Double.NaN
+        Public Property Height As Double = Double.NaN
+        Public Shared ReadOnly TagProperty As DependencyProperty = DependencyProperty.Register("Tag", GetType(Object), GetType(FrameworkElement))
+
+        Public Property Tag As Object
+            Get
+                Return GetValue(TagProperty)
+            End Get
+            Set(value As Object)
+                SetValue(TagProperty, value)
+            End Set
+        End Property
+
+        ''' <summary>There is no template to build here.</summary>
+        Public Function ApplyTemplate() As Boolean
+            Return False
+        End Function
+    End Class
+
+    Public Class FrameworkContentElement
+        Inherits System.Windows.DependencyObject
+    End Class
+
+    Public Structure Thickness
+        Public Sub New(uniformLength As Double)
+            Left = uniformLength : Top = uniformLength : Right = uniformLength : Bottom = uniformLength
+        End Sub
+
+        Public Sub New(left As Double, top As Double, right As Double, bottom As Double)
+            Me.Left = left : Me.Top = top : Me.Right = right : Me.Bottom = bottom
+        End Sub
+
+        Public Property Left As Double
+        Public Property Top As Double
+        Public Property Right As Double
+        Public Property Bottom As Double
+    End Structure
+
+    <Flags>
+    Public Enum FrameworkPropertyMetadataOptions
+        None = 0
+        BindsTwoWayByDefault = 256
+    End Enum
+
+    Public Class FrameworkPropertyMetadata
+        Inherits PropertyMetadata
+
+        Public Sub New(defaultValue As Object, flags As FrameworkPropertyMetadataOptions, propertyChangedCallback As PropertyChangedCallback)
+            MyBase.New(defaultValue, propertyChangedCallback)
+        End Sub
+
+        Public Sub New(defaultValue As Object, flags As FrameworkPropertyMetadataOptions)
+            MyBase.New(defaultValue)
+        End Sub
+
+        Public Sub New(defaultValue As Object, propertyChangedCallback As PropertyChangedCallback)
+            MyBase.New(defaultValue, propertyChangedCallback)
+        End Sub
+    End Class
+
+    Public Class DataTemplate
     End Class
 
     Public Class Application
@@ -43,14 +111,181 @@ Namespace System.Windows
 
 End Namespace
 
+Namespace System.ComponentModel
+
+    Public NotInheritable Class DesignerProperties
+        Private Sub New()
+        End Sub
+
+        ''' <summary>Never in a designer here.</summary>
+        Public Shared Function GetIsInDesignMode(element As System.Windows.DependencyObject) As Boolean
+            Return False
+        End Function
+    End Class
+
+End Namespace
+
 Namespace System.Windows.Controls
 
     Public Class Control
         Inherits FrameworkElement
+
+        Public Property Foreground As System.Windows.Media.Brush
+        Public Property Background As System.Windows.Media.Brush
     End Class
+
+    ''' <summary>The children of a panel; kept in order, shown nowhere.</summary>
+    Public Class UIElementCollection
+        Implements Collections.IEnumerable
+
+        Private ReadOnly _items As New Collections.Generic.List(Of UIElement)
+
+        Public Function Add(element As UIElement) As Integer
+            _items.Add(element)
+            Return _items.Count - 1
+        End Function
+
+        Public Sub Remove(element As UIElement)
+            _items.Remove(element)
+        End Sub
+
+        Public Sub Clear()
+            _items.Clear()
+        End Sub
+
+        Public ReadOnly Property Count As Integer
+            Get
+                Return _items.Count
+            End Get
+        End Property
+
+        Default Public ReadOnly Property Item(index As Integer) As UIElement
+            Get
+                Return _items(index)
+            End Get
+        End Property
+
+        Public Function GetEnumerator() As Collections.IEnumerator Implements Collections.IEnumerable.GetEnumerator
+            Return _items.GetEnumerator()
+        End Function
+    End Class
+
+    Public MustInherit Class Panel
+        Inherits FrameworkElement
+
+        Public ReadOnly Property Children As New UIElementCollection
+    End Class
+
+    Public Class Grid
+        Inherits Panel
+    End Class
+
+    Public Class ColumnDefinition
+        Inherits FrameworkContentElement
+    End Class
+
+    Public Class Decorator
+        Inherits FrameworkElement
+
+        Public Property Child As UIElement
+    End Class
+
+    Public Class Border
+        Inherits Decorator
+    End Class
+
+    Public Class StackPanel
+        Inherits Panel
+    End Class
+
+    Public Class Image
+        Inherits FrameworkElement
+    End Class
+
+    Public Class ContextMenu
+        Inherits ItemsControl
+    End Class
+
+    Public Class TextBlock
+        Inherits FrameworkElement
+
+        Public Property Text As String = ""
+    End Class
+
+    Public Class Label
+        Inherits ContentControl
+    End Class
+
+    Public Class HeaderedContentControl
+        Inherits ContentControl
+
+        Public Property Header As Object
+    End Class
+
+    Public Class ToolTip
+        Inherits ContentControl
+
+        Public Property IsOpen As Boolean
+        Public Property PlacementTarget As UIElement
+    End Class
+
+    Public Class GroupBox
+        Inherits HeaderedContentControl
+    End Class
+
+    Public Class ScrollViewer
+        Inherits ContentControl
+    End Class
+
+    Public Class Button
+        Inherits Primitives.ButtonBase
+    End Class
+
+    Public Class RadioButton
+        Inherits Primitives.ToggleButton
+    End Class
+
+    Public Class TextBox
+        Inherits Primitives.TextBoxBase
+
+        Public Property Text As String = ""
+    End Class
+
+    Public Class ComboBox
+        Inherits Primitives.Selector
+
+        Public Property Text As String = ""
+    End Class
+
+    Public Class DataGrid
+        Inherits Primitives.Selector
+    End Class
+
+    Public Class SelectionChangedEventArgs
+        Inherits RoutedEventArgs
+
+        Public Sub New(id As RoutedEvent, removedItems As Collections.IList, addedItems As Collections.IList)
+            MyBase.New(id)
+            Me.RemovedItems = removedItems
+            Me.AddedItems = addedItems
+        End Sub
+
+        Public ReadOnly Property AddedItems As Collections.IList
+        Public ReadOnly Property RemovedItems As Collections.IList
+    End Class
+
+    Public Enum SelectionMode
+        [Single]
+        Multiple
+        Extended
+    End Enum
+
+    Public Delegate Sub SelectionChangedEventHandler(sender As Object, e As SelectionChangedEventArgs)
 
     Public Class ContentControl
         Inherits Control
+
+        Public Shared ReadOnly ContentProperty As DependencyProperty = DependencyProperty.Register("Content", GetType(Object), GetType(ContentControl))
 
         Public Property Content As Object
     End Class
@@ -67,7 +302,130 @@ Namespace System.Windows.Controls
     End Class
 
     Public Class ListBox
+        Inherits Primitives.Selector
+    End Class
+
+End Namespace
+
+Namespace System.Windows.Controls.Primitives
+
+    Public MustInherit Class ButtonBase
+        Inherits ContentControl
+
+        Public Event Click As RoutedEventHandler
+    End Class
+
+    Public Class ToggleButton
+        Inherits ButtonBase
+
+        Public Property IsChecked As Boolean? = False
+        Public Event Checked As RoutedEventHandler
+        Public Event Unchecked As RoutedEventHandler
+    End Class
+
+    Public MustInherit Class TextBoxBase
+        Inherits Control
+    End Class
+
+    ''' <summary>Items with a selection; the selection is kept and shown nowhere.</summary>
+    Public MustInherit Class Selector
         Inherits ItemsControl
+
+        Public Shared ReadOnly SelectionChangedEvent As New RoutedEvent
+
+        Public Property SelectedIndex As Integer = -1
+        Public Property SelectedItem As Object
+        Public Property SelectedValue As Object
+
+        Private _selectionChanged As SelectionChangedEventHandler
+
+        Public Custom Event SelectionChanged As SelectionChangedEventHandler
+            AddHandler(value As SelectionChangedEventHandler)
+                _selectionChanged = CType([Delegate].Combine(_selectionChanged, value), SelectionChangedEventHandler)
+            End AddHandler
+            RemoveHandler(value As SelectionChangedEventHandler)
+                _selectionChanged = CType([Delegate].Remove(_selectionChanged, value), SelectionChangedEventHandler)
+            End RemoveHandler
+            RaiseEvent(sender As Object, e As SelectionChangedEventArgs)
+                If _selectionChanged IsNot Nothing Then _selectionChanged(sender, e)
+            End RaiseEvent
+        End Event
+    End Class
+
+    Public Class UniformGrid
+        Inherits Panel
+
+        Public Property Rows As Integer
+        Public Property Columns As Integer
+    End Class
+
+End Namespace
+
+Namespace System.Windows.Data
+
+    ''' <summary>A binding's path, kept; nothing is bound here.</summary>
+    Public Class Binding
+        Public Sub New()
+        End Sub
+
+        Public Sub New(path As String)
+            Me.Path = New PropertyPath(path)
+        End Sub
+
+        Public Property Path As PropertyPath
+    End Class
+
+    Public Class BindingExpression
+        ''' <summary>Nothing is bound here, so there is nothing to read again.</summary>
+        Public Sub UpdateTarget()
+        End Sub
+    End Class
+
+    Public NotInheritable Class BindingOperations
+        Private Sub New()
+        End Sub
+
+        Public Shared Function GetBindingExpression(target As DependencyObject, dp As DependencyProperty) As BindingExpression
+            Return New BindingExpression
+        End Function
+    End Class
+
+End Namespace
+
+Namespace System.Windows
+
+    Public NotInheritable Class PropertyPath
+        Public Sub New(path As String, ParamArray pathParameters As Object())
+            Me.Path = path
+        End Sub
+
+        Public Property Path As String
+    End Class
+
+End Namespace
+
+Namespace System.Windows.Media.Animation
+
+    ''' <summary>An animation of the view; never runs here.</summary>
+    Public Class Storyboard
+        Public Event Completed As EventHandler
+
+        Public Sub Begin()
+        End Sub
+    End Class
+
+End Namespace
+
+Namespace System.Windows.Shapes
+
+    Public MustInherit Class Shape
+        Inherits FrameworkElement
+
+        Public Property Fill As System.Windows.Media.Brush
+    End Class
+
+    Public Class Rectangle
+        Inherits Shape
     End Class
 
 End Namespace

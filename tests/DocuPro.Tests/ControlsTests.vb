@@ -1,0 +1,161 @@
+Imports System.Drawing
+Imports Xunit
+
+' The control rules the windows rest on, through the program's forms: the main window's bar with
+' an MDI child's bar merged into it, the start page's grids read by its own code.
+Public Class ControlsTests
+
+    Private Shared ReadOnly answered As New List(Of Form)
+
+    ''' <summary>Answers the modal windows the code opens while the test waits: the login window as the
+    ''' administrator, any other (a message box) is recorded and answered No.</summary>
+    Private Shared Function Answering(ByVal asked As List(Of String)) As Timer
+        Dim t As New Timer With {.Interval = 100}
+        AddHandler t.Tick, Sub()
+                               For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+                                   If Not f.Modal OrElse f.DialogResult <> DialogResult.None Then Continue For
+                                   asked.Add(f.GetType.Name)
+                                   answered.Add(f)
+                                   If TypeOf f Is frmLogin Then
+                                       CType(f, frmLogin).txtUserName.Text = "docupro"
+                                       CType(f, frmLogin).btnOK.PerformClick()
+                                   Else
+                                       f.DialogResult = DialogResult.No
+                                   End If
+                               Next
+                           End Sub
+        t.Start()
+        Return t
+    End Function
+
+    ''' <summary>The main window as Main opens it, with the administrator signed in at the login window.</summary>
+    Private Shared Function OpenMain(ByVal asked As List(Of String)) As frmMain
+        Dim main As New frmMain
+        modMain.MainForm = main
+        main.fSplash = New frmSplash
+        Using Answering(asked)
+            main.Show()
+            Application.DoEvents()
+        End Using
+        Return main
+    End Function
+
+    ''' <summary>Closes the main window and lets go of it and of the windows answered, as the program's exit does.</summary>
+    Private Shared Sub CloseMain(ByVal main As frmMain)
+        Using Answering(New List(Of String))
+            main.Close()
+        End Using
+        main.Dispose()
+        main.fSplash.Dispose()
+        For Each f In answered
+            f.Dispose()
+        Next
+        answered.Clear()
+        modMain.MainForm = Nothing
+        ' Forms let go of are finalized while the display is still open.
+        GC.Collect()
+        GC.WaitForPendingFinalizers()
+    End Sub
+
+    ''' <summary>The tool strip items shown on a form's own bars.</summary>
+    Private Shared Function BarButtons(ByVal f As Control) As List(Of ToolStripItem)
+        Dim items As New List(Of ToolStripItem)
+        For Each c As Control In f.Controls
+            If TypeOf c Is ToolStrip AndAlso c.Visible Then items.AddRange(CType(c, ToolStrip).Items.Cast(Of ToolStripItem))
+            If Not TypeOf c Is Form Then items.AddRange(BarButtons(c))
+        Next
+        Return items
+    End Function
+
+    <Fact>
+    Public Sub AChildWindowsBarIsMergedIntoTheMainBarWhileItIsOpen()
+        TestDatabase.Connect()
+        Dim asked As New List(Of String)
+        Dim main = OpenMain(asked)
+        Try
+            Assert.Equal({"frmLogin"}, asked)
+            Dim captions = Function() BarButtons(main).Select(Function(i) i.Text).ToList()
+            ' The start page's bar (Preview) shows on the main bar.
+            Assert.Contains("Preview", captions())
+
+            ' Direct indexing opens a document window: its menu bar replaces the start page's until it closes.
+            Using Answering(asked)
+                main.tbbBackIndex.PerformClick()
+                Application.DoEvents()
+                Dim doc = main.MdiChildren.OfType(Of frmDocument).Single()
+                Assert.Contains(doc.mnuDocument.Caption, captions())
+                Assert.DoesNotContain("Preview", captions())
+                doc.Close()
+                Application.DoEvents()
+                Assert.Contains("Preview", captions())
+                Assert.DoesNotContain(doc.mnuDocument.Caption, captions())
+            End Using
+        Finally
+            CloseMain(main)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub TheWorkflowListShowsOpenTasksWithTheirCheckoutsAndKeepsFocusWhenOneIsDone()
+        TestDatabase.Connect()
+        TestDatabase.Scalar("INSERT INTO Instruments (Name, Code, Active) VALUES ('Warranty Deed', 'WD', 1)")
+        Dim instrument = TestDatabase.Scalar("SELECT MAX(InstrumentID) FROM Instruments")
+        Dim docs As New List(Of Integer)
+        For i As Integer = 1 To 3
+            TestDatabase.Scalar("INSERT INTO Documents (DocNumber, DepartmentID, RecordDateTime, CreatorID) VALUES (?, 1, ?, 1)", "100" & i, Today.AddHours(8 + i))
+            docs.Add(CInt(TestDatabase.Scalar("SELECT MAX(DocID) FROM Documents")))
+            TestDatabase.Scalar("INSERT INTO DocInstruments (DocID, InstrumentID, IsPrimary) VALUES (?, ?, 1)", docs.Last, instrument)
+            TestDatabase.Scalar("INSERT INTO EventLog (Title, ItemType, ItemID, WorkflowTaskID) VALUES ('Scanned', 2, ?, 2)", docs.Last)
+        Next
+        ' The first is checked out to the user; the second's checkout has lapsed.
+        TestDatabase.Scalar("INSERT INTO DocumentCheckout (DocID, UserID, Expires, CheckedIn) VALUES (?, 1, ?, 0)", docs(0), Now.AddHours(1))
+        TestDatabase.Scalar("INSERT INTO DocumentCheckout (DocID, UserID, Expires, CheckedIn) VALUES (?, 1, ?, 0)", docs(1), Now.AddHours(-1))
+
+        Dim asked As New List(Of String)
+        Dim main = OpenMain(asked)
+        Try
+            ' The workflow pane is licensed: its list is loaded as selecting a task there loads it.
+            Dim page = main.fStart
+            page.LoadWorkflow(2)
+            Dim view = page.gvWorkflow
+            Assert.Equal(3, view.RowCount)
+            Assert.Equal(docs, Enumerable.Range(0, 3).Select(Function(r) CInt(view.GetRowCellValue(view.GetVisibleRowHandle(r), "DocID"))).ToList())
+            Assert.Equal(1, CInt(view.GetRowCellValue(view.GetVisibleRowHandle(0), "CheckoutUserID")))
+            Assert.True(IsDBNull(view.GetRowCellValue(view.GetVisibleRowHandle(1), "CheckoutUserID")))
+
+            ' Finishing the middle task (as the document window does) leaves the focus on the next one.
+            view.FocusedRowHandle = view.GetVisibleRowHandle(1)
+            Assert.True(page.RemoveWorkflowTask(docs(1)))
+            Assert.Equal(2, view.RowCount)
+            Assert.Equal(docs(2), CInt(view.GetRowCellValue(view.FocusedRowHandle, "DocID")))
+        Finally
+            CloseMain(main)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub AReportOverSeveralPagesNumbersItsPagesAndShadesEveryOtherRow()
+        TestDatabase.Connect()
+        Dim data As New DataTable
+        For Each c In {"Number", "IssueDate", "OwnerName", "Year", "Make1", "Body", "VIN"}
+            data.Columns.Add(c)
+        Next
+        For i As Integer = 1 To 80
+            data.Rows.Add(CStr(5000 + i), "3/2/2024", "ACME MOTORS", "2020", "FORD", "PK", "VIN" & i)
+        Next
+        Dim report As New DealersTitleReport With {.DataSource = data, .CriteriaString = "March 2024"}
+        report.Run()
+
+        Dim pages = report.Document.Pages.Cast(Of DataDynamics.ActiveReports.Document.Page).ToList()
+        Dim texts = Function(p As DataDynamics.ActiveReports.Document.Page) p.Items.OfType(Of DataDynamics.ActiveReports.Document.TextItem).Select(Function(t) t.Text).ToList()
+        Assert.True(pages.Count > 1)
+        For i As Integer = 1 To pages.Count
+            Assert.Contains("Page " & i & " of " & pages.Count, texts(pages(i - 1)))
+        Next
+        Assert.Contains("5080", texts(pages.Last))
+        Assert.Equal("80", texts(pages.Last).SkipWhile(Function(t) t <> "Number of Titles:").ElementAt(1))
+        Dim gray = pages.SelectMany(Function(p) p.Items.OfType(Of DataDynamics.ActiveReports.Document.RectItem)).Count(Function(r) r.Fill.ToArgb = Color.FromArgb(220, 220, 220).ToArgb)
+        Assert.Equal(40, gray)
+    End Sub
+
+End Class

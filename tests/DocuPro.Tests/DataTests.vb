@@ -1,0 +1,68 @@
+Imports Xunit
+
+' The data rules the jobs rest on, through the program's own queries: T-SQL translated for the
+' database (TOP 1, RIGHT, string +, dates given as text), LINQ to SQL queries and SubmitChanges
+' (document check-out and check-in), and a failed connection reaching the caller.
+Public Class DataTests
+
+    Private Shared Function AddDocument(number As String, recorded As Date) As Integer
+        TestDatabase.Scalar("INSERT INTO Documents (DocNumber, DepartmentID, RecordDateTime) VALUES (?, 1, ?)", number, recorded)
+        Return CInt(TestDatabase.Scalar("SELECT MAX(DocID) FROM Documents"))
+    End Function
+
+    <Fact>
+    Public Sub ADocumentIsCheckedOutOnceAndCheckedInByItsHolder()
+        TestDatabase.Connect()
+        Dim doc As Integer = AddDocument("1001", #1/15/2008 9:00:00 AM#)
+        Assert.False(modMain.IsDocCheckedOut(doc))
+        Assert.True(modMain.CheckoutDoc(doc))
+        Assert.True(modMain.IsDocCheckedOut(doc))
+        Assert.True(modMain.DocCheckedOutToMe(doc))
+        Assert.False(modMain.CheckoutDoc(doc))
+        Assert.True(modMain.CheckInDoc(doc))
+        Assert.False(modMain.IsDocCheckedOut(doc))
+        Assert.Equal(0L, CLng(TestDatabase.Scalar("SELECT COUNT(*) FROM DocumentCheckout")))
+    End Sub
+
+    <Fact>
+    Public Sub AnotherUsersCheckoutHoldsTheDocumentUntilItExpires()
+        TestDatabase.Connect()
+        TestDatabase.Scalar("INSERT INTO Users (UserName, FullName, Password, Active) VALUES ('clerk', 'A Clerk', '', 1)")
+        Dim clerk As Integer = CInt(TestDatabase.Scalar("SELECT UserID FROM Users WHERE UserName = 'clerk'"))
+        Dim held As Integer = AddDocument("1001", Now)
+        Dim lapsed As Integer = AddDocument("1002", Now)
+        TestDatabase.Scalar("INSERT INTO DocumentCheckout (DocID, UserID, Expires, CheckedIn) VALUES (?, ?, ?, 0)", held, clerk, Now.AddMinutes(30))
+        TestDatabase.Scalar("INSERT INTO DocumentCheckout (DocID, UserID, Expires, CheckedIn) VALUES (?, ?, ?, 0)", lapsed, clerk, Now.AddMinutes(-30))
+
+        Assert.True(modMain.DocCheckedOutToOther(held, False))
+        Assert.False(modMain.CheckoutDoc(held))
+        Assert.False(modMain.IsDocCheckedOut(lapsed))
+        ' Checking in any document clears every lapsed checkout, and only those.
+        Assert.True(modMain.CheckInDoc(held))
+        Assert.Equal(1L, CLng(TestDatabase.Scalar("SELECT COUNT(*) FROM DocumentCheckout WHERE DocID = ?", held)))
+        Assert.Equal(0L, CLng(TestDatabase.Scalar("SELECT COUNT(*) FROM DocumentCheckout WHERE DocID = ?", lapsed)))
+    End Sub
+
+    <Fact>
+    Public Sub ThePreviousDocumentIsTheLatestLowerNumberRecordedByTheGivenTime()
+        TestDatabase.Connect()
+        Dim d99 As Integer = AddDocument("99", #1/10/2008 10:00:00 AM#)
+        Dim d123 As Integer = AddDocument("123", #1/15/2008 9:00:00 AM#)
+        AddDocument("120", #1/16/2008 9:00:00 AM#)
+        AddDocument("130", #1/14/2008 9:00:00 AM#)
+        ' The document window passes its date and time boxes as text, as the user's culture shows them.
+        Assert.Equal(d123, modMain.GetPrevDocID("124", #1/15/2008 10:00:00 AM#.ToString(), 1))
+        Assert.Equal(d99, modMain.GetPrevDocID("124", #1/15/2008 8:00:00 AM#.ToString(), 1))
+        Assert.Equal(0, modMain.GetPrevDocID("99", #1/15/2008 8:00:00 AM#.ToString(), 1))
+    End Sub
+
+    <Fact>
+    Public Sub AMissingDatabaseIsRefusedAndNotCreated()
+        Dim folder As String = TestDatabase.Connect()
+        Assert.False(modMain.SetDatabase(folder, "nosuchdb"))
+        Assert.False(IO.File.Exists(IO.Path.Combine(folder, "nosuchdb.db")))
+        Assert.True(modMain.SetDatabase(folder, "docupro"))
+        Assert.Equal("", modMain.GetOption("no_such_option"))
+    End Sub
+
+End Class

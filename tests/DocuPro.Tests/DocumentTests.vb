@@ -1,0 +1,124 @@
+Imports Xunit
+
+' The document window: index a new document, save it, reopen it; validation; copy from the previous.
+Public Class DocumentTests
+
+    ''' <summary>A fresh database with a Warranty Deed instrument in the user's department; returns its ID.</summary>
+    Friend Shared Function Prepare() As Integer
+        TestDatabase.Connect()
+        modMain.MainForm = New frmMain
+        TestDatabase.Scalar("INSERT INTO Instruments (Name, Code, IsDocumentType, Active, MortgageRegistration, Restricted, CanRelease, eRecord, PT55, Party1, Party2, BookTypeID, FieldGroupID, FileNumberGroupID, WorkflowSchemaID, ShowMainTab, ShowRelatingTab, ShowLegalsTab, ShowFeeTab, ShowExtendedTab, ShowCollateralTab, ShowAssessorTab) VALUES ('Warranty Deed', 'WD', 1, 1, 0, 0, 0, 0, 0, 'Grantor', 'Grantee', 0, 0, 0, 0, 1, 1, 1, 1, 0, 0, 0)")
+        TestDatabase.Scalar("INSERT INTO DeptInstruments (DeptID, InstrumentID, FeeStructureID) VALUES (1, 1, 0)")
+        Return 1
+    End Function
+
+    ''' <summary>A new document as Tools > Direct Indexing opens it, with instrument and record date.</summary>
+    Friend Shared Function NewDocument(instrumentId As Integer) As frmDocument
+        Dim f As New frmDocument With {.BackIndexMode = True}
+        f.NewDoc()
+        f.Show()
+        Application.DoEvents()
+        f.cboInstrument.SelectedValue = instrumentId
+        f.txtDocID.Text = "2024-0100"
+        f.RecordDatePicker.Text = "01/06/2024"
+        f.txtRecordTime.Text = "10:30 AM"
+        f.txtPages.Text = "2"
+        Return f
+    End Function
+
+    ''' <summary>Types a party into the new-row line of a party grid, cell by cell, as a clerk does.</summary>
+    Friend Shared Sub TypeParty(ple As PartyListEdit, ParamArray values As String())
+        Dim g = ple.gridParty
+        Dim r As Integer = g.Rows.Count - 1
+        For c = 0 To values.Length - 1
+            g.CurrentCell = g.Rows(r).Cells(c)
+            g.BeginEdit(False)
+            g.EditingControl.Text = values(c)
+            g.NotifyCurrentCellDirty(True)
+            g.EndEdit()
+        Next
+        g.CurrentCell = g.Rows(0).Cells(0)
+    End Sub
+
+    ''' <summary>Does what a user does in the next window of type T that opens (modal dialogs included).</summary>
+    Friend Shared Sub WhenShown(Of T As Form)(action As Action(Of T))
+        Dim timer As New Timer With {.Interval = 50}
+        AddHandler timer.Tick, Sub()
+                                   Dim dlg = Application.OpenForms.OfType(Of T).FirstOrDefault(Function(d) d.Visible)
+                                   If dlg Is Nothing Then Exit Sub
+                                   timer.Stop()
+                                   action(dlg)
+                               End Sub
+        timer.Start()
+    End Sub
+
+    Private Shared Sub Discard(f As frmDocument)
+        f.bDirty = False
+        f.Close()
+    End Sub
+
+    <Fact>
+    Public Sub ANewDocumentWithPartiesALegalAndARelatedDocumentSavesAndReopensTheSame()
+        Dim instrument = Prepare()
+        TestDatabase.Scalar("INSERT INTO Cities (CityName) VALUES ('Bismarck')")
+        TestDatabase.Scalar("INSERT INTO Documents (DocNumber, DepartmentID) VALUES ('2023-0007', 1)")
+        Dim f = NewDocument(instrument)
+        TypeParty(f.pleGrantors, "SMITH JOHN", "1 MAIN ST")
+        TypeParty(f.pleGrantees, "JONES MARY")
+        f.tabSections.SelectedTabPage = f.tabLegal
+        Application.DoEvents()
+        f.btnLegalNew.PerformClick()
+        f.cboCity.Text = "Bismarck"
+        f.txtLot.Text = "4"
+        f.txtBlock.Text = "2"
+        f.txtLegal.Text = "N2 NE4"
+        f.btnLegalAdd.PerformClick()
+        WhenShown(Of frmRelatedDoc)(Sub(d)
+                                        d.txtDocNumber.Text = "2023-0007"
+                                        d.btnOK.PerformClick()
+                                    End Sub)
+        f.AddRelated()
+        ' Two pages indexed and none scanned is a warning the clerk accepts.
+        WhenShown(Of frmWarnList)(Sub(d) d.btnOK.PerformClick())
+        Assert.True(f.SaveDoc())
+        Dim id = f.lDocID
+        Discard(f)
+        Assert.Equal(1L, CLng(TestDatabase.Scalar("SELECT COUNT(*) FROM Documents WHERE DocNumber = '2024-0100'")))
+
+        Dim again As New frmDocument
+        again.OpenDoc(id)
+        again.Show()
+        Try
+            Assert.Equal(instrument, CInt(again.cboInstrument.SelectedValue))
+            Assert.Equal(#1/6/2024#, CDate(again.RecordDatePicker.Text))
+            Assert.Equal({"SMITH JOHN|1 MAIN ST"}, again.pleGrantors.DataSource.Rows.Cast(Of DataRow).Select(Function(r) r("PartyName") & "|" & r("Address1")))
+            Assert.Equal({"JONES MARY"}, again.pleGrantees.DataSource.Rows.Cast(Of DataRow).Select(Function(r) r("PartyName") & ""))
+            Dim legal = DirectCast(again.lvwLegals.Items.Cast(Of ListViewItem).Single.Tag, modMain.LegalInfo)
+            Assert.Equal({"Bismarck", "4", "2", "N2 NE4"}, {legal.City, legal.Lot, legal.Block, legal.Legal})
+            Assert.Equal("2023-0007", again.lvwRelateTo.Items.Cast(Of ListViewItem).Single.Text)
+        Finally
+            Discard(again)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub ADocumentMissingItsRecordDateIsListedAndNotSaved()
+        Dim instrument = Prepare()
+        Dim f = NewDocument(instrument)
+        f.RecordDatePicker.Text = ""
+        TypeParty(f.pleGrantors, "SMITH JOHN")
+        Dim warnings As New List(Of String)
+        WhenShown(Of frmWarnList)(Sub(d)
+                                      warnings.AddRange(d.lvwWarnings.Items.Cast(Of ListViewItem).Select(Function(i) i.Text))
+                                      d.btnCancel.PerformClick()
+                                  End Sub)
+        Try
+            Assert.False(f.SaveDoc())
+            Assert.NotEmpty(warnings)
+            Assert.Equal(0L, CLng(TestDatabase.Scalar("SELECT COUNT(*) FROM Documents")))
+        Finally
+            Discard(f)
+        End Try
+    End Sub
+
+End Class

@@ -1,0 +1,424 @@
+Imports CSA.Titles.Domain
+Imports AutoTorrensModule.Domain
+Imports Xunit
+
+' The licensed modules (titles TL, Torrens AT, marriage licenses ML, birth and death BD): their windows
+' and controls opened directly, as the start page and frmMain open them once the licence is there.
+
+Public MustInherit Class ModuleTestBase
+
+    ''' <summary>Answers the modal windows the code opens: each one open is passed to answer while the test waits.</summary>
+    Protected Shared Function Answering(ByVal answer As Action(Of Form)) As Timer
+        Dim t As New Timer With {.Interval = 100}
+        AddHandler t.Tick, Sub()
+                               For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+                                   If f.Modal Then answer(f)
+                               Next
+                           End Sub
+        t.Start()
+        Return t
+    End Function
+
+    ''' <summary>A document instrument as Manage > Instruments stores it, every flag written.</summary>
+    Protected Shared Sub AddInstrument(ByVal id As Integer, ByVal name As String)
+        TestDatabase.Scalar("INSERT INTO Instruments (InstrumentID, Name, Code, IsDocumentType, Active, MortgageRegistration, Restricted, CanRelease, eRecord, PT55, " &
+                            "ShowMainTab, ShowRelatingTab, ShowLegalsTab, ShowFeeTab, ShowExtendedTab, ShowCollateralTab, ShowAssessorTab) VALUES (?, ?, ?, 1, 1, 0, 0, 0, 0, 0, 1, 1, 1, 1, 0, 0, 0)", id, name, name.Substring(0, 3))
+    End Sub
+
+    ''' <summary>Clicks a link of a start-page pane as the user does.</summary>
+    Protected Shared Sub ClickLink(ByVal parent As Control, ByVal text As String)
+        Dim link = AllControls(parent).OfType(Of LinkLabel).First(Function(l) l.Text = text)
+        GetType(LinkLabel).GetMethod("OnLinkClicked", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(link, {New LinkLabelLinkClickedEventArgs(link.Links(0))})
+        Application.DoEvents()
+    End Sub
+
+    Protected Shared Function AllControls(ByVal parent As Control) As IEnumerable(Of Control)
+        Return parent.Controls.Cast(Of Control).SelectMany(Function(c) {c}.Concat(AllControls(c)))
+    End Function
+
+    Protected Shared Sub Click(ByVal item As DevExpress.XtraBars.BarButtonItem)
+        item.PerformClick()
+        Application.DoEvents()
+    End Sub
+
+End Class
+
+' Vehicle titles: the title window as the start page's links and menus open it.
+Public Class TitleTests
+    Inherits ModuleTestBase
+
+    Private Shared Function NewTitleWithTwoLiens() As TitleForm
+        ' The title options a county sets up first: the instruments the title and its liens record as.
+        TestDatabase.Scalar("INSERT INTO TitleOdometerFlags (Code, Name, Active) VALUES ('A', 'ACTUAL', 1)")
+        AddInstrument(71, "TITLE")
+        AddInstrument(72, "LIEN")
+        modMain.SetOption(CSA.Titles.Options.Keys.RecordedTitleDocType, "71")
+        modMain.SetOption(CSA.Titles.Options.Keys.RecordedLienDocType, "72")
+        modMain.SetOption(CSA.Titles.Options.Keys.RecordedTitleDepartment, "1")
+        modMain.SetOption(CSA.Titles.Options.Keys.RecordedLienDepartment, "1")
+        Dim f As New TitleForm()
+        f.NewTitle(TitleTypes.Regular)
+        f.Show()
+        Application.DoEvents()
+        f.OwnerTextBox.Text = "JANE ROE"
+        f.OwnerAddress1TextBox.Text = "1 MAIN ST"
+        f.VINText.Text = "1HGCM82633A004352"
+        f.PagesText.Text = "1"
+        f.OdometerFlagCombo.SelectedValue = "A"
+        f.PriorStateCombo.Text = "ND"
+        f.TabControl1.SelectedIndex = 1
+        Application.DoEvents()
+        For Each holder In {"FIRST BANK", "SECOND BANK"}
+            f.AddLienButton.PerformClick()
+            Dim lien = CType(f.LiensBinding.Current, TitleLien)
+            lien.LienHolder = holder
+            lien.Pages = 1
+        Next
+        Return f
+    End Function
+
+    ''' <summary>Save and Process with the print dialog after it cancelled; returns the title's ID.</summary>
+    Private Shared Function Save(ByVal f As TitleForm) As Integer
+        Dim asked As New List(Of String)
+        Using Answering(Sub(d)
+                            asked.Add(d.GetType.Name)
+                            If TypeOf d Is frmWarnList Then asked.AddRange(CType(d, frmWarnList).lvwWarnings.Items.Cast(Of ListViewItem).Select(Function(i) i.Text))
+                            d.DialogResult = DialogResult.Cancel
+                        End Sub)
+            Click(f.SaveTool)
+        End Using
+        Dim id = CType(f.TitleBinding.DataSource, Title).ID
+        Assert.True(id > 0, String.Join(",", asked))
+        Return id
+    End Function
+
+    <Fact>
+    Public Sub ATitleWithTwoLiensIsSavedProcessedAndFound()
+        TestDatabase.Connect()
+        Dim f = NewTitleWithTwoLiens()
+        Dim id = Save(f)
+        Dim t = CType(f.TitleBinding.DataSource, Title)
+        Assert.True(t.ReceiptID > 0 AndAlso t.DocID > 0)
+        Assert.Equal(2L, CLng(TestDatabase.Scalar("SELECT COUNT(*) FROM TitleLiens WHERE TitleID = ? AND DocID > 0", id)))
+        f.Close()
+
+        Dim bar As New TitleSearchControl
+        Dim found As List(Of Title) = Nothing
+        AddHandler bar.FoundTitles, Sub(titles, criteria) If titles.Count > 0 Then found = titles
+        bar.OwnerTextBox.Text = "ROE"
+        bar.StartSearch()
+        Dim until = Now.AddSeconds(10)
+        While found Is Nothing AndAlso Now < until
+            Application.DoEvents()
+        End While
+        Assert.Equal(id, found.Single.ID)
+    End Sub
+
+    <Fact>
+    Public Sub AReleasedTitleIsTransferredAndTheNewTitlePrints()
+        TestDatabase.Connect()
+        modMain.MainForm = New frmMain
+        Dim f = NewTitleWithTwoLiens()
+        Dim id = Save(f)
+        f.Close()
+
+        ' The liens released on the reopened title, then the start page's Transfer.
+        f = New TitleForm
+        f.LoadTitle(id)
+        f.Show()
+        Click(f.UnlockTool)
+        For Each lien As TitleLien In f.LiensBinding.List
+            lien.Released = True
+        Next
+        Click(f.SaveTool)
+        f.Close()
+        f = New TitleForm
+        f.NewTitleFromPrevious(id, TitleActionTypes.Transfer)
+        f.Show()
+        f.OwnerTextBox.Text = "JOHN DOE"
+        f.PagesText.Text = "1"
+        Dim newId = Save(f)
+        Assert.NotEqual(id, newId)
+        Assert.Equal("TITLE TRANSFERRED", TestDatabase.Scalar("SELECT CancelledDescription FROM Titles WHERE ID = ?", id))
+
+        ' The title report the county designed, previewed from the Preview tool.
+        Dim design As New ReportDesigner.ReportDefinition With {.Name = "Title", .ReportType = ReportDesigner.ReportTypeEnum.Title}
+        Assert.True(design.Save())
+        Click(f.PreviewTool)
+        Dim preview = modMain.MainForm.MdiChildren.OfType(Of frmPreview).Single
+        Assert.True(preview.arView.Document.Pages.Count > 0)
+    End Sub
+
+End Class
+
+' Torrens certificates: the certificate window as the start page's Torrens pane opens it.
+Public Class TorrensTests
+    Inherits ModuleTestBase
+
+    Private Shared Function NewCertificate(ByRef c As AutoTorrensModule.TorrensCertificateControl) As frmTorrensCertificate
+        Dim f As New frmTorrensCertificate
+        f.LoadTorrensCertificate(Nothing)
+        f.Show()
+        Application.DoEvents()
+        c = f.Controls.OfType(Of AutoTorrensModule.TorrensCertificateControl).Single
+        c.txtOwner.Text = "JANE ROE"
+        c.txtLegal.Text = "LOT 1 BLOCK 2 ORIGINAL TOWNSITE"
+        c.cboType.SelectedIndex = c.cboType.FindStringExact("OWNER")
+        Return f
+    End Function
+
+    <Fact>
+    Public Sub ACertificateWithAMemorialIsRecordedTransferredAndPrinted()
+        TestDatabase.Connect()
+        modMain.MainForm = New frmMain
+        ' Manage > Torrens: a certificate type printed by a designed report, and the instrument recording creates.
+        Assert.True(New ReportDesigner.ReportDefinition With {.Name = "Certificate", .ReportType = ReportDesigner.ReportTypeEnum.Torrens}.Save())
+        TestDatabase.Scalar("INSERT INTO TorrensLookups (LookupType, Name, ReportDefinitionID) SELECT 1, 'OWNER', MAX(ReportDefinitionID) FROM ReportDefinitions")
+        AddInstrument(81, "TORRENS CERTIFICATE")
+        AutoTorrensModule.Util.SetSetting(AutoTorrensModule.Util.RecordingInstrumentKey, "81")
+        AutoTorrensModule.Util.SetSetting(AutoTorrensModule.Util.RecordingDepartmentKey, "1")
+        Dim asked As New List(Of String)
+        Using Answering(Sub(d)
+                            asked.Add(d.GetType.Name & ":" & d.Text)
+                            If TypeOf d Is AutoTorrensModule.frmTorrensMemorialEdit Then
+                                CType(d, AutoTorrensModule.frmTorrensMemorialEdit).txtDocumentNumber.Text = "2024-0100"
+                                CType(d, AutoTorrensModule.frmTorrensMemorialEdit).txtRunningFavor.Text = "FIRST BANK"
+                                CType(d, AutoTorrensModule.frmTorrensMemorialEdit).btnOK.PerformClick()
+                            ElseIf TypeOf d Is AutoTorrensModule.frmTorrensTransferring Then
+                                CType(d, AutoTorrensModule.frmTorrensTransferring).TransferControl.btnOK.PerformClick()
+                            Else
+                                d.DialogResult = DialogResult.Cancel
+                            End If
+                        End Sub)
+            Dim c As AutoTorrensModule.TorrensCertificateControl = Nothing
+            Dim f = NewCertificate(c)
+            c.btnAddMemorial.PerformClick()
+            Click(f.btnProcess)
+            Dim first = c.TorrensCertificate
+            Assert.True(first.Id > 0 AndAlso first.Number <> "", String.Join(",", asked))
+            Assert.Equal(1L, CLng(TestDatabase.Scalar("SELECT COUNT(*) FROM TorrensMemorials WHERE CertificateID = ?", first.Id)))
+            Click(f.btnRecord)
+            Assert.True(first.RecordedDocumentId > 0, String.Join(",", asked))
+
+            ' A new certificate transferred from the first; processing it cancels the first.
+            f = NewCertificate(c)
+            c.txtTransferFrom.Text = first.Number
+            c.btnTransfer.PerformClick()
+            Click(f.btnProcess)
+            Assert.Equal(2L, CLng(TestDatabase.Scalar("SELECT Status FROM TorrensCertificates WHERE CertificateID = ?", first.Id)))
+
+            asked.Clear()
+            Click(f.btnPrint)
+            Assert.Contains(asked, Function(a) a.EndsWith(":Print"))
+        End Using
+    End Sub
+
+End Class
+
+' Marriage licenses: the start page's marriage pane (task, search and grid controls) and the license window.
+Public Class MarriageTests
+    Inherits ModuleTestBase
+
+    ''' <summary>A one-connection FTP server on localhost that keeps the file it is sent.</summary>
+    Private Shared Function FtpServer(ByVal received As Action(Of String, String)) As Net.Sockets.TcpListener
+        Dim control As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
+        control.Start()
+        Dim t As New Threading.Thread(
+            Sub()
+                Using client = control.AcceptTcpClient(), stream = client.GetStream(),
+                      reader As New IO.StreamReader(stream), writer As New IO.StreamWriter(stream) With {.AutoFlush = True, .NewLine = vbCrLf}
+                    client.ReceiveTimeout = 10000
+                    Dim data As Net.Sockets.TcpListener = Nothing
+                    writer.WriteLine("220 ready")
+                    Do
+                        Dim line = reader.ReadLine()
+                        If line Is Nothing Then Exit Do
+                        Dim verb = line.Split(" "c)(0).ToUpperInvariant
+                        Select Case verb
+                            Case "USER" : writer.WriteLine("331 password")
+                            Case "PASS" : writer.WriteLine("230 logged in")
+                            Case "PWD" : writer.WriteLine("257 ""/""")
+                            Case "TYPE", "OPTS" : writer.WriteLine("200 ok")
+                            Case "CWD" : writer.WriteLine("250 ok")
+                            Case "PASV"
+                                data = New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
+                                data.Start()
+                                Dim port = CType(data.LocalEndpoint, Net.IPEndPoint).Port
+                                writer.WriteLine("227 Entering Passive Mode (127,0,0,1," & (port \ 256) & "," & (port Mod 256) & ")")
+                            Case "STOR"
+                                writer.WriteLine("150 send")
+                                Using d = data.AcceptTcpClient(), r As New IO.StreamReader(d.GetStream())
+                                    received(line.Substring(5), r.ReadToEnd())
+                                End Using
+                                data.Stop()
+                                writer.WriteLine("226 stored")
+                            Case "QUIT" : writer.WriteLine("221 bye") : Exit Do
+                            Case Else : writer.WriteLine("502 not here")
+                        End Select
+                    Loop
+                End Using
+                control.Stop()
+            End Sub) With {.IsBackground = True}
+        t.Start()
+        Return control
+    End Function
+
+    <Fact>
+    Public Sub ALicenseIsAddedFoundPrintedAndExported()
+        TestDatabase.Connect()
+        Dim f As New frmMarriageLicense
+        f.LoadLicense(0)
+        f.Show()
+        Application.DoEvents()
+        For Each a In {"Applicant1", "Applicant2"}
+            Dim editor = f.Controls.Find(a, True).Single
+            Dim boxes = AllControls(editor).OfType(Of TextBox).ToList
+            boxes(0).Text = If(a = "Applicant1", "JOHN", "MARY")
+            boxes(2).Text = If(a = "Applicant1", "SMITH", "JONES")
+            Dim birth = AllControls(editor).OfType(Of DateTimePicker).First(Function(d) d.Name = "dtBirth")
+            birth.Checked = True
+            birth.Value = New Date(1990, 5, 1)
+        Next
+        Dim tool = Function(text As String) AllControls(f).OfType(Of ToolStrip).Single.Items.Cast(Of ToolStripItem).Single(Function(i) i.Text = text)
+        Dim asked As New List(Of String)
+        Using Answering(Sub(d)
+                            asked.Add(d.GetType.Name & ":" & d.Text)
+                            ' "No proof of age is chosen: save anyway?" Yes; the preview is closed.
+                            If TypeOf d Is PrintPreviewDialog Then d.Close() Else d.DialogResult = DialogResult.Yes
+                        End Sub)
+            tool("Issue License").PerformClick()
+            Dim number = CStr(TestDatabase.Scalar("SELECT LicenseNumber FROM MarriageLicenses"))
+            Assert.False(String.IsNullOrEmpty(number), String.Join(",", asked))
+            tool("Print Preview").PerformClick()
+            Assert.Contains(asked, Function(a) a.StartsWith("PrintPreviewDialog"))
+        End Using
+        f.Close()
+
+        ' This week's list on the start page, then the search bar by an applicant's name.
+        Dim task As New MarriageLicenseModule.MarriageLicensingTaskControl
+        Dim grid As New MarriageLicenseModule.MarriageLicensingGridControl
+        Dim search As New MarriageLicenseModule.MarriageLicensingSearchControl
+        AddHandler task.SearchMarriage, Sub(c) grid.LoadLicenseSearch(c)
+        AddHandler search.SearchMarriageLicenses, Sub(c) grid.LoadLicenseSearch(c)
+        task.LoadMarriageLicenseTaskViews()
+        ClickLink(task, "This Week's Licenses")
+        Assert.Equal(1, grid.Licenses.Rows.Count)
+        grid.ClearGrid()
+        AllControls(search).Single(Function(c) c.Name = "txtApplicant").Text = "JONES"
+        search.Search()
+        Assert.Equal(1, grid.Licenses.Rows.Count)
+
+        ' Export to the FTP server the marriage options name, as the start page uploads.
+        Dim file As String = Nothing
+        Dim server = FtpServer(Sub(name, text) file = text)
+        modMain.SetOption(DocuPro.MarriageLicense.MarriageOptions.FtpHost, "127.0.0.1:" & CType(server.LocalEndpoint, Net.IPEndPoint).Port)
+        AddHandler task.ExportLicenses, Sub(sender, e)
+                                            Assert.True(ExternalExportProxy.SendMarriageLicenses(e.Value).Successful)
+                                            task.UploadSuccess()
+                                        End Sub
+        task.Export()
+        Assert.Contains("SMITH", file)
+        Assert.Equal(1L, CLng(TestDatabase.Scalar("SELECT COUNT(*) FROM MarriageLicenses WHERE Exported = 1")))
+    End Sub
+
+End Class
+
+' Birth and death records: New Birth / New Death and the search bar of the start page, the document window's tabs.
+Public Class BirthDeathTests
+    Inherits ModuleTestBase
+
+    Private Shared Function Record(ByVal type As Tyler.BirthAndDeath.Enums.Types, ByVal fill As Action(Of frmDocument)) As Integer
+        Dim f As New frmDocument
+        f.BackIndexMode = True
+        f.OpenedFrom = modMain.DocOpenSource.Grid
+        f.FromWorkflow = False
+        f.CreateBirthDeathDoc(New Tyler.BirthAndDeath.Domain.BirthAndDeath(type))
+        f.Show()
+        Application.DoEvents()
+        f.RecordDatePicker.Text = Today.ToShortDateString
+        f.txtRecordTime.Text = "10:00 AM"
+        fill(f)
+        Dim asked As New List(Of String)
+        Using Answering(Sub(d)
+                            asked.Add(d.GetType.Name & ":" & d.Text)
+                            If TypeOf d Is frmWarnList Then asked.AddRange(CType(d, frmWarnList).lvwWarnings.Items.Cast(Of ListViewItem).Select(Function(i) i.Text))
+                            d.DialogResult = DialogResult.Cancel
+                        End Sub)
+            Assert.True(f.SaveDoc(), String.Join(",", asked))
+        End Using
+        Dim id = f.lDocID
+        f.Close()
+        Return id
+    End Function
+
+    Private Shared Function Found(ByVal bar As BirthDeathSearchControl) As List(Of Tyler.BirthAndDeath.Domain.BirthAndDeath)
+        Dim result As List(Of Tyler.BirthAndDeath.Domain.BirthAndDeath) = Nothing
+        Dim handler As BirthDeathSearchControl.FoundBirthDeathEventHandler = Sub(records, criteria) result = records
+        AddHandler bar.FoundBirthDeath, handler
+        bar.StartSearch()
+        ' The empty lists raised while the search starts only clear the grid.
+        result = Nothing
+        Dim until = Now.AddSeconds(10)
+        While result Is Nothing AndAlso Now < until
+            Application.DoEvents()
+        End While
+        RemoveHandler bar.FoundBirthDeath, handler
+        Return result
+    End Function
+
+    <Fact>
+    Public Sub ABirthAndADeathAreRecordedFoundAndReopened()
+        TestDatabase.Connect()
+        modMain.MainForm = New frmMain
+        AddInstrument(91, "BIRTH CERTIFICATE")
+        AddInstrument(92, "DEATH CERTIFICATE")
+        modMain.SetOption(Tyler.BirthAndDeath.Options.Keys.Department, "1")
+        modMain.SetOption(Tyler.BirthAndDeath.Options.Keys.BirthInstrument, "91")
+        modMain.SetOption(Tyler.BirthAndDeath.Options.Keys.DeathInstrument, "92")
+        Record(Tyler.BirthAndDeath.Enums.Types.Birth, Sub(f)
+                                                          f.BirthNameTextBox.Text = "ANNA BAKER"
+                                                          f.BirthMothersNameTextBox.Text = "RUTH BAKER"
+                                                          f.BirthDatePicker.Text = "3/1/2024"
+                                                      End Sub)
+        Record(Tyler.BirthAndDeath.Enums.Types.Death, Sub(f)
+                                                          f.DeathNameTextBox.Text = "OTTO KRAUSE"
+                                                          f.DeathBirthDatePicker.Text = "7/4/1930"
+                                                          f.DeathDeathDatePicker.Text = "4/2/2024"
+                                                      End Sub)
+
+        Dim bar As New BirthDeathSearchControl
+        bar.NameTextBox.Text = "BAKER"
+        Dim birth = Found(bar).Single
+        Assert.Equal("RUTH BAKER", birth.Mother)
+        bar.BirthDateFromDatePicker.Text = "2/1/2024"
+        bar.BirthDateToDatePicker.Text = "3/31/2024"
+        Assert.Equal(birth.BirthDeathID, Found(bar).Single.BirthDeathID)
+        bar.ClearButton.PerformClick()
+        bar.DeathDateFromDatePicker.Text = "4/1/2024"
+        bar.DeathDateToDatePicker.Text = "4/30/2024"
+        Dim death = Found(bar).Single
+        Assert.Equal("OTTO KRAUSE", death.Name)
+        bar.ClearButton.PerformClick()
+        bar.NameTextBox.Text = "KRAUSE"
+        Assert.Equal(death.BirthDeathID, Found(bar).Single.BirthDeathID)
+
+        ' Opened from the results grid as the start page opens a record.
+        For Each r In {birth, death}
+            Dim f As New frmDocument
+            f.OpenedFrom = modMain.DocOpenSource.Grid
+            f.FromWorkflow = False
+            f.OpenBirthDeathDoc(r)
+            f.Show()
+            Application.DoEvents()
+            If r Is birth Then
+                Assert.Equal("ANNA BAKER", f.BirthNameTextBox.Text)
+                Assert.Equal(#3/1/2024#, CDate(f.BirthDatePicker.Text))
+            Else
+                Assert.Equal("OTTO KRAUSE", f.DeathNameTextBox.Text)
+                Assert.Equal(#4/2/2024#, CDate(f.DeathDeathDatePicker.Text))
+            End If
+            f.Close()
+        Next
+    End Sub
+
+End Class

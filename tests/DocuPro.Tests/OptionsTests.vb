@@ -1,0 +1,39 @@
+Imports Xunit
+
+' Tools ▸ Global Options: what is changed on its pages and saved with OK is there when it reopens.
+Public Class OptionsTests
+
+    <Fact>
+    Public Sub OptionsChangedOnSeveralPagesAreKeptWhenTheWindowReopens()
+        Dim folder = TestDatabase.Connect()
+        ' The options window is opened from the main window, which takes the new column labels.
+        modMain.MainForm = New frmMain
+        modMain.MainForm.fStart = New frmStartPage
+        Using f As New frmOptions
+            f.Show()
+            f.txtResourcePath.Text = folder
+            f.txtCountyName.Text = "Burleigh"
+            f.chkAllowFutureDates.Checked = True
+            f.chkReceiptSessionTimeout.Checked = True
+            f.txtReceiptSessionTimeout.Text = "30"
+            f.radPrompt.Checked = True
+            f.txtAssessorTabLabel.Text = "Parcel"
+            f.txtFNRDisclaimer.Text = "Not a survey."
+            f.btnOK.PerformClick()
+            Assert.Equal(DialogResult.OK, f.DialogResult)
+        End Using
+        Using f As New frmOptions
+            f.Show()
+            Assert.Equal(folder, f.txtResourcePath.Text)
+            Assert.Equal("Burleigh", f.txtCountyName.Text)
+            Assert.True(f.chkAllowFutureDates.Checked)
+            Assert.True(f.chkReceiptSessionTimeout.Checked)
+            Assert.Equal("30", f.txtReceiptSessionTimeout.Text)
+            Assert.True(f.radPrompt.Checked)
+            Assert.Equal("Parcel", f.txtAssessorTabLabel.Text)
+            Assert.Equal("Not a survey.", f.txtFNRDisclaimer.Text)
+        End Using
+        modMain.MainForm = Nothing
+    End Sub
+
+End Class

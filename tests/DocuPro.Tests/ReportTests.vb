@@ -1,0 +1,194 @@
+Imports System.Net
+Imports System.Net.Sockets
+Imports Xunit
+
+' The reports as their windows build them (ReportCriteriaForm.ShowReport: data, run, preview) over two
+' recorded documents and their receipts, and the customer statement mail to a local SMTP listener.
+Public Class ReportTests
+
+    Private Shared Function Id(ByVal sql As String, ParamArray values() As Object) As Long
+        TestDatabase.Scalar(sql, values)
+        Return CLng(TestDatabase.Scalar("SELECT last_insert_rowid()"))
+    End Function
+
+    ''' <summary>Two recorded documents with parties, legals, a relation, one receipt that paid for them.</summary>
+    Private Shared Sub Seed()
+        Dim deed = Id("INSERT INTO Instruments (Name, Code, IsDocumentType, Active, PT55, MortgageRegistration, Party1, Party2) VALUES ('Warranty Deed', 'WD', 1, 1, 1, 0, 'Grantor', 'Grantee')")
+        Dim mtg = Id("INSERT INTO Instruments (Name, Code, IsDocumentType, Active, PT55, MortgageRegistration, Party1, Party2) VALUES ('Mortgage', 'MTG', 1, 1, 0, 1, 'Mortgagor', 'Mortgagee')")
+        Dim cust = Id("INSERT INTO Customers (Name, CodeName, Address1, City, State, Zip, EMail, Active, Debit, Limit) VALUES ('Acme Title', 'ACME', '1 Main St', 'Bismarck', 'ND', '58501', 'acme@example.com', 1, 0, 0)")
+        Id("INSERT INTO CashDrawers (Name, Active, DeptID) VALUES ('Drawer 1', 1, 1)")
+        Dim city = Id("INSERT INTO Cities (CityName) VALUES ('Bismarck')")
+        Dim subd = Id("INSERT INTO Subdivisions (SubdivisionName, CityID) VALUES ('Northridge Addition', ?)", city)
+        Dim rec = Id("INSERT INTO Receipts (ReceiptNumber, ReceiptDateTime, CustomerID, CustomerName, UserID, CashDrawerID, Type, Memo, Void) VALUES ('R100', ?, ?, 'Acme Title', 1, 1, 'Receipt', '', 0)", Now, cust)
+        Dim stamp As Date = Now
+        Dim d1 = Id("INSERT INTO Documents (DocNumber, DocumentDate, DepartmentID, RecordDateTime, CustomerID, ReceiptID, ReceivedFrom, ReturnTo, Pages, Consideration, CreateDateTime, CreatorID, Notes) VALUES ('1001', ?, 1, ?, ?, ?, 'Acme Title', 'Acme Title', 2, 150000, ?, 1, 'first')", Today, stamp, cust, rec, stamp)
+        Dim d2 = Id("INSERT INTO Documents (DocNumber, DocumentDate, DepartmentID, RecordDateTime, CustomerID, ReceiptID, ReceivedFrom, ReturnTo, Pages, Consideration, CreateDateTime, CreatorID) VALUES ('1002', ?, 1, ?, ?, ?, 'Acme Title', 'Acme Title', 3, 0, ?, 1)", Today, stamp.AddMinutes(1), cust, rec, stamp)
+        Id("INSERT INTO DocInstruments (DocID, InstrumentID, IsPrimary, Book, Page) VALUES (?, ?, 1, '12', '34')", d1, deed)
+        Id("INSERT INTO DocInstruments (DocID, InstrumentID, IsPrimary, Book, Page) VALUES (?, ?, 1, '12', '35')", d2, mtg)
+        Id("INSERT INTO Parties (DocID, PartyName, PartyType, SortOrder) VALUES (?, 'SMITH JOHN', 1, 1)", d1)
+        Id("INSERT INTO Parties (DocID, PartyName, PartyType, SortOrder) VALUES (?, 'JONES MARY', 2, 1)", d1)
+        Id("INSERT INTO Parties (DocID, PartyName, PartyType, SortOrder) VALUES (?, 'JONES MARY', 1, 1)", d2)
+        Id("INSERT INTO Parties (DocID, PartyName, PartyType, SortOrder) VALUES (?, 'FIRST BANK', 2, 1)", d2)
+        Id("INSERT INTO Legals (DocID, CityID, SubdivisionID, Lot, Block, Twp, Rge, Sec, Legal, Sort) VALUES (?, ?, ?, '7', '3', '139', '80', '12', 'LOT 7 BLOCK 3', 1)", d1, city, subd)
+        Id("INSERT INTO Legals (DocID, CityID, SubdivisionID, Lot, Block, Legal, Sort) VALUES (?, ?, ?, '7', '3', 'LOT 7 BLOCK 3', 1)", d2, city, subd)
+        Id("INSERT INTO RelatedDocs (DocID, RelatedDocID, RelatedDocNumber, RelatedBook, RelatedPage, SortOrder) VALUES (?, ?, '1001', '12', '34', 1)", d2, d1)
+        ' Receipt R100 charged the deed to Acme's account; R101 paid the mortgage by check. Charges
+        ' are negative, payments positive, as the receipt window writes them.
+        Dim rec2 = Id("INSERT INTO Receipts (ReceiptNumber, ReceiptDateTime, CustomerID, CustomerName, UserID, CashDrawerID, Type, Memo, Void) VALUES ('R101', ?, 0, 'Walk In', 1, 1, 'Receipt', '', 0)", stamp.AddMinutes(1))
+        Dim i1 = Id("INSERT INTO ReceiptItems (ReceiptID, Description, DocID, InstrumentID, SortOrder, ChargeTotal, DepartmentID) VALUES (?, 'Warranty Deed', ?, ?, 1, 20, 1)", rec, d1, deed)
+        Dim i2 = Id("INSERT INTO ReceiptItems (ReceiptID, Description, DocID, InstrumentID, SortOrder, ChargeTotal, DepartmentID) VALUES (?, 'Mortgage', ?, ?, 1, 25, 1)", rec2, d2, mtg)
+        Id("INSERT INTO Transactions (ReceiptID, ReceiptItemID, AccountID, FeeItemID, Amount, DocumentID, TransactionType, PaymentType, PaymentReference, RefTransID, POAReceiptID, ReceiptVoid, Void, CreatedDateStamp) VALUES (?, ?, 0, 0, -20, ?, 'Receipt', 'Charge', '', 0, 0, 0, 0, ?)", rec, i1, d1, stamp)
+        Id("INSERT INTO Transactions (ReceiptID, ReceiptItemID, AccountID, FeeItemID, Amount, DocumentID, TransactionType, PaymentType, PaymentReference, RefTransID, POAReceiptID, ReceiptVoid, Void, CreatedDateStamp) VALUES (?, ?, 0, 0, -25, ?, 'Receipt', 'Charge', '', 0, 0, 0, 0, ?)", rec2, i2, d2, stamp)
+        Id("INSERT INTO Transactions (ReceiptID, ReceiptItemID, AccountID, Amount, DocumentID, TransactionType, PaymentType, PaymentReference, RefTransID, POAReceiptID, ReceiptVoid, Void, CreatedDateStamp) VALUES (?, ?, 0, 25, ?, 'Receipt', 'Check', '5512', 0, 0, 0, 0, ?)", rec2, i2, d2, stamp)
+        Id("INSERT INTO PT55 (DocID, SeqNumber, ParcelNo) VALUES (?, '1', '31-139-80-00-012')", d1)
+        Id("INSERT INTO DocClasses (DocID, ClassID) VALUES (?, 1)", d1)
+        modMain.SetOption("deed_class_bx", "1")
+        Id("INSERT INTO EventLog (Title, UserID, EventDateTime, Details, ItemType, ItemID, Workstation) VALUES ('Receipt Voided', 1, ?, 'R099 voided', 0, 0, 'WS1')", stamp)
+        Id("INSERT INTO UserPrints (UserID, DocID, DocNumber, Page, Workstation, DateStamp) VALUES (1, ?, '1001', 1, 'WS1', ?)", d1, stamp)
+        Id("INSERT INTO Titles (Number, IssueDate, OwnerName, Year, Make1, Body, VIN, Cancelled, CancelledDateTime, CancelledDescription) VALUES ('T100', ?, 'DAKOTA MOTORS', 2020, 'FORD', '4D', '1FAHP3F2XCL123456', 1, ?, 'Junked')", stamp, stamp)
+    End Sub
+
+    ''' <summary>The text on the pages of a preview.</summary>
+    Private Shared Function Texts(ByVal preview As frmPreview) As List(Of String)
+        Return preview.arView.Document.Pages.Cast(Of DataDynamics.ActiveReports.Document.Page).
+            SelectMany(Function(p) p.Items.OfType(Of DataDynamics.ActiveReports.Document.TextItem)).Select(Function(t) t.Text).ToList
+    End Function
+
+    <Fact>
+    Public Sub TheCheckSummaryTotalsTheChecksAndSavesAsPdf()
+        TestDatabase.Connect()
+        Seed()
+        Dim f As New frmFeeAndReceptionReport_II With {.ReportKind = 1}
+        Dim preview = f.ShowReport()
+        Dim text = Texts(preview)
+        Assert.Contains("R101", text)
+        Assert.DoesNotContain("R100", text)
+        Assert.Equal("$25.00", text(text.IndexOf("Grand Total:") - 1))
+        Assert.Contains("Page 1 of 1", text)
+        Dim file = IO.Path.GetTempFileName()
+        preview.ExportPdf(file)
+        Assert.Equal("%PDF", IO.File.ReadAllText(file).Substring(0, 4))
+        preview.Close()
+    End Sub
+
+    <Fact>
+    Public Sub TheGrantorIndexShowsPartiesLegalsAndRelations()
+        TestDatabase.Connect()
+        Seed()
+        Dim preview = New frmIndexReport().ShowReport()
+        Dim text = Texts(preview)
+        Assert.Equal("Index Report By Grantor", text(0))
+        For Each s In {"SMITH JOHN", "JONES MARY", "FIRST BANK", "LOT 7 BLOCK 3", "Northridge Addition", "Relates To:"}
+            Assert.Contains(s, text)
+        Next
+        preview.Close()
+    End Sub
+
+    <Fact>
+    Public Sub DocumentStatisticsCountTheDocumentsOfEachDepartment()
+        TestDatabase.Connect()
+        Seed()
+        Dim preview = New DocumentStatisticsReportForm().ShowReport()
+        Dim text = Texts(preview)
+        Assert.Equal("2", text(text.IndexOf("Recording") + 1))
+        preview.Close()
+    End Sub
+
+    <Fact>
+    Public Sub TheInstrumentListShowsTheInstrumentsWithTheirBookTypes()
+        TestDatabase.Connect()
+        Seed()
+        Dim book = Id("INSERT INTO BookTypes (TypeName) VALUES ('Deeds')")
+        TestDatabase.Scalar("UPDATE Instruments SET BookTypeID = ? WHERE Code = 'WD'", book)
+        Dim preview = New frmInstrumentList().ShowReport()
+        Dim text = Texts(preview)
+        Assert.Contains("Warranty Deed", text)
+        Assert.Contains("Deeds", text)
+        preview.Close()
+    End Sub
+
+    <Fact>
+    Public Sub TheStatementMailReachesTheSmtpServerWithItsPdf()
+        TestDatabase.Connect()
+        Seed()
+        ' Statements cover last month: Acme's account charge is moved there.
+        TestDatabase.Scalar("UPDATE Receipts SET ReceiptDateTime = ? WHERE ReceiptNumber = 'R100'", New Date(Today.Year, Today.Month, 1).AddMonths(-1).AddDays(3))
+        Dim listener As New TcpListener(IPAddress.Loopback, 0)
+        listener.Start()
+        Dim mails As New Concurrent.ConcurrentQueue(Of String)
+        Dim server As New Threading.Thread(Sub() Serve(listener, mails)) With {.IsBackground = True}
+        server.Start()
+        For Each o In {({"email_server", "127.0.0.1"}), ({"email_port", CType(listener.LocalEndpoint, IPEndPoint).Port.ToString}), ({"email_auth", "yes"}),
+                       ({"email_user", "clerk"}), ({"email_pass", "c2VjcmV0"}), ({"email_address", "recorder@example.com"}), ({"email_name", "Recorder"}), ({"email_confirm", "yes"})}
+            TestDatabase.Scalar("INSERT INTO Options (OptionKey, OptionValue, UserID) VALUES (?, ?, 1)", o(0), o(1))
+        Next
+        Dim criteria As New frmCustomerStatement
+        criteria.chkEmail.Checked = True
+        Assert.Null(criteria.ShowReport())
+        Dim f = Application.OpenForms.OfType(Of EmailCustomerStatementsForm).Single
+        f.SubjectTextBox.Text = "Your statement"
+        ' The message box that tells the sending is done is closed as a clerk would close it.
+        Dim answered As Boolean = False
+        Dim answer As New Timer With {.Interval = 100}
+        AddHandler answer.Tick, Sub()
+                                    For Each box In Application.OpenForms.Cast(Of Form).Where(Function(x) x.GetType.Name = "MessageBoxForm").ToList
+                                        box.Close()
+                                        answered = True
+                                    Next
+                                End Sub
+        answer.Start()
+        f.SendButton.PerformClick()
+        Dim until = Now.AddSeconds(30)
+        While (mails.Count < 2 OrElse Not answered) AndAlso Now < until
+            Application.DoEvents()
+            Threading.Thread.Sleep(20)
+        End While
+        listener.Stop()
+        answer.Stop()
+        Dim all = mails.ToArray
+        Assert.Equal(2, all.Length)
+        Assert.Contains("To: acme@example.com", all(0))
+        Assert.Contains("Subject: Your statement", all(0))
+        Assert.Contains("CustomerStatement.pdf", all(0))
+        Assert.Contains("Document Pro Email Confirmation", all(1))
+        Assert.Contains("Acme Title(acme@example.com)", all(1))
+        f.Dispose()
+        criteria.Dispose()
+    End Sub
+
+    ''' <summary>A tiny SMTP server: accepts every message and keeps its text.</summary>
+    Private Shared Sub Serve(ByVal listener As TcpListener, ByVal mails As Concurrent.ConcurrentQueue(Of String))
+        Try
+            Do
+                Using client = listener.AcceptTcpClient(), stream = client.GetStream(),
+                      reader As New IO.StreamReader(stream), writer As New IO.StreamWriter(stream) With {.AutoFlush = True, .NewLine = vbCrLf}
+                    writer.WriteLine("220 localhost")
+                    Do
+                        Dim line = reader.ReadLine()
+                        If line Is Nothing Then Exit Do
+                        Dim verb = line.Split(" "c)(0).ToUpperInvariant
+                        If verb = "DATA" Then
+                            writer.WriteLine("354 go on")
+                            Dim body As New Text.StringBuilder
+                            Do
+                                Dim l = reader.ReadLine()
+                                If l Is Nothing OrElse l = "." Then Exit Do
+                                body.AppendLine(l)
+                            Loop
+                            mails.Enqueue(body.ToString)
+                            writer.WriteLine("250 queued")
+                        ElseIf verb = "QUIT" Then
+                            writer.WriteLine("221 bye")
+                            Exit Do
+                        Else
+                            writer.WriteLine("250 OK")
+                        End If
+                    Loop
+                End Using
+            Loop
+        Catch ex As SocketException
+        Catch ex As ObjectDisposedException
+        End Try
+    End Sub
+
+End Class

@@ -1,0 +1,168 @@
+Imports System.Drawing
+Imports System.IO
+Imports Xunit
+
+' The Tools and File windows, driven as their menu items open them: security, password, check-out
+' administration, batch scan, export and import.
+Public Class ToolsTests
+
+    <Fact>
+    Public Sub AUserAddedInSecurityLogsInWithTheRightsOfTheirRole()
+        TestDatabase.Connect()
+        Using f As New frmSecurity
+            f.Show()
+            f.tabs.SelectedTab = f.tabRoles
+            f.btnNewRole.PerformClick()
+            f.txtRoleName.Text = "Clerks"
+            CheckItem(f.clbRoleKeys, "doc_access")
+            f.btnSaveRole.PerformClick()
+            f.tabs.SelectedTab = f.tabUsers
+            f.btnNewUser.PerformClick()
+            f.txtUserName.Text = "clerk"
+            f.txtFullName.Text = "Carol Clerk"
+            f.txtPassword.Text = "pw1"
+            f.txtConfirm.Text = "pw1"
+            CheckItem(f.clbUserRoles, "Clerks")
+            f.btnSaveUser.PerformClick()
+        End Using
+        Dim user As New cUser
+        Assert.False(user.Login("clerk", "wrong", False))
+        Assert.True(user.Login("clerk", "pw1", False))
+        Assert.Equal("Recording", user.CurrentDept)
+        Assert.True(user.HasRights("doc_access"))
+        Assert.False(user.HasRights("rec_add"))
+    End Sub
+
+    <Fact>
+    Public Sub APasswordChangeNeedsTheCurrentPasswordAndTakesEffectAtTheNextLogin()
+        TestDatabase.Connect()
+        Using f As New frmChangePassword
+            f.Show()
+            f.txtOld.Text = "not it"
+            f.txtNew.Text = "s3cret"
+            f.txtConfirm.Text = "s3cret"
+            Assert.Contains("not correct", Dismissing(Sub() f.btnOK.PerformClick()))
+            Assert.True(New cUser().Login("docupro", "", False))
+            f.txtOld.Text = ""
+            Dismissing(Sub() f.btnOK.PerformClick())
+        End Using
+        Assert.False(New cUser().Login("docupro", "", False))
+        Assert.True(New cUser().Login("docupro", "s3cret", False))
+    End Sub
+
+    <Fact>
+    Public Sub TheAdministratorChecksInADocumentThatAnotherUserHolds()
+        TestDatabase.Connect()
+        TestDatabase.Scalar("INSERT INTO Users (UserName, FullName, Password, Active) VALUES ('clerk', 'Carol Clerk', '', 1)")
+        TestDatabase.Scalar("INSERT INTO Documents (DocNumber, DepartmentID) VALUES ('2024-0001', 1)")
+        Dim docID = CInt(TestDatabase.Scalar("SELECT DocID FROM Documents WHERE DocNumber = '2024-0001'"))
+        modMain.CurrentUser.Login("clerk", "", False)
+        Assert.True(modMain.CheckoutDoc(docID))
+        modMain.CurrentUser.Login("docupro", "", False)
+        Assert.True(modMain.DocCheckedOutToOther(docID, False))
+
+        Using f As New CheckOutAdminForm
+            f.Show()
+            Assert.Equal(1, f.ActiveCheckoutListView.Items.Count)
+            Assert.Equal("Carol Clerk", f.ActiveCheckoutListView.Items(0).SubItems(1).Text)
+            f.ActiveCheckoutListView.Items(0).Selected = True
+            f.CheckInButton.PerformClick()
+            Assert.Equal(0, f.ActiveCheckoutListView.Items.Count)
+        End Using
+        Assert.False(modMain.IsDocCheckedOut(docID))
+    End Sub
+
+    <Fact>
+    Public Sub ABatchOfTwoScannedPagesBecomesTwoDocuments()
+        Dim folder = TestDatabase.Connect()
+        modMain.SetOption("resource_path", folder)
+        Dim feeder = Path.Combine(folder, "feeder")
+        Directory.CreateDirectory(feeder)
+        For i As Integer = 1 To 2
+            Using b As New Bitmap(85, 110)
+                b.Save(Path.Combine(feeder, "page" & i & ".png"), Imaging.ImageFormat.Png)
+            End Using
+        Next
+        modMain.SetOptionByWorkstation("scan_folder", feeder)
+
+        Using f As New frmBatchScan
+            f.Show()
+            f.btnScan.PerformClick()
+            f.nudPagesPerDoc.Value = 1
+            Assert.Contains("2 documents were created", Dismissing(Sub() f.btnCreate.PerformClick()))
+        End Using
+        Assert.Equal(2L, CLng(TestDatabase.Scalar("SELECT COUNT(*) FROM Documents")))
+        Assert.Equal(2L, CLng(TestDatabase.Scalar("SELECT COUNT(DISTINCT DocID) FROM Images WHERE PageNumber = 1")))
+        Dim rel = CStr(TestDatabase.Scalar("SELECT RelativePath FROM Images")).Replace("\", Path.DirectorySeparatorChar)
+        Assert.Equal(2, Directory.GetFiles(Path.Combine(folder, "Images", rel), "*.tif").Length)
+        Assert.Empty(Directory.GetFiles(feeder))
+    End Sub
+
+    <Fact>
+    Public Sub ExportedDocumentsAreImportedIntoAFreshDatabase()
+        Dim folder = TestDatabase.Connect()
+        modMain.SetOption("resource_path", folder)
+        TestDatabase.Scalar("INSERT INTO Instruments (Name, Code, Active, IsDocumentType) VALUES ('Warranty Deed', 'WD', 1, 1)")
+        TestDatabase.Scalar("INSERT INTO Documents (DocNumber, DepartmentID, Pages, RecordDateTime) VALUES ('2024-0007', 1, 1, ?)", New Date(2024, 3, 5, 9, 30, 0))
+        TestDatabase.Scalar("INSERT INTO DocInstruments (DocID, InstrumentID, IsPrimary, Book, Page) VALUES (1, 1, 1, '12', '34')")
+        TestDatabase.Scalar("INSERT INTO Parties (DocID, PartyName, PartyType) VALUES (1, 'SMITH JOHN', 1)")
+        Directory.CreateDirectory(Path.Combine(folder, "Images", "Recording"))
+        Using b As New Bitmap(85, 110)
+            b.Save(Path.Combine(folder, "Images", "Recording", "2024-0007-0001.tif"), Imaging.ImageFormat.Tiff)
+        End Using
+        TestDatabase.Scalar("INSERT INTO Images (DocID, RelativePath, Filename, PageNumber, ImageTypeID) VALUES (1, 'Recording', '2024-0007-0001.tif', 1, 1)")
+        Dim exportFolder = Path.Combine(folder, "export")
+
+        Using f As New frmExport
+            f.Docs = New Collection From {1}
+            f.Show()
+            f.txtFolder.Text = exportFolder
+            Assert.Empty(Dismissing(Sub() f.btnExport.PerformClick()))
+        End Using
+        Assert.True(File.Exists(Path.Combine(exportFolder, "2024-0007.xml")))
+        Assert.True(File.Exists(Path.Combine(exportFolder, "2024-0007-0001.tif")))
+
+        Dim fresh = TestDatabase.Connect()
+        modMain.SetOption("resource_path", fresh)
+        TestDatabase.Scalar("INSERT INTO Instruments (Name, Code, Active, IsDocumentType) VALUES ('Warranty Deed', 'WD', 1, 1)")
+        Using f As New frmImport
+            f.Show()
+            f.txtFolder.Text = exportFolder
+            Assert.Empty(Dismissing(Sub() f.btnImport.PerformClick()))
+        End Using
+        Assert.Equal("2024-0007", CStr(TestDatabase.Scalar("SELECT DocNumber FROM Documents")))
+        Assert.Equal(New Date(2024, 3, 5, 9, 30, 0), CDate(TestDatabase.Scalar("SELECT RecordDateTime FROM Documents")))
+        Assert.Equal("34", CStr(TestDatabase.Scalar("SELECT Page FROM DocInstruments WHERE InstrumentID = 1 AND IsPrimary = 1")))
+        Assert.Equal("SMITH JOHN", CStr(TestDatabase.Scalar("SELECT PartyName FROM Parties")))
+        Dim rel = CStr(TestDatabase.Scalar("SELECT RelativePath FROM Images")).Replace("\", Path.DirectorySeparatorChar)
+        Assert.True(File.Exists(Path.Combine(fresh, "Images", rel, "2024-0007-0001.tif")))
+    End Sub
+
+    Private Shared Sub CheckItem(ByVal list As CheckedListBox, ByVal text As String)
+        For i As Integer = 0 To list.Items.Count - 1
+            If list.GetItemText(list.Items(i)) = text Then list.SetItemChecked(i, True) : Return
+        Next
+        Throw New ArgumentException(text & " is not in the list")
+    End Sub
+
+    ''' <summary>
+    ''' Runs the action, closing every modal dialog it opens (message boxes, warning lists); returns
+    ''' the texts of the dialogs closed.
+    ''' </summary>
+    Private Shared Function Dismissing(ByVal action As Action) As String
+        Dim seen As New System.Text.StringBuilder
+        Using t As New System.Windows.Forms.Timer With {.Interval = 100}
+            AddHandler t.Tick, Sub()
+                                   For Each d In Application.OpenForms.Cast(Of Form).Where(Function(x) x.Modal).ToList
+                                       Dim field = d.GetType.GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+                                       seen.Append(If(field IsNot Nothing, field.GetValue(d), d.Text)).Append(" ")
+                                       d.Close()
+                                   Next
+                               End Sub
+            t.Start()
+            action()
+        End Using
+        Return seen.ToString.Trim
+    End Function
+
+End Class
