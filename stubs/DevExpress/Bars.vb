@@ -696,8 +696,10 @@ Namespace DevExpress.XtraBars
                 AddHandler c.SelectedIndexChanged, Sub(s, e) FromView(c.SelectedItem)
                 v = c
             Else
-                Dim t As New ToolStripTextBox
-                AddHandler t.TextChanged, Sub(s, e) FromView(t.Text)
+                Dim t As New EditBox With {.Wanted = w}
+                ' The value is posted as the editor's is: on Enter and on leaving the box.
+                AddHandler t.KeyDown, Sub(s, e) If e.KeyCode = Keys.Enter Then FromView(t.Text)
+                AddHandler t.Leave, Sub(s, e) FromView(t.Text)
                 v = t
             End If
             v.AutoSize = False
@@ -705,6 +707,15 @@ Namespace DevExpress.XtraBars
             Register(v, link, place, extra)
             Return {v}
         End Function
+
+        ''' <summary>A tool strip text box as wide as the item: Mono lays a hosted text box out at its preferred width only.</summary>
+        Private Class EditBox
+            Inherits ToolStripTextBox
+            Public Wanted As Integer
+            Public Overrides Function GetPreferredSize(ByVal constrainingSize As Size) As Size
+                Return New Size(Wanted, MyBase.GetPreferredSize(constrainingSize).Height)
+            End Function
+        End Class
 
         Private Sub FromView(ByVal value As Object)
             If mSyncing Then Return
