@@ -128,7 +128,7 @@ Partial Module modMain
         If Address.Zip.Trim <> "" Then FinalAddress &= "  " & Address.Zip
 
         ' Remove any trailing carraige returns from the end of the address
-        If FinalAddress.EndsWith(Environment.NewLine) Then FinalAddress = FinalAddress.Substring(0, FinalAddress.Length - 2)
+        If FinalAddress.EndsWith(Environment.NewLine) Then FinalAddress = FinalAddress.Substring(0, FinalAddress.Length - Environment.NewLine.Length)
 
         Return FinalAddress
     End Function
