@@ -174,6 +174,7 @@ Public Class AdminTests
         modMain.SetOption("resource_path", folder)
         TestDatabase.Scalar("INSERT INTO Documents (DocNumber, DepartmentID) VALUES ('2024-0001', 1)")
         Dim docID = CInt(TestDatabase.Scalar("SELECT DocID FROM Documents WHERE DocNumber = '2024-0001'"))
+        NewMain()
         Using log As New frmNotificationLog
             log.Show()
             Assert.True(modMain.RecycleDocument(docID, False))

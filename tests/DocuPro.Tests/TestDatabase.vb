@@ -24,6 +24,7 @@ Friend Module TestDatabase
         Dim program As Reflection.Assembly = GetType(DocuPro.modMain).Assembly
         program.GetType("DocuPro.modMain").GetField("_sharedConnection", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static).SetValue(Nothing, Activator.CreateInstance(program.GetType("System.Data.OleDb.OleDbConnection")))
         modMain.CurrentUser = New cUser
+        modMain.MainForm = Nothing
         modMain.ConnectedToDB = modMain.SetDatabase(folder, "docupro")
         modMain.CurrentConnectionInfo = New DatabaseConnectionInfo With {.Name = "Test", .Server = folder, .Database = "docupro", .IsDefault = True}
         ' The start page joins each module to the database the program connected to.
