@@ -115,15 +115,47 @@ Namespace Global.System.Data.OleDb
             Next
 
             MoveTopToLimit(toks)
+            FlattenNestedJoins(toks)
             SplitStatements(toks)
             RewriteCreateTable(toks)
 
             Dim sb As New StringBuilder
             For Each t As Token In toks
+                ' SQL Server reads "4Order" as 4 and Order; SQLite needs the space.
+                If sb.Length > 0 AndAlso t.Text <> "" AndAlso Char.IsDigit(sb(sb.Length - 1)) AndAlso Char.IsLetter(t.Text(0)) Then sb.Append(" "c)
                 sb.Append(t.Text)
             Next
             Return sb.ToString()
         End Function
+
+        ' Nested inner joins, "JOIN a JOIN b ON x ON y": SQLite takes no second ON in a row, but for
+        ' inner joins "JOIN a JOIN b ON x AND y" is the same join.
+        Private Sub FlattenNestedJoins(toks As List(Of Token))
+            Dim waiting As New Dictionary(Of Integer, Stack(Of Boolean))
+            Dim lastWasOn As New Dictionary(Of Integer, Boolean)
+            Dim depth As Integer = 0, outer As Boolean = False
+            For i As Integer = 0 To toks.Count - 1
+                Dim t As Token = toks(i)
+                If t.IsSpace OrElse t.IsString Then Continue For
+                If t.Text = "(" Then depth += 1 : Continue For
+                If t.Text = ")" Then depth -= 1 : Continue For
+                If Not waiting.ContainsKey(depth) Then waiting(depth) = New Stack(Of Boolean) : lastWasOn(depth) = False
+                If t.IsWord("LEFT") OrElse t.IsWord("RIGHT") OrElse t.IsWord("FULL") OrElse t.IsWord("OUTER") OrElse t.IsWord("CROSS") Then
+                    outer = True
+                ElseIf t.IsWord("JOIN") Then
+                    waiting(depth).Push(Not outer)
+                    outer = False
+                    lastWasOn(depth) = False
+                ElseIf t.IsWord("ON") Then
+                    Dim inner As Boolean = waiting(depth).Count = 0 OrElse waiting(depth).Pop()
+                    If lastWasOn(depth) AndAlso inner Then t.Text = "AND"
+                    lastWasOn(depth) = True
+                ElseIf t.IsWord("WHERE") OrElse t.IsWord("GROUP") OrElse t.IsWord("ORDER") OrElse t.IsWord("SELECT") OrElse t.IsWord("UNION") OrElse t.Text = ";" Then
+                    waiting(depth).Clear()
+                    lastWasOn(depth) = False
+                End If
+            Next
+        End Sub
 
         ' A date written in a string literal as SQL Server reads it (m/d/yyyy [h:mm[:ss] [AM]] or
         ' yyyy-mm-dd [hh:mm[:ss]]) becomes the stored date form; other literals stay.
