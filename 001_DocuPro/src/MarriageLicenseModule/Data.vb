@@ -87,53 +87,35 @@ Namespace Global.MarriageLicenseModule.Data
             "Exported, ReceiptID, DocID, RecordedDocID FROM MarriageLicenses "
 
 #Region " Data access "
-        Private Shared Function NewCommand(ByVal conn As OleDbConnection, ByVal sql As String, ByVal args() As Object) As OleDbCommand
-            Dim cmd As New OleDbCommand(sql, conn)
-            For i As Integer = 0 To args.Length - 1
-                cmd.Parameters.AddWithValue("@p" & i, If(args(i), DBNull.Value))
-            Next
-            Return cmd
+        ' The shared parameter handling of DocuPro.AdminDb, on a connection of the module's own.
+        Private Shared Function Open() As OleDbConnection
+            Dim conn As New OleDbConnection(EntityDataManager.ConnectionString)
+            conn.Open()
+            Return conn
         End Function
 
         Friend Shared Function Table(ByVal sql As String, ByVal ParamArray args() As Object) As DataTable
-            Using conn As New OleDbConnection(EntityDataManager.ConnectionString)
-                conn.Open()
-                Using cmd = NewCommand(conn, sql, args), adapter As New OleDbDataAdapter(cmd)
-                    Dim dt As New DataTable
-                    adapter.Fill(dt)
-                    Return dt
-                End Using
+            Using conn = Open()
+                Return DocuPro.AdminDb.Table(conn, Nothing, sql, args)
             End Using
         End Function
 
         Friend Shared Function Exec(ByVal sql As String, ByVal ParamArray args() As Object) As Integer
-            Using conn As New OleDbConnection(EntityDataManager.ConnectionString)
-                conn.Open()
-                Using cmd = NewCommand(conn, sql, args)
-                    Return cmd.ExecuteNonQuery()
-                End Using
+            Using conn = Open()
+                Return DocuPro.AdminDb.Execute(conn, Nothing, sql, args)
             End Using
         End Function
 
         Friend Shared Function Scalar(ByVal sql As String, ByVal ParamArray args() As Object) As Object
-            Using conn As New OleDbConnection(EntityDataManager.ConnectionString)
-                conn.Open()
-                Using cmd = NewCommand(conn, sql, args)
-                    Dim v = cmd.ExecuteScalar()
-                    Return If(IsDBNull(v), Nothing, v)
-                End Using
+            Using conn = Open()
+                Return DocuPro.AdminDb.Scalar(conn, Nothing, sql, args)
             End Using
         End Function
 
+        ''' <summary>Runs an INSERT and returns the new row's identity.</summary>
         Friend Shared Function Insert(ByVal sql As String, ByVal ParamArray args() As Object) As Integer
-            Using conn As New OleDbConnection(EntityDataManager.ConnectionString)
-                conn.Open()
-                Using cmd = NewCommand(conn, sql, args)
-                    cmd.ExecuteNonQuery()
-                End Using
-                Using cmd As New OleDbCommand("SELECT SCOPE_IDENTITY()", conn)
-                    Return CInt(cmd.ExecuteScalar())
-                End Using
+            Using conn = Open()
+                Return DocuPro.AdminDb.Insert(conn, Nothing, sql, args)
             End Using
         End Function
 
