@@ -36,7 +36,7 @@ Partial Public Class TitleForm
     Private Sub ViewDetailsBarButton_ItemClick(ByVal sender As System.Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) _
         Handles ViewDetailsBarButton.ItemClick
 
-        Dim register As New frmDocInfo(EventItemType.Title, _title.ID, Nothing)
+        Dim register As New frmDocInfo(EventLogItemType.Title, _title.ID, Nothing)
         register.StartPosition = FormStartPosition.CenterScreen
         ' The form is shown modeless and owned by this form, so it stays above it and closes with
         ' it.

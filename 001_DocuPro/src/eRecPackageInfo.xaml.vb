@@ -13,7 +13,9 @@ Partial Public Class eRecPackageInfo
     End Sub
     
     ' HANDLERS
-    ' A click on the process button asks the review to process the package.
+    Private Sub Accept_Event(sender As Object, e As MouseButtonEventArgs)
+
+    End Sub
     Private Sub ProcessButton_MouseDown(sender As Object, e As MouseButtonEventArgs) Handles ProcessButton.MouseDown
         RaiseEvent ProcessPackage()
     End Sub

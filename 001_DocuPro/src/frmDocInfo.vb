@@ -1,22 +1,22 @@
 ' "View Details": who created and last changed an item (for a document: Documents.CreatorID /
-' LastModID) and its event log entries, newest first.
+' LastModID) and its event log entries, newest first; for an ePackage, its status history.
 Imports System.Data.OleDb
 
 Public Class frmDocInfo
     Inherits Form
 
-    Private ReadOnly _itemType As EventItemType
+    Private ReadOnly _itemType As EventLogItemType
     Private ReadOnly _itemID As Integer
     Friend WithEvents lblCreated As New Label
     Friend WithEvents lblModified As New Label
     Friend WithEvents lvwEvents As New ListView
     Friend WithEvents btnClose As New Button
 
-    ''' <summary>db is not used: the details are read through a connection of their own.</summary>
-    Friend Sub New(ByVal itemType As EventItemType, ByVal itemID As Integer, ByVal db As ServerDataDC)
+    ''' <summary>itemNumber, when given, names the item in the caption.</summary>
+    Friend Sub New(ByVal itemType As EventLogItemType, ByVal itemID As Integer, ByVal itemNumber As String)
         _itemType = itemType
         _itemID = itemID
-        Text = "Details"
+        Text = If(String.IsNullOrEmpty(itemNumber), "Details", "Details: " & itemNumber)
         StartPosition = FormStartPosition.CenterParent
         MinimizeBox = False : ShowInTaskbar = False
         ClientSize = New Size(560, 340)
@@ -38,7 +38,11 @@ Public Class frmDocInfo
         MyBase.OnLoad(e)
         Using con As New OleDbConnection(DBConStr)
             con.Open()
-            If _itemType = EventItemType.Document Then
+            If _itemType = EventLogItemType.ERecording Then
+                ShowPackageHistory(con)
+                Return
+            End If
+            If _itemType = EventLogItemType.Document Then
                 Using cmd As New OleDbCommand("SELECT Documents.CreateDateTime, c.FullName AS Creator, Documents.LastModDateTime, m.FullName AS Modifier FROM Documents" &
                                               " LEFT JOIN Users c ON c.UserID = Documents.CreatorID LEFT JOIN Users m ON m.UserID = Documents.LastModID WHERE Documents.DocID = ?", con)
                     cmd.Parameters.AddWithValue("@DocID", _itemID)
@@ -62,4 +66,42 @@ Public Class frmDocInfo
             End Using
         End Using
     End Sub
+
+    ''' <summary>
+    ''' A package writes no event log: its history is eStatusHistory, each entry with the queue the
+    ''' package was in and the reasons recorded under it.
+    ''' </summary>
+    Private Sub ShowPackageHistory(ByVal con As OleDbConnection)
+        Dim history As New DataTable
+        Using cmd As New OleDbCommand("SELECT h.StatusHistoryID, h.EntryDateTime, Users.FullName, h.HistoryType, WorkflowTasks.TaskName FROM eStatusHistory h" &
+                                      " LEFT JOIN Users ON Users.UserID = h.UserID LEFT JOIN WorkflowTasks ON WorkflowTasks.TaskID = h.QueueID" &
+                                      " WHERE h.ePackageID = ? ORDER BY h.EntryDateTime DESC, h.StatusHistoryID DESC", con)
+            cmd.Parameters.AddWithValue("@ePackageID", _itemID)
+            Using dr As OleDbDataReader = cmd.ExecuteReader
+                history.Load(dr)
+            End Using
+        End Using
+        For Each r As DataRow In history.Rows
+            Dim reasons As New List(Of String)
+            Using cmd As New OleDbCommand("SELECT Message FROM ePackageErrors WHERE StatusHistoryID = ? ORDER BY ePackageErrorID", con)
+                cmd.Parameters.AddWithValue("@StatusHistoryID", r("StatusHistoryID"))
+                Using dr As OleDbDataReader = cmd.ExecuteReader
+                    While dr.Read
+                        reasons.Add(dr(0) & "")
+                    End While
+                End Using
+            End Using
+            lvwEvents.Items.Add(New ListViewItem(New String() {r("EntryDateTime") & "", r("FullName") & "", CType(CInt(r("HistoryType")), ERecordingModule.StatusHistoryType).ToString,
+                                                               r("TaskName") & If(reasons.Count > 0, ": " & String.Join("; ", reasons), "")}))
+        Next
+    End Sub
 End Class
+
+''' <summary>The item types the details window is opened for, with the values EventLog.ItemType stores.</summary>
+Public Enum EventLogItemType As Integer
+    Document = EventItemType.Document
+    Receipt = EventItemType.Receipt
+    Torrens = EventItemType.TorrensCertificates
+    Title = 7
+    ERecording = 8
+End Enum

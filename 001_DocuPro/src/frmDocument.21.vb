@@ -112,7 +112,7 @@ Partial Public Class frmDocument
     End Sub
 
     Private Sub tbbViewDetails_ItemClick(ByVal sender As System.Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles tbbViewDetails.ItemClick
-        Dim docInfo As frmDocInfo = New frmDocInfo(EventItemType.Document, lDocID, Nothing)
+        Dim docInfo As frmDocInfo = New frmDocInfo(EventLogItemType.Document, lDocID, Nothing)
         docInfo.ShowDialog(Me)
     End Sub
 

@@ -109,7 +109,7 @@ Partial Public Class frmReceipt
 
     Private Sub tbbViewDetails_ItemClick(ByVal sender As System.Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles tbbViewDetails.ItemClick
 
-        Dim frmDocInfo As New frmDocInfo(EventItemType.Receipt, iReceiptID, Nothing)
+        Dim frmDocInfo As New frmDocInfo(EventLogItemType.Receipt, iReceiptID, Nothing)
         frmDocInfo.StartPosition = FormStartPosition.CenterScreen
         frmDocInfo.Show(Me)
 

@@ -658,7 +658,7 @@ Public Class frmTorrensCertificate : Inherits DocuPro.DocuproFormTemplate : Impl
 
 
             Case "ViewDetails", "ViewTorrensInfo"
-                infoform = New frmDocInfo(EventItemType.TorrensCertificates, TorrensCertificateControl.TorrensCertificate.Id, Nothing)
+                infoform = New frmDocInfo(EventLogItemType.Torrens, TorrensCertificateControl.TorrensCertificate.Id, Nothing)
                 infoform.StartPosition = FormStartPosition.CenterScreen
                 infoform.Show(Me)
 

@@ -168,8 +168,7 @@ Public Class frmeRecordingPackageReview
     End Sub
 
     Private Sub ViewERecordingDetailsBarButton_ItemClick(ByVal sender As System.Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles ViewERecordingDetailsBarButton.ItemClick
-        Dim frmPackageInfo As New frmDocInfo(EventItemType.ERecording, Me._package.ePackageId, Nothing)
-        frmPackageInfo.Text = "Details: ePackage " & Me._package.PackageNumber
+        Dim frmPackageInfo As New frmDocInfo(EventLogItemType.ERecording, Me._package.ePackageId, Me._package.PackageNumber)
         frmPackageInfo.StartPosition = FormStartPosition.CenterScreen
         frmPackageInfo.Show(Me)
     End Sub

@@ -19,8 +19,6 @@ Partial Module modMain
         ErrorEvent = 4
         MarriageLicense = 5
         TorrensCertificates = 6
-        Title = 7
-        ERecording = 8
     End Enum
 
     Public Enum ReceiptChangeField As Integer

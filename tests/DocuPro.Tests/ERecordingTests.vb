@@ -136,6 +136,23 @@ Public Class ERecordingTests
     End Sub
 
     <Fact>
+    Public Sub ViewDetailsListsThePackagesHistory()
+        Prepare()
+        Dim id = AddPackage("P-8", ReviewQueue)
+        Dim rejected = Insert("INSERT INTO eStatusHistory (ePackageID, HistoryType, QueueID, UserID, EntryDateTime) VALUES (?, 4, ?, ?, ?)", id, ReviewQueue, modMain.CurrentUser.UserID, Now)
+        Insert("INSERT INTO ePackageErrors (ePackageID, StatusHistoryID, RejectionReasonID, IsRejection, Message, Active) VALUES (?, ?, 0, 1, 'Illegible', 0)", id, rejected)
+        Dim form = OpenReview(id)
+        form.ViewERecordingDetailsBarButton.PerformClick()
+
+        Dim details = Application.OpenForms.OfType(Of frmDocInfo).Single
+        Assert.Equal("Details: P-8", details.Text)
+        Assert.Equal({"Rejected|Review: Illegible", "Received|Review"},
+                     details.lvwEvents.Items.Cast(Of ListViewItem).Select(Function(i) i.SubItems(2).Text & "|" & i.SubItems(3).Text).ToArray)
+        details.Close()
+        form.Close()
+    End Sub
+
+    <Fact>
     Public Sub AcceptingInAnEarlierQueueMovesThePackageOn()
         Prepare()
         Dim id = AddPackage("P-5", ReviewQueue)

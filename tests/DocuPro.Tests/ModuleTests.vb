@@ -207,6 +207,15 @@ Public Class TorrensTests
             Click(f.btnProcess)
             Assert.Equal(2L, CLng(TestDatabase.Scalar("SELECT Status FROM TorrensCertificates WHERE CertificateID = ?", first.Id)))
 
+            ' View Details lists the certificate's logged events.
+            Click(f.btnViewDetails)
+            Dim details = Application.OpenForms.OfType(Of frmDocInfo).Single
+            Dim events = details.lvwEvents.Items.Cast(Of ListViewItem).ToDictionary(Function(i) i.SubItems(2).Text, Function(i) i.SubItems(3).Text)
+            Assert.Equal({"Certificate Created", "Certificate Processed", "Certificate Transferred"}, events.Keys.OrderBy(Function(k) k).ToArray)
+            Assert.Equal("Certificate " & c.TorrensCertificate.Number & " was transferred from certificate " & first.Number & ".", events("Certificate Transferred"))
+            details.Close()
+            Assert.Equal(1L, CLng(TestDatabase.Scalar("SELECT COUNT(*) FROM EventLog WHERE ItemType = 6 AND ItemID = ? AND Title = 'Certificate Recorded'", first.Id)))
+
             asked.Clear()
             Click(f.btnPrint)
             Assert.Contains(asked, Function(a) a.EndsWith(":Print"))

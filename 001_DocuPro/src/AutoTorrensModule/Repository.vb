@@ -228,8 +228,16 @@ Namespace Global.AutoTorrensModule
                 Repository.Transfers.Save(t)
                 If c.Status = CertificateStatus.Active AndAlso t.TransferredFromCertificate IsNot Nothing AndAlso t.TransferredFromCertificate.Status <> CertificateStatus.Cancelled Then
                     Cancel(t.TransferredFromCertificate, c.Id)
+                    LogEvent(c, "Certificate Transferred", "was transferred from certificate " & t.TransferredFromCertificate.Number & ".")
+                    LogEvent(t.TransferredFromCertificate, "Certificate Transferred", "was transferred to certificate " & c.Number & " and cancelled.")
                 End If
             Next
+        End Sub
+
+        ''' <summary>Logs a certificate event in the program's event log, as the program logs its
+        ''' document events; View Details lists them.</summary>
+        Friend Sub LogEvent(ByVal c As ITorrensCertificate, ByVal title As String, ByVal details As String)
+            DocuPro.LogEvent(title, "Certificate " & c.Number & " " & details, DocuPro.EventItemType.TorrensCertificates, c.Id)
         End Sub
 
         Private Sub Cancel(ByVal source As ITorrensCertificate, ByVal byCertificateId As Integer)

@@ -208,8 +208,15 @@ Namespace Global.AutoTorrensModule
                 Return False
             End If
             If saveType = TorrensSaveType.Process AndAlso _cert.Status = CertificateStatus.Draft Then _cert.Status = CertificateStatus.Active
+            Dim wasNew = _cert.Id <= 0
             Try
                 Repository.Torrens.Save(_cert)
+                If wasNew Then Repository.Torrens.LogEvent(_cert, "Certificate Created", "was created.")
+                Select Case saveType
+                    Case TorrensSaveType.Process : Repository.Torrens.LogEvent(_cert, "Certificate Processed", "was processed.")
+                    Case TorrensSaveType.Record : Repository.Torrens.LogEvent(_cert, "Certificate Recorded", "was recorded as document " & DocuPro.GetDocNumberFromIDLinq(_cert.RecordedDocumentId) & ".")
+                    Case Else : If Not wasNew Then Repository.Torrens.LogEvent(_cert, "Certificate Saved", "was saved.")
+                End Select
             Catch ex As Exception
                 RaiseEvent ValidationError(Me, New ValidationErrorEventArgs(Nothing, {"The certificate could not be saved: " & ex.Message}))
                 Return False
@@ -268,6 +275,7 @@ Namespace Global.AutoTorrensModule
             If _cert.Id <= 0 Then Return
             If MessageBox.Show("Delete Torrens certificate " & _cert.Number & " and its memorials?", "Delete Certificate", MessageBoxButtons.YesNo, MessageBoxIcon.Warning) = DialogResult.Yes Then
                 Repository.Torrens.Delete(_cert)
+                Repository.Torrens.LogEvent(_cert, "Certificate Deleted", "was deleted.")
             End If
         End Sub
 
