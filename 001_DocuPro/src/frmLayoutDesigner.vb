@@ -38,7 +38,8 @@ Public Class frmLayoutDesigner
         End Get
     End Property
 
-    ''' <summary>A new layout's text: a receipt layout lists the receipt's lines, item lines repeat per receipt item.</summary>
+    ''' <summary>A new layout's text: a receipt layout lists the receipt's lines, item lines repeat per receipt item;
+    ''' a marriage layout lists the lines of the plain license page.</summary>
     Public Function TemplateText(ByVal displayName As String) As String
         Select Case DesignerMode
             Case DesignerModeEnum.ReceiptMode
@@ -49,7 +50,7 @@ Public Class frmLayoutDesigner
                        "  <Line>Total: [Total]</Line>" & vbCrLf &
                        "</ReceiptLayout>"
             Case DesignerModeEnum.MarriageLicenseMode
-                Return "<MarriageLayout DisplayName=""" & displayName & """ />"
+                Return CustomLayouts.MarriageLayout.DefaultLayout.Replace("<MarriageLayout>", "<MarriageLayout DisplayName=""" & displayName & """>")
             Case Else
                 Return "<CertificateLayout DisplayName=""" & displayName & """ />"
         End Select
@@ -112,6 +113,11 @@ Public Class frmLayoutDesigner
         If DesignerMode = DesignerModeEnum.ReceiptMode AndAlso Not New CustomLayouts.ReceiptLayout().Open(temp) Then
             IO.File.Delete(temp)
             MessageBox.Show("A receipt layout starts with <ReceiptLayout>.", Text, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            Return False
+        End If
+        If DesignerMode = DesignerModeEnum.MarriageLicenseMode AndAlso Not New CustomLayouts.MarriageLayout().Open(temp) Then
+            IO.File.Delete(temp)
+            MessageBox.Show("A marriage layout starts with <MarriageLayout>.", Text, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             Return False
         End If
         IO.File.Copy(temp, _file, True)

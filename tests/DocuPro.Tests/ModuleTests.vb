@@ -263,10 +263,9 @@ Public Class MarriageTests
         Return control
     End Function
 
-    <Fact>
-    Public Sub ALicenseIsAddedFoundPrintedAndExported()
-        TestDatabase.Connect()
-        Dim f As New frmMarriageLicense
+    ''' <summary>A new license window (an MDI child of parent when given) with both applicants typed in.</summary>
+    Private Shared Function NewLicense(Optional ByVal parent As Form = Nothing) As frmMarriageLicense
+        Dim f As New frmMarriageLicense With {.MdiParent = parent}
         f.LoadLicense(0)
         f.Show()
         Application.DoEvents()
@@ -279,7 +278,25 @@ Public Class MarriageTests
             birth.Checked = True
             birth.Value = New Date(1990, 5, 1)
         Next
-        Dim tool = Function(text As String) AllControls(f).OfType(Of ToolStrip).Single.Items.Cast(Of ToolStripItem).Single(Function(i) i.Text = text)
+        Return f
+    End Function
+
+    Private Shared Function Tool(ByVal f As frmMarriageLicense, ByVal text As String) As ToolStripItem
+        Return AllControls(f).OfType(Of ToolStrip).Single.Items.Cast(Of ToolStripItem).Single(Function(i) i.Text = text)
+    End Function
+
+    ''' <summary>Issues the license, saving it past the warnings.</summary>
+    Private Shared Sub Issue(ByVal f As frmMarriageLicense)
+        Using Answering(Sub(d) d.DialogResult = DialogResult.Yes)
+            Tool(f, "Issue License").PerformClick()
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ALicenseIsAddedFoundPrintedAndExported()
+        TestDatabase.Connect()
+        Dim f = NewLicense()
+        Dim tool = Function(text As String) MarriageTests.Tool(f, text)
         Dim asked As New List(Of String)
         Using Answering(Sub(d)
                             asked.Add(d.GetType.Name & ":" & d.Text)
@@ -319,6 +336,59 @@ Public Class MarriageTests
         task.Export()
         Assert.Contains("SMITH", file)
         Assert.Equal(1L, CLng(TestDatabase.Scalar("SELECT COUNT(*) FROM MarriageLicenses WHERE Exported = 1")))
+    End Sub
+
+    <Fact>
+    Public Sub MarriagesViewDetailsShowsTheActiveLicensesEvents()
+        TestDatabase.Connect()
+        ' The main window as Main opens it, the administrator signed in.
+        Dim main As New frmMain With {.fSplash = New frmSplash}
+        modMain.MainForm = main
+        Using Answering(Sub(d)
+                            CType(d, frmLogin).txtUserName.Text = "docupro"
+                            CType(d, frmLogin).btnOK.PerformClick()
+                        End Sub)
+            main.Show()
+        End Using
+        Dim f = NewLicense(main)
+        Issue(f)
+        Dim events As New List(Of String)
+        Using Answering(Sub(d)
+                            If TypeOf d Is frmDocInfo Then events.AddRange(CType(d, frmDocInfo).lvwEvents.Items.Cast(Of ListViewItem).Select(Function(i) i.SubItems(2).Text & " " & i.SubItems(3).Text))
+                            d.Close()
+                        End Sub)
+            Click(main.tbbViewMarriageDetails)
+        End Using
+        Assert.Equal("Created Marriage license 1 was created (Issued).", events.Single)
+        Using Answering(Sub(d) d.DialogResult = DialogResult.No)
+            main.Close()
+        End Using
+        main.Dispose()
+        main.fSplash.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub ALayoutSavedInTheMarriageDesignerDecidesWhatTheLicensePrints()
+        TestDatabase.Connect()
+        modMain.SetOption(DocuProResourcePath, IO.Path.Combine(IO.Path.GetTempPath(), "docupro-layouts-" & Guid.NewGuid.ToString("N")))
+        Dim designer As New frmLayoutDesigner With {.DesignerMode = frmLayoutDesigner.DesignerModeEnum.MarriageLicenseMode}
+        IO.File.WriteAllText(IO.Path.Combine(designer.LayoutFolder(), "County.xml"), designer.TemplateText("County"))
+        designer.Show()
+        designer.lstLayouts.SelectedIndex = 0
+        designer.txtLayout.Text = "<MarriageLayout><Heading>Parties</Heading><Line>[Applicant1.FullName] and [Applicant2.FullName], [option:county_name] County</Line></MarriageLayout>"
+        designer.btnSave.PerformClick()
+        designer.Close()
+        modMain.SetOption("county_name", "Burleigh")
+        modMain.SetOption(DocuPro.MarriageLicense.MarriageOptions.LicenseLayout, "County")
+
+        ' The license prints as its window loads the layout the marriage options name.
+        Dim f = NewLicense()
+        Issue(f)
+        Dim layout As New CustomLayouts.MarriageLayout
+        layout.Load(MarriageLicenseModule.Data.MarriageDataFactory.GetSetting(DocuPro.MarriageLicense.MarriageOptions.LicenseLayout))
+        layout.CreateDocument(f.License).Dispose()
+        Assert.Equal({"#Parties=", "=JOHN SMITH and MARY JONES, Burleigh County"}, layout.GetLines().Select(Function(l) l.Key & "=" & l.Value))
+        f.Close()
     End Sub
 
 End Class

@@ -1,8 +1,17 @@
 ' DocuPro.CustomLayouts.MarriageLayout: prints a marriage license (or a blank application) on one
-' page with System.Drawing.Printing: the office, the license number and dates, both applicants and
-' the ceremony part the officiant fills in. Written from the calls in frmStartPage (PrintReport)
-' and frmMarriageLicense. The printer is the workstation's license printer option, else the
-' default printer.
+' page with System.Drawing.Printing: the office, county and title, the lines of the license layout,
+' then the signature lines. Written from the calls in frmStartPage (PrintReport) and
+' frmMarriageLicense. The layout is a file made in the marriage designer (frmLayoutDesigner,
+' <resource_path>\Marriage\*.xml), named by the ml_license_layout option as a path or as a name in
+' that folder; with none, DefaultLayout (also the designer's template for a new layout):
+'   <MarriageLayout DisplayName="County License">
+'     <Heading>Applicant 1</Heading>
+'     <Field Label="Name">[Applicant1.FullName]</Field>
+'     <Line>Married at [CeremonyCity] on [MarriageDate]</Line>
+'   </MarriageLayout>
+' A [Name] is a property of the license, [Applicant1.Name] and [Applicant2.Name] one of an
+' applicant (also Age, FullAddress, Race, EndReason and Proof), [option:key] an option.
+' The printer is the workstation's license printer option, else the default printer.
 Imports System.Drawing.Printing
 Imports MarriageLicenseModule.Domain
 Imports MarriageLicenseModule.Data
@@ -11,21 +20,72 @@ Namespace CustomLayouts
 
     Public Class MarriageLayout
 
+        ''' <summary>The plain page; {0} and {1} take the applicants' parts.</summary>
+        Private Const PageLayout As String =
+            "<MarriageLayout>" & vbCrLf &
+            "  <Field Label=""License Number"">[LicenseNumber]</Field>" & vbCrLf &
+            "  <Field Label=""Application Date"">[ApplicationDate]</Field>" & vbCrLf &
+            "  <Field Label=""Issue Date"">[IssueDate]</Field>" & vbCrLf &
+            "  <Field Label=""Expires"">[ExpirationDate]</Field>" & vbCrLf & "{0}{1}" &
+            "  <Heading>Ceremony</Heading>" & vbCrLf &
+            "  <Field Label=""Date of Marriage"">[MarriageDate]</Field>" & vbCrLf &
+            "  <Field Label=""City"">[CeremonyCity]</Field>" & vbCrLf &
+            "  <Field Label=""County"">[CeremonyCounty]</Field>" & vbCrLf &
+            "  <Field Label=""Officiant"">[OfficiantName]</Field>" & vbCrLf &
+            "  <Field Label=""Title"">[OfficiantTitle]</Field>" & vbCrLf &
+            "</MarriageLayout>"
+
+        ''' <summary>One applicant's part of the plain page; {0} takes 1 or 2.</summary>
+        Private Const ApplicantLayout As String =
+            "  <Heading>Applicant {0}</Heading>" & vbCrLf &
+            "  <Field Label=""Name"">[Applicant{0}.FullName]</Field>" & vbCrLf &
+            "  <Field Label=""Last Name After Marriage"">[Applicant{0}.NewLastName]</Field>" & vbCrLf &
+            "  <Field Label=""Date of Birth"">[Applicant{0}.BirthDate]</Field>" & vbCrLf &
+            "  <Field Label=""Age"">[Applicant{0}.Age]</Field>" & vbCrLf &
+            "  <Field Label=""Place of Birth"">[Applicant{0}.BirthPlace]</Field>" & vbCrLf &
+            "  <Field Label=""Address"">[Applicant{0}.FullAddress]</Field>" & vbCrLf &
+            "  <Field Label=""Race"">[Applicant{0}.Race]</Field>" & vbCrLf &
+            "  <Field Label=""Previous Marriages"">[Applicant{0}.PreviousMarriages]</Field>" & vbCrLf &
+            "  <Field Label=""Last Marriage Ended By"">[Applicant{0}.EndReason]</Field>" & vbCrLf &
+            "  <Field Label=""Proof of Age / Identity"">[Applicant{0}.Proof] [Applicant{0}.ProofNumber]</Field>" & vbCrLf
+
+        Public Shared ReadOnly DefaultLayout As String = String.Format(PageLayout, String.Format(ApplicantLayout, 1), String.Format(ApplicantLayout, 2))
+
         ''' <summary>True prints the labels with empty values (a form to fill in by hand).</summary>
         Public Property BlankForm As Boolean
-        ''' <summary>The layout file named in the settings; this layout draws the same page for
-        ''' any file.</summary>
+        ''' <summary>The layout file named in the settings; empty or not a layout: DefaultLayout.</summary>
         Public Property LayoutName As String = ""
         ''' <summary>The printer; empty: the workstation's license printer option, else the default.</summary>
         Public Property PrinterName As String = ""
         Public Property Copies As Short = 1
 
         Private _license As Global.MarriageLicenseModule.Domain.MarriageLicense
+        Private _layout As XElement = XElement.Parse(DefaultLayout)
 
-        ''' <summary>Takes the layout the report request names (a file name or nothing).</summary>
+        ''' <summary>Takes the layout the report request names (a file path, a layout name or nothing).</summary>
         Public Sub Load(ByVal adapter As Object)
             LayoutName = If(adapter Is Nothing, "", adapter.ToString)
+            _layout = XElement.Parse(DefaultLayout)
+            If LayoutName = "" Then Return
+            Dim file = LayoutName
+            If Not IO.File.Exists(file) Then
+                Dim root = GetOption(DocuProResourcePath)
+                file = IO.Path.Combine(If(root = "", Application.StartupPath, root), "Marriage", IO.Path.ChangeExtension(file, ".xml"))
+            End If
+            Open(file)
         End Sub
+
+        ''' <summary>False when the file is not a marriage license layout.</summary>
+        Public Function Open(ByVal fileName As String) As Boolean
+            Try
+                Dim x = XElement.Load(fileName)
+                If x.Name.LocalName <> "MarriageLayout" Then Return False
+                _layout = x
+                Return True
+            Catch ex As Exception When TypeOf ex Is IO.IOException OrElse TypeOf ex Is Xml.XmlException OrElse TypeOf ex Is UnauthorizedAccessException
+                Return False
+            End Try
+        End Function
 
         ''' <summary>The page as a PrintDocument (for a preview or a print).</summary>
         Public Function CreateDocument(ByVal license As Global.MarriageLicenseModule.Domain.MarriageLicense) As PrintDocument
@@ -60,39 +120,56 @@ Namespace CustomLayouts
             End Using
         End Sub
 
-        ''' <summary>The lines of the page as (label, value) pairs; a label with no value that
-        ''' starts with "#" is a heading.</summary>
+        ''' <summary>The lines of the page as (label, value) pairs: a label with no value that
+        ''' starts with "#" is a heading, an empty label a line of text.</summary>
         Public Function GetLines() As List(Of KeyValuePair(Of String, String))
-            Dim l = _license
+            Dim values = GetValues()
             Dim lines As New List(Of KeyValuePair(Of String, String))
-            Dim add = Sub(label As String, value As String) lines.Add(New KeyValuePair(Of String, String)(label, If(BlankForm, "", If(value, ""))))
-            Dim fmt = Function(d As Date?) If(d.HasValue, d.Value.ToShortDateString, "")
-            add("License Number", l.LicenseNumber)
-            add("Application Date", fmt(l.ApplicationDate))
-            add("Issue Date", fmt(l.IssueDate))
-            add("Expires", fmt(l.ExpirationDate))
+            For Each el In _layout.Elements
+                Select Case el.Name.LocalName
+                    Case "Heading" : lines.Add(New KeyValuePair(Of String, String)("#" & Fill(el.Value, values), ""))
+                    Case "Field" : lines.Add(New KeyValuePair(Of String, String)(If(el.@Label, ""), Fill(el.Value, values).Trim))
+                    Case "Line" : lines.Add(New KeyValuePair(Of String, String)("", Fill(el.Value, values)))
+                End Select
+            Next
+            Return lines
+        End Function
+
+        ''' <summary>The values of the license's fields by name.</summary>
+        Private Function GetValues() As Dictionary(Of String, String)
+            Dim l = _license
+            Dim values As New Dictionary(Of String, String)(StringComparer.OrdinalIgnoreCase)
+            AddValues(values, "", l)
             Dim n = 1
             For Each a In {l.Applicant1, l.Applicant2}
-                lines.Add(New KeyValuePair(Of String, String)("#Applicant " & n, ""))
-                add("Name", a.FullName)
-                add("Last Name After Marriage", a.NewLastName)
-                add("Date of Birth", fmt(a.BirthDate))
-                add("Age", If(a.AgeOn(If(l.ApplicationDate, Today)), "").ToString)
-                add("Place of Birth", a.BirthPlace)
-                add("Address", String.Join(", ", New String() {a.Address, a.City, Trim(a.State & " " & a.Zip)}.Where(Function(s) s <> "")))
-                add("Race", LookupText(a.RaceId))
-                add("Previous Marriages", a.PreviousMarriages.ToString)
-                add("Last Marriage Ended By", LookupText(a.EndReasonId))
-                add("Proof of Age / Identity", Trim(LookupText(a.ProofId) & " " & a.ProofNumber))
+                Dim prefix = "Applicant" & n & "."
+                AddValues(values, prefix, a)
+                values(prefix & "Age") = If(a.AgeOn(If(l.ApplicationDate, Today)), "").ToString
+                values(prefix & "FullAddress") = String.Join(", ", New String() {a.Address, a.City, Trim(a.State & " " & a.Zip)}.Where(Function(s) s <> ""))
+                values(prefix & "Race") = LookupText(a.RaceId)
+                values(prefix & "EndReason") = LookupText(a.EndReasonId)
+                values(prefix & "Proof") = LookupText(a.ProofId)
                 n += 1
             Next
-            lines.Add(New KeyValuePair(Of String, String)("#Ceremony", ""))
-            add("Date of Marriage", fmt(l.MarriageDate))
-            add("City", l.CeremonyCity)
-            add("County", l.CeremonyCounty)
-            add("Officiant", l.OfficiantName)
-            add("Title", l.OfficiantTitle)
-            Return lines
+            Return values
+        End Function
+
+        Private Shared Sub AddValues(ByVal values As Dictionary(Of String, String), ByVal prefix As String, ByVal item As Object)
+            For Each p In item.GetType.GetProperties
+                Dim v = p.GetValue(item, Nothing)
+                values(prefix & p.Name) = If(TypeOf v Is Date, CDate(v).ToShortDateString, If(v, "").ToString)
+            Next
+        End Sub
+
+        ''' <summary>Fills each [field] of the text; a blank form leaves all but the options empty.</summary>
+        Private Function Fill(ByVal text As String, ByVal values As Dictionary(Of String, String)) As String
+            Return System.Text.RegularExpressions.Regex.Replace(text, "\[([^\]]+)\]",
+                Function(m)
+                    Dim key = m.Groups(1).Value
+                    If key.StartsWith("option:", StringComparison.OrdinalIgnoreCase) Then Return OfficeText(key.Substring(7))
+                    If BlankForm Then Return ""
+                    Return If(values.ContainsKey(key), values(key), m.Value)
+                End Function)
         End Function
 
         Private Function LookupText(ByVal id As Integer) As String
@@ -114,6 +191,12 @@ Namespace CustomLayouts
 
         Private Sub PrintPage(ByVal sender As Object, ByVal e As PrintPageEventArgs)
             Dim g = e.Graphics
+            ' The page is laid out in hundredths of an inch. A printer draws it in points scaled to
+            ' them, as Mono's printer places text only in points (and drops text in a rectangle).
+            If Not DirectCast(sender, PrintDocument).PrintController.IsPreview Then
+                g.PageUnit = GraphicsUnit.Point
+                g.ScaleTransform(0.72F, 0.72F)
+            End If
             Dim m = e.MarginBounds
             Using titleFont As New Font("Arial", 16, FontStyle.Bold), headFont As New Font("Arial", 11, FontStyle.Bold),
                   labelFont As New Font("Arial", 9), valueFont As New Font("Arial", 10, FontStyle.Bold), pen As New Pen(Color.Black, 1)
@@ -139,6 +222,9 @@ Namespace CustomLayouts
                         y += 20
                         g.DrawLine(pen, m.Left, y, m.Right, y)
                         y += 4
+                    ElseIf line.Key = "" Then
+                        g.DrawString(line.Value, labelFont, Brushes.Black, m.Left, y + 2)
+                        y += 22
                     Else
                         g.DrawString(line.Key, labelFont, Brushes.Black, m.Left, y + 2)
                         g.DrawString(line.Value, valueFont, Brushes.Black, m.Left + labelWidth, y)

@@ -1,7 +1,8 @@
 ' frmMarriageLicense: the window of one marriage license (an MDI child of frmMain), written from
 ' the calls in frmStartPage (LicenseSelected, AddNewLicense). It loads a license by id (0: a new
 ' one), edits the license, both applicants and the ceremony, checks and saves it, issues it (issue
-' and expiration dates), prints or previews it (CustomLayouts.MarriageLayout) and listens to the
+' and expiration dates), prints or previews it (CustomLayouts.MarriageLayout), logs its events and
+' shows them (View Details of the main window's Marriages menu, which it shows) and listens to the
 ' notifier so a deleted document is no longer linked.
 Imports MarriageLicenseModule
 Imports MarriageLicenseModule.Domain
@@ -237,8 +238,10 @@ Public Class frmMarriageLicense : Inherits DocuPro.DocuproFormTemplate : Impleme
         If warnings.Count > 0 AndAlso MessageBox.Show(Me, String.Join(vbCrLf, warnings) & vbCrLf & vbCrLf & "Save the license anyway?", "Marriage License", MessageBoxButtons.YesNo, MessageBoxIcon.Question) <> DialogResult.Yes Then
             Return False
         End If
+        Dim wasNew = l.IsNew
         Try
             MLData.SaveLicense(l)
+            LogEvent(If(wasNew, "Created", "Modified"), "Marriage license " & l.LicenseNumber & " was " & If(wasNew, "created", "modified") & " (" & l.Status.ToString & ").", EventItemType.MarriageLicense, l.Id)
         Catch ex As Exception
             EventManager.RaiseApplicationError(Me, "The marriage license could not be saved: " & ex.Message & ".", ex)
             Return False
@@ -274,6 +277,22 @@ Public Class frmMarriageLicense : Inherits DocuPro.DocuproFormTemplate : Impleme
         Catch ex As Exception
             EventManager.RaiseApplicationError(Me, "The marriage license could not be printed: " & ex.Message & ".", ex)
         End Try
+    End Sub
+
+    ''' <summary>The main window's Marriages menu: View Details shows the saved license's details and events.</summary>
+    Public Sub ToolCode(ByVal sCode As String)
+        Select Case sCode
+            Case "ViewMarriageInfo"
+                If _license Is Nothing OrElse _license.IsNew Then Return
+                Using info As New frmDocInfo(EventItemType.MarriageLicense, _license.Id, Nothing)
+                    info.Text = "Marriage License " & _license.LicenseNumber & " Details"
+                    info.ShowDialog(Me)
+                End Using
+        End Select
+    End Sub
+
+    Private Sub frmMarriageLicense_Activated(ByVal sender As Object, ByVal e As EventArgs) Handles Me.Activated
+        If TypeOf MdiParent Is frmMain Then DirectCast(MdiParent, frmMain).SetToolbarMode(frmMain.ToolbarSection.Marriages)
     End Sub
 
     Private Sub frmMarriageLicense_FormClosing(ByVal sender As Object, ByVal e As FormClosingEventArgs) Handles Me.FormClosing
