@@ -102,6 +102,7 @@ Public Enum EventLogItemType As Integer
     Document = EventItemType.Document
     Receipt = EventItemType.Receipt
     Torrens = EventItemType.TorrensCertificates
+    MarriageLicense = EventItemType.MarriageLicense
     Title = 7
     ERecording = 8
 End Enum

@@ -284,7 +284,7 @@ Public Class frmMarriageLicense : Inherits DocuPro.DocuproFormTemplate : Impleme
         Select Case sCode
             Case "ViewMarriageInfo"
                 If _license Is Nothing OrElse _license.IsNew Then Return
-                Using info As New frmDocInfo(EventItemType.MarriageLicense, _license.Id, Nothing)
+                Using info As New frmDocInfo(EventLogItemType.MarriageLicense, _license.Id, Nothing)
                     info.Text = "Marriage License " & _license.LicenseNumber & " Details"
                     info.ShowDialog(Me)
                 End Using
