@@ -3,7 +3,7 @@
 ' the eRecording alert subscribe to BroadcastNotification, the notifications other instances of the
 ' program send through the broadcast server.
 Imports DocuProNotificationModule
-Imports Utilities.Contracts
+Imports DocuPro.Utilities.Contracts
 
 ''' <summary>
 ''' A window or alert that listens to the notifier; AttachEvent adds its handlers.

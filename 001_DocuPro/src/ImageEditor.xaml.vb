@@ -1,6 +1,4 @@
 Imports System.ComponentModel
-Imports System.Windows
-Imports System.Windows.Controls
 Imports System.Windows.Media.Animation
 Imports DocuPro.DocImaging
 Imports Atalasoft.Imaging
@@ -14,7 +12,6 @@ Imports System.Windows.Interop
 Imports System.Runtime.InteropServices
 Imports System.IO
 Imports System.Text.RegularExpressions
-Imports ERecordingModule
 
 Partial Public Class ImageEditor
     Implements IeImageEditor

@@ -24,10 +24,17 @@ Public Class LabelController
 
     ''' <summary>The full path of the default document label, or "" when none is set or its file is gone.</summary>
     Public Shared Function GetDocumentLabelPath() As String
-        Dim name As String = GetOption("default_doc_label") & ""
-        If name = "" Then Return ""
-        Dim path As String = GetLabelFilePath(name)
-        If IO.File.Exists(path) Then Return path
+        Return ExistingLabelPath(GetOption("default_doc_label"))
+    End Function
+
+    ''' <summary>The full path of the default return label, or "" when none is set or its file is gone.</summary>
+    Public Shared Function GetReturnLabelPath() As String
+        Return ExistingLabelPath(GetOption("default_return_label"))
+    End Function
+
+    Private Shared Function ExistingLabelPath(ByVal fileName As String) As String
+        Dim path As String = GetLabelFilePath(fileName)
+        If path <> "" AndAlso IO.File.Exists(path) Then Return path
         Return ""
     End Function
 

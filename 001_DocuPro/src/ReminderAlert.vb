@@ -1,7 +1,7 @@
 ' ReminderAlert: reminds a user with eRecording access, every 15 minutes, of the eRecording
 ' packages still waiting for them, by a toast and a sound as their alert options say. The start
 ' page makes one per login (LoadERecordingReminder) and stops the old one with ClearAlert.
-Imports Utilities.Contracts
+Imports DocuPro.Utilities.Contracts
 
 Public Class ReminderAlert
     Inherits AAlert

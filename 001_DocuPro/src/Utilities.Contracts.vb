@@ -1,9 +1,10 @@
 ' Utilities.Contracts: the small contracts the notification pieces share (an event argument that
 ' carries one value, the base of an alert that may play a sound), the per-user option keys of
-' the alerts (Utilities.Keys.Alerts), and the global option keys of eRecording (taxes, package
-' splitting, package time) and of party-name formatting that the options window edits.
+' the alerts (Utilities.Keys.Alerts), the global option keys of eRecording (taxes, package
+' splitting, package time) and of party-name formatting that the options window edits, and the
+' labels folder under the resource folder.
 
-Namespace Global.Utilities.Contracts
+Namespace Global.DocuPro.Utilities.Contracts
 
     ''' <summary>
     ''' Event data that carries one value of type T (a deleted document, a notification, a count).
@@ -45,7 +46,7 @@ Namespace Global.Utilities.Contracts
 
 End Namespace
 
-Namespace Global.Utilities.Keys
+Namespace Global.DocuPro.Utilities.Keys
 
     ''' <summary>
     ''' Per-user alert options (Options rows with a UserID): the toast setting is yes or no,
@@ -78,6 +79,11 @@ Namespace Global.Utilities.Keys
     ''' </summary>
     Public NotInheritable Class Formatting
         Public Const eRecordingNameFormat As String = "eRecording_NameFormat"
+    End Class
+
+    ''' <summary>Folders under the resource folder (Repository.Paths.DocurProResourcePath).</summary>
+    Public NotInheritable Class Resources
+        Public Const LabelsSubPath As String = "\Labels"
     End Class
 
 End Namespace

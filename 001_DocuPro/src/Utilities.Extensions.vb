@@ -3,9 +3,9 @@
 ' BookType.NextAvailPage, IncrementBy, MaxPagesPerBook).
 Imports System.Runtime.CompilerServices
 
-Namespace Global.Utilities.Extensions
+Namespace Global.DocuPro.Utilities
 
-    Public Module NullableExtensions
+    Public Module Extensions
         <Extension()>
         Public Function ToValue(Of T As Structure)(ByVal value As T?) As T
             Return value.GetValueOrDefault()

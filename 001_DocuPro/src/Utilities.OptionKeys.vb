@@ -1,6 +1,6 @@
 ' Option keys reached through a shared instance per group (OptionKeys.GlobalKeys.Instance, or
 ' OptionKeys.AKeys(Of OptionKeys.GlobalKeys).Instance): the legal grid's sixty-fourth sections.
-Namespace Global.Utilities
+Namespace Global.DocuPro.Utilities
 
     Public NotInheritable Class OptionKeys
 

@@ -2,7 +2,7 @@
 ' when an eRecording package has completed the last step of its workflow. It listens to the
 ' notifier's broadcasts (AttachEvent); the main window shows the toast and plays the sound.
 Imports DocuProNotificationModule
-Imports Utilities.Contracts
+Imports DocuPro.Utilities.Contracts
 
 Public Class ePackageStatusAlert
     Inherits AAlert

@@ -4,7 +4,7 @@
 ' added or saved.
 
 Imports ERecordingModule
-Imports Utilities.Contracts
+Imports DocuPro.Utilities.Contracts
 
 Public Class eRecordingLookupEditorControl
     Inherits UserControl

@@ -2,7 +2,8 @@
 ' DataCommand items above the stored db_ver) and runs them in version order. Each version's
 ' commands run in one transaction (a command marked NoTransaction runs on its own); after each
 ' version db_ver is set to it, so a failure leaves the database at the last version completed.
-' Closes with OK when every update ran.
+' Once every update ran, db_ver is the newest version the program knows, and the window closes
+' with OK.
 
 Imports System.Data.OleDb
 
@@ -74,7 +75,6 @@ Public Class frmDBUpdate
             lvwCommands.Items.Add(item)
         Next
         lblStatus.Text = lvwCommands.Items.Count & " update(s) pending."
-        btnUpdate.Enabled = lvwCommands.Items.Count > 0
     End Sub
 
     Private Sub btnUpdate_Click(ByVal sender As Object, ByVal e As EventArgs)
@@ -88,6 +88,7 @@ Public Class frmDBUpdate
         Cursor = Cursors.Default
         btnCancel.Enabled = True
         If ok Then
+            SetOption("db_ver", New DatabaseVersion().NewestVersion.ToString)
             lblStatus.Text = "The database is up to date."
             DialogResult = DialogResult.OK
             Close()

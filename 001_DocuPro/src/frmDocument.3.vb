@@ -1,5 +1,3 @@
-Imports System.Data.OleDb
-
 Partial Public Class frmDocument
     Inherits DocuproFormTemplate
 
@@ -40,10 +38,10 @@ Partial Public Class frmDocument
         Try
             pleGrantors.SaveCurrentRow()
             pleGrantees.SaveCurrentRow()
-            _connectionReference = New OleDbConnection(DBConStr)
+            _connectionReference = New OleDb.OleDbConnection(DBConStr)
             _connectionReference.Open()
             _transactionReference = _connectionReference.BeginTransaction
-            Dim con As OleDbConnection = _connectionReference, trans As OleDbTransaction = _transactionReference
+            Dim con As OleDb.OleDbConnection = _connectionReference, trans As OleDb.OleDbTransaction = _transactionReference
             Dim instrumentID As Integer = CInt(Val(cboInstrument.SelectedValue & ""))
             Dim pages As Integer = CInt(Val(txtPages.Text))
             If wasNew Then
@@ -58,7 +56,7 @@ Partial Public Class frmDocument
                 txtBook.Text = ab.Book
                 txtPage.Text = ab.Page & ""
                 If ab.AutoEnabled Then
-                    Using cmd As New OleDbCommand("UPDATE BookTypes SET NextAvailPage = ? WHERE BookTypeID = ?", con, trans)
+                    Using cmd As New OleDb.OleDbCommand("UPDATE BookTypes SET NextAvailPage = ? WHERE BookTypeID = ?", con, trans)
                         cmd.Parameters.AddWithValue("@NextAvailPage", ab.NextAvailPage)
                         cmd.Parameters.AddWithValue("@BookTypeID", ab.BookTypeID)
                         cmd.ExecuteNonQuery()
@@ -69,7 +67,7 @@ Partial Public Class frmDocument
             DocNumber = txtDocID.Text.Trim
 
             If wasNew Then
-                Using cmd As New OleDbCommand("INSERT INTO Documents (DocNumber, DepartmentID, ReceiptID, CustomerID, CreatorID) VALUES (?, ?, 0, 0, ?)", con, trans)
+                Using cmd As New OleDb.OleDbCommand("INSERT INTO Documents (DocNumber, DepartmentID, ReceiptID, CustomerID, CreatorID) VALUES (?, ?, 0, 0, ?)", con, trans)
                     cmd.Parameters.AddWithValue("@DocNumber", DocNumber)
                     cmd.Parameters.AddWithValue("@DepartmentID", iDeptID)
                     cmd.Parameters.AddWithValue("@CreatorID", CurrentUser.UserID)
@@ -143,7 +141,7 @@ Partial Public Class frmDocument
     End Function
 
     ''' <summary>Writes the header fields of the window into the document's Documents row.</summary>
-    Private Sub SaveDocumentRow(ByVal con As OleDbConnection, ByVal trans As OleDbTransaction)
+    Private Sub SaveDocumentRow(ByVal con As OleDb.OleDbConnection, ByVal trans As OleDb.OleDbTransaction)
         Dim recorded As Object = DBNull.Value
         If IsDate(RecordDatePicker.Text) Then
             recorded = CDate(RecordDatePicker.Text).Date
@@ -154,7 +152,7 @@ Partial Public Class frmDocument
                          End Function
         Dim consideration As Object = DBNull.Value
         If IsNumeric(txtConsideration.Text) Then consideration = CDec(txtConsideration.Text)
-        Using cmd As New OleDbCommand("UPDATE Documents SET DocNumber = ?, DocumentDate = ?, DepartmentID = ?, RecordDateTime = ?, ReceivedFrom = ?, ReturnTo = ?, ReturnAdd1 = ?, ReturnAdd2 = ?," &
+        Using cmd As New OleDb.OleDbCommand("UPDATE Documents SET DocNumber = ?, DocumentDate = ?, DepartmentID = ?, RecordDateTime = ?, ReceivedFrom = ?, ReturnTo = ?, ReturnAdd1 = ?, ReturnAdd2 = ?," &
                                       " ReturnCity = ?, ReturnState = ?, ReturnZip = ?, Pages = ?, Consideration = ?, FileNumber = ?, PrintReturnLabel = ?, DateReturned = ?, Notes = ?," &
                                       " UCCDesc = ?, ValidatedDate = ? WHERE DocID = ?", con, trans)
             With cmd.Parameters
@@ -316,10 +314,10 @@ Partial Public Class frmDocument
         If page <> iCurrentImage AndAlso page <= iTotalImages Then LoadImage(page, False, False)
         HighlightImage(page, page <> _autoIndexpageLoaded)
         If _autoIndexingSelections.ContainsKey(fieldEntryID) Then
-            For Each rect In _autoIndexingSelections(fieldEntryID)
-                rect.Fill = New Atalasoft.Annotate.AnnotationBrush(Color.FromArgb(128, 0, 255, 0))
-                rect.Outline = New Atalasoft.Annotate.AnnotationPen(Color.FromArgb(200, 0, 160, 0))
-                rect.Visible = True
+            For Each selection In _autoIndexingSelections(fieldEntryID)
+                selection.Fill = New Atalasoft.Annotate.AnnotationBrush(Color.FromArgb(128, 0, 255, 0))
+                selection.Outline = New Atalasoft.Annotate.AnnotationPen(Color.FromArgb(200, 0, 160, 0))
+                selection.Visible = True
             Next
         End If
         ScrollToAnnotation(loc.Top.GetValueOrDefault, loc.Left.GetValueOrDefault, loc.Top.GetValueOrDefault + loc.Height.GetValueOrDefault, loc.Left.GetValueOrDefault + loc.Width.GetValueOrDefault)

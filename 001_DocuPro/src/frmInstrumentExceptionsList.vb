@@ -2,7 +2,7 @@
 ' warning (options window, Indexing page). It starts from the stored exceptions; OK raises
 ' ListUpdated with the edited list (the options window stores it when it saves) and closes.
 
-Imports Utilities.Contracts
+Imports DocuPro.Utilities.Contracts
 
 Public Class frmInstrumentExceptionsList
     Inherits Form

@@ -1,6 +1,6 @@
 ' frmMain: the handlers of the alerts and broadcasts, and the eRecording count in the status bar.
 Imports DocuProNotificationModule
-Imports Utilities.Contracts
+Imports DocuPro.Utilities.Contracts
 
 Partial Class frmMain
 

@@ -2,7 +2,7 @@
 ' its connection id and whether it is subscribed) and, while the window is open, each notification
 ' the notifier raises: broadcasts from other instances and deleted documents.
 Imports DocuProNotificationModule
-Imports Utilities.Contracts
+Imports DocuPro.Utilities.Contracts
 
 Public Class frmNotificationLog
 

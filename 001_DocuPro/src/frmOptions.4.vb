@@ -2,6 +2,7 @@ Imports System.IO
 Imports Tyler.BirthAndDeath
 Imports CSA.Titles
 Imports DocuPro.Utilities
+Imports Utilities = DocuPro.Utilities
 
 Partial Public Class frmOptions
 	Inherits DocuproFormTemplate
@@ -263,7 +264,7 @@ Partial Public Class frmOptions
 		' Both the configured label path and each listed label pass through
 		' GetFileNameFromPath with the same flag. The match is made on what that returns, not
 		' on the raw paths.
-		tmp = LabelController.GetFileNameFromPath(GetOption("default_doc_label"), True)
+		tmp = LabelController.GetFileNameFromPath(LabelController.GetDocumentLabelPath, True)
 		If Not tmp = "" Then
 			For Each n As NameValuePair In mLabels
 				Dim fn As String = LabelController.GetFileNameFromPath(n.Value, True)
@@ -277,7 +278,7 @@ Partial Public Class frmOptions
 			cboDefaultDocLabel.Text = ""
 		End If
 
-		tmp = LabelController.GetFileNameFromPath(GetOption("default_return_label"), True)
+		tmp = LabelController.GetFileNameFromPath(LabelController.GetReturnLabelPath, True)
 		If Not tmp = "" Then
 			For Each n As NameValuePair In mLabels
 				Dim fn As String = LabelController.GetFileNameFromPath(n.Value, True)
@@ -421,7 +422,7 @@ Partial Public Class frmOptions
 		Me.txtCustom3Header.Text = GetOption("PT55_custom3_label")
 
 		'BX
-		Me.txtBxLegalFormat.Text = GetOption("bxLegalFormat")
+		Me.txtBxLegalFormat.Text = GetOption("BxLegalFormat")
 		Me.txtBxLotHeader.Text = GetOption("bx_lbl_lot")
 		Me.txtBxBlockHeader.Text = GetOption("bx_lbl_block")
 		Me.txtBxCityHeader.Text = GetOption("bx_lbl_city")

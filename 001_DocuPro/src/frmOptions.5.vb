@@ -272,7 +272,7 @@ Partial Public Class frmOptions
         'Collateral
         SetOption("prowest_url", txtWebfusionURL.Text)
 
-        SetOption(Utilities.OptionKeys.AKeys(Of Utilities.OptionKeys.GlobalKeys).Instance.UseSixtyFourthSections, IIf(chkAllowQQQDescriptions.Checked, "yes", "no"))
+        SetOption(DocuPro.Utilities.OptionKeys.AKeys(Of Utilities.OptionKeys.GlobalKeys).Instance.UseSixtyFourthSections, IIf(chkAllowQQQDescriptions.Checked, "yes", "no"))
 
         SetOption("di_bypass_workflow", IIf(chkWorkflowBypass.Checked, "yes", "no"))
         SetOption("di_record_time_now", IIf(radDIRecTimeNow.Checked, "yes", "no"))

@@ -2,7 +2,6 @@ Imports System.ComponentModel
 Imports DocuPro.DocuProCore.IndexingRedaction
 Imports System.Reflection
 Imports Utilities
-Imports Keys = System.Windows.Forms.Keys
 Imports FTPClientProxy
 Imports System.Linq.Expressions
 Imports DevExpress.XtraEditors

@@ -133,19 +133,19 @@ Public Class frmPrintLabels
             ' these calls must follow the order of the marks.
             cmd.Parameters.AddWithValue("DocFrom", Me.txtDocFrom.Text.Trim)
             cmd.Parameters.AddWithValue("DocTo", Me.txtDocTo.Text.Trim)
-            cmd.Parameters.AddWithValue("StartDateTime", RangeDate(startDate, startTime, False))
-            cmd.Parameters.AddWithValue("EndDateTime", RangeDate(endDate, endTime, True))
+            cmd.Parameters.AddWithValue("StartDateTime", startDate & " " & startTime)
+            cmd.Parameters.AddWithValue("EndDateTime", endDate & " " & endTime)
         ElseIf (String.IsNullOrEmpty(txtDocTo.Text.Trim()) And String.IsNullOrEmpty(txtDocFrom.Text.Trim())) Then
             If String.IsNullOrEmpty(endDate) Then
                 sWhere = "RecordDateTime >= ? AND RecordDateTime <= ?"
-                cmd.Parameters.AddWithValue("StartDateTime", RangeDate(startDate, startTime, False))
+                cmd.Parameters.AddWithValue("StartDateTime", startDate & " " & startTime)
                 ' Without an end date the range runs to the end of the start date's day, 11:59:59
                 ' PM.
-                cmd.Parameters.AddWithValue("EndDateTime", RangeDate(startDate, "", True))
+                cmd.Parameters.AddWithValue("EndDateTime", startDate & " 11:59:59 PM")
             Else
                 sWhere = "RecordDateTime >= ? AND RecordDateTime <= ?"
-                cmd.Parameters.AddWithValue("StartDateTime", RangeDate(startDate, startTime, False))
-                cmd.Parameters.AddWithValue("EndDateTime", RangeDate(endDate, endTime, True))
+                cmd.Parameters.AddWithValue("StartDateTime", startDate & " " & startTime)
+                cmd.Parameters.AddWithValue("EndDateTime", endDate & " " & endTime)
             End If
         ElseIf (String.IsNullOrEmpty(endDate) And String.IsNullOrEmpty(startDate)) Then
             If String.IsNullOrEmpty(txtDocTo.Text.Trim()) Then
@@ -161,21 +161,21 @@ Public Class frmPrintLabels
                 sWhere = "DocNumber = ?" & _
                " AND (RecordDateTime >= ? AND RecordDateTime <= ?)"
                 cmd.Parameters.AddWithValue("DocFrom", Me.txtDocFrom.Text.Trim())
-                cmd.Parameters.AddWithValue("StartDateTime", RangeDate(startDate, startTime, False))
-                cmd.Parameters.AddWithValue("EndDateTime", RangeDate(startDate, "", True))
+                cmd.Parameters.AddWithValue("StartDateTime", startDate & " " & startTime)
+                cmd.Parameters.AddWithValue("EndDateTime", startDate & " 11:59:59 PM")
             ElseIf (Not String.IsNullOrEmpty(txtDocFrom.Text.Trim()) And Not String.IsNullOrEmpty(endDate)) Then
                 sWhere = "DocNumber = ?" & _
                " AND (RecordDateTime >= ? AND RecordDateTime <= ?)"
                 cmd.Parameters.AddWithValue("DocFrom", Me.txtDocFrom.Text.Trim())
-                cmd.Parameters.AddWithValue("StartDateTime", RangeDate(startDate, startTime, False))
-                cmd.Parameters.AddWithValue("EndDateTime", RangeDate(endDate, endTime, True))
+                cmd.Parameters.AddWithValue("StartDateTime", startDate & " " & startTime)
+                cmd.Parameters.AddWithValue("EndDateTime", endDate & " " & endTime)
             ElseIf (Not String.IsNullOrEmpty(startDate) And Not String.IsNullOrEmpty(txtDocTo.Text.Trim())) Then
                 sWhere = "DocNumber BETWEEN ? AND ?" & _
                " AND RecordDateTime >= ? AND RecordDateTime <= ?"
                 cmd.Parameters.AddWithValue("DocFrom", Me.txtDocFrom.Text.Trim())
                 cmd.Parameters.AddWithValue("DocTo", Me.txtDocTo.Text.Trim())
-                cmd.Parameters.AddWithValue("StartDateTime", RangeDate(startDate, startTime, False))
-                cmd.Parameters.AddWithValue("EndDateTime", RangeDate(startDate, "", True))
+                cmd.Parameters.AddWithValue("StartDateTime", startDate & " " & startTime)
+                cmd.Parameters.AddWithValue("EndDateTime", startDate & " 11:59:59 PM")
             End If
         Else
             MessageBox.Show("No documents found for the criteria selected.")
@@ -273,16 +273,6 @@ Public Class frmPrintLabels
 
     End Sub
     ''' <summary>
-    ''' A range end as a date value (so the database compares dates, not text): the date with its
-    ''' time, or with no time the start of the day for a range start and its last second for a range end.
-    ''' </summary>
-    Private Shared Function RangeDate(ByVal dateText As String, ByVal timeText As String, ByVal isEnd As Boolean) As Date
-        Dim d As Date = CDate(dateText).Date
-        If timeText.Trim <> "" Then Return d.Add(CDate(timeText).TimeOfDay)
-        Return If(isEnd, d.AddDays(1).AddSeconds(-1), d)
-    End Function
-
-    ''' <summary>
     ''' Under an override no per-document lookup is needed, so Nothing is returned.
     ''' </summary>
     Private Function getInstrumentLabel(ByVal docId As Integer) As LabelContract
@@ -350,19 +340,6 @@ Public Class frmPrintLabels
             bValid = False
             f.AddWarning("Enter a document number or record date range.", True, -1)
         End If
-
-        For Each t In {Me.DateAndTimeControl1.StartDatePicker.Text, Me.DateAndTimeControl1.EndDatePicker.Text}
-            If t.Trim <> "" AndAlso Not IsDate(t) Then
-                bValid = False
-                f.AddWarning("""" & t.Trim & """ is not a date.", True, -1)
-            End If
-        Next
-        For Each t In {Me.DateAndTimeControl1.txtStartTime.Text, Me.DateAndTimeControl1.txtEndTime.Text}
-            If t.Trim <> "" AndAlso Not IsDate(t) Then
-                bValid = False
-                f.AddWarning("""" & t.Trim & """ is not a time.", True, -1)
-            End If
-        Next
 
         If radPageRange.Checked Then
             If Val(Me.txtPageFrom.Text) < 1 Then

@@ -115,6 +115,7 @@ Namespace Global.System.Data.OleDb
             Next
 
             MoveTopToLimit(toks)
+            RewriteCrossApply(toks)
             FlattenNestedJoins(toks)
             SplitStatements(toks)
             RewriteCreateTable(toks)
@@ -126,6 +127,86 @@ Namespace Global.System.Data.OleDb
                 sb.Append(t.Text)
             Next
             Return sb.ToString()
+        End Function
+
+        ' LINQ to SQL's left join on an association ("Group Join r In .Receipts On di.Document.ReceiptID
+        ' Equals r.ReceiptID Into g ... g.DefaultIfEmpty()"): "CROSS APPLY ((SELECT NULL AS [EMPTY]) AS
+        ' [t1] LEFT OUTER JOIN (SELECT ... [t3].[DocID] = [t0].[DocID] ...) AS [t4] ON 1=1)". SQLite has
+        ' no APPLY: each comparison of the subquery with an outer column moves to the ON of a plain
+        ' LEFT JOIN, its inner column selected by the subquery as [__applyN].
+        Private Sub RewriteCrossApply(toks As List(Of Token))
+            Dim count As Integer = 0
+            Dim i As Integer = 0
+            While i < toks.Count
+                Dim apply As Integer = NextIndex(toks, i)
+                Dim open As Integer = If(apply > 0, NextIndex(toks, apply), -1)
+                If Not (toks(i).IsWord("CROSS") AndAlso apply > 0 AndAlso toks(apply).IsWord("APPLY") AndAlso open > 0 AndAlso toks(open).Text = "(") Then
+                    i += 1
+                    Continue While
+                End If
+                Dim close As Integer = Closing(toks, open)
+                ' The applied subquery: the first ( after the one-row (SELECT NULL AS [EMPTY]).
+                Dim subOpen As Integer = Closing(toks, NextIndex(toks, open)) + 1
+                While subOpen < close AndAlso toks(subOpen).Text <> "("
+                    subOpen += 1
+                End While
+                Dim subClose As Integer = Closing(toks, subOpen)
+                Dim onIndex As Integer = subClose
+                While onIndex < close AndAlso Not toks(onIndex).IsWord("ON")
+                    onIndex += 1
+                End While
+                Dim subAlias As String = toks(PrevIndex(toks, onIndex)).Text
+                Dim inner As New HashSet(Of String)(StringComparer.OrdinalIgnoreCase)
+                For j As Integer = subOpen To subClose
+                    If toks(j).IsWord("AS") AndAlso NextIndex(toks, j) > 0 Then inner.Add(toks(NextIndex(toks, j)).Text)
+                Next
+                Dim conditions As New List(Of String), columns As New List(Of String)
+                For j As Integer = subOpen To subClose
+                    ' [a].[x] = [b].[y], one side inside the subquery and the other outside.
+                    Dim p(6) As Integer
+                    p(0) = j
+                    For k As Integer = 1 To 6
+                        p(k) = If(p(k - 1) > 0, NextIndex(toks, p(k - 1)), -1)
+                    Next
+                    If p(6) < 0 OrElse p(6) > subClose OrElse toks(p(1)).Text <> "." OrElse toks(p(3)).Text <> "=" OrElse toks(p(5)).Text <> "." Then Continue For
+                    Dim left As String = toks(p(0)).Text & "." & toks(p(2)).Text, right As String = toks(p(4)).Text & "." & toks(p(6)).Text
+                    If inner.Contains(toks(p(0)).Text) = inner.Contains(toks(p(4)).Text) Then Continue For
+                    If Not inner.Contains(toks(p(0)).Text) Then
+                        Dim swap As String = left : left = right : right = swap
+                    End If
+                    count += 1
+                    columns.Add(", " & left & " AS [__apply" & count & "]")
+                    conditions.Add(subAlias & ".[__apply" & count & "] = " & right & " AND ")
+                    toks(p(0)).Text = "1=1"
+                    For k As Integer = 1 To 6
+                        toks(p(k)).Text = ""
+                    Next
+                Next
+                ' The columns go before the subquery's own FROM.
+                Dim from As Integer = NextIndex(toks, subOpen), depth As Integer = 0
+                While from < subClose AndAlso Not (depth = 0 AndAlso toks(from).IsWord("FROM"))
+                    If toks(from).Text = "(" Then depth += 1
+                    If toks(from).Text = ")" Then depth -= 1
+                    from += 1
+                End While
+                toks(onIndex).Text = "ON " & String.Join("", conditions)
+                toks(from).Text = String.Join("", columns) & " " & toks(from).Text
+                toks(apply).Text = "JOIN"
+                toks(open).Text = ""
+                toks(close).Text = ""
+                i = close + 1
+            End While
+        End Sub
+
+        ' The index of the ) that closes the ( at open.
+        Private Function Closing(toks As List(Of Token), open As Integer) As Integer
+            Dim depth As Integer = 0
+            For j As Integer = open To toks.Count - 1
+                If toks(j).Text = "(" Then depth += 1
+                If toks(j).Text = ")" Then depth -= 1
+                If depth = 0 Then Return j
+            Next
+            Return toks.Count - 1
         End Function
 
         ' Nested inner joins, "JOIN a JOIN b ON x ON y": SQLite takes no second ON in a row, but for
@@ -263,6 +344,8 @@ Namespace Global.System.Data.OleDb
                 ElseIf t.Text = ")" Then
                     depth -= 1
                 ElseIf t.Text = ";" Then
+                    ' An empty statement (T-SQL's "; WITH cte ..."), which SQLite refuses.
+                    If first Is Nothing Then t.Text = ""
                     first = Nothing
                     sawValues = False
                 ElseIf depth = 0 AndAlso Not t.IsSpace AndAlso Not t.IsString Then
@@ -271,7 +354,8 @@ Namespace Global.System.Data.OleDb
                         Dim p As Integer = PrevIndex(toks, i)
                         Dim prev As String = If(p >= 0, toks(p).Text.ToUpperInvariant(), ";")
                         Dim starts As Boolean
-                        If first Is Nothing OrElse prev = ";" Then
+                        If first Is Nothing OrElse prev = ";" OrElse first = "WITH" Then
+                            ' A WITH's common table expressions go on into the statement that uses them.
                             starts = False
                         ElseIf t.IsWord("SELECT") Then
                             starts = Not (prev = "UNION" OrElse prev = "ALL" OrElse prev = "EXCEPT" OrElse prev = "INTERSECT") AndAlso
@@ -284,7 +368,7 @@ Namespace Global.System.Data.OleDb
                             i += 1
                             sawValues = False
                         End If
-                        If first Is Nothing OrElse starts Then first = t.Text.ToUpperInvariant()
+                        If first Is Nothing OrElse starts OrElse first = "WITH" Then first = t.Text.ToUpperInvariant()
                     ElseIf first Is Nothing Then
                         first = t.Text.ToUpperInvariant()
                     End If
@@ -368,6 +452,13 @@ Namespace Global.System.Data.OleDb
                         j = last
                     ElseIf depth = 0 AndAlso (t.IsWord("CLUSTERED") OrElse t.IsWord("NONCLUSTERED")) Then
                         t.Text = ""
+                    ElseIf depth = 0 AndAlso t.IsWord("WITH") AndAlso toks(NextIndex(toks, j)).Text = "(" Then
+                        ' A constraint's index options, WITH (PAD_INDEX = OFF, ...).
+                        Dim e As Integer = Closing(toks, NextIndex(toks, j))
+                        For r As Integer = j To e
+                            toks(r).Text = ""
+                        Next
+                        j = e
                     ElseIf depth = 0 AndAlso hasIdentity AndAlso t.IsWord("CONSTRAINT") Then
                         ' A table constraint naming the primary key that the IDENTITY column already is.
                         Dim n As Integer = NextIndex(toks, NextIndex(toks, j))
@@ -382,12 +473,27 @@ Namespace Global.System.Data.OleDb
                             toks(e).Text = ""
                             j = e
                         End If
+                    ElseIf depth = 0 Then
+                        DropFilegroup(toks, j)
                     End If
                     j += 1
                 End While
                 i = close + 1
+                While DropFilegroup(toks, NextIndex(toks, close))
+                End While
             End While
         End Sub
+
+        ' Drops the filegroup a table or index is placed on, "ON [PRIMARY]" or "TEXTIMAGE_ON [PRIMARY]" at
+        ' i (where SQL Server keeps it; SQLite has one file); False when there is none.
+        Private Function DropFilegroup(toks As List(Of Token), i As Integer) As Boolean
+            If i < 0 OrElse Not (toks(i).IsWord("ON") OrElse toks(i).IsWord("TEXTIMAGE_ON")) Then Return False
+            Dim n As Integer = NextIndex(toks, i)
+            If n < 0 OrElse Not (toks(n).Text.StartsWith("[") OrElse toks(n).IsWord("PRIMARY")) Then Return False
+            toks(i).Text = ""
+            toks(n).Text = ""
+            Return True
+        End Function
 
     End Module
 

@@ -56,6 +56,35 @@ Public Class DataTests
         Assert.Equal(0, modMain.GetPrevDocID("99", #1/15/2008 8:00:00 AM#.ToString(), 1))
     End Sub
 
+    ' A document label as the label designer saves it, filled as it prints: LabelDefinition's LINQ
+    ' query left-joins the document's receipt (none for the second document), the county comes
+    ' from the options.
+    <Fact>
+    Public Sub ALabelIsFilledWithItsDocumentsNumberCustomerAndCounty()
+        Dim folder = TestDatabase.Connect()
+        modMain.SetOption("county_name", "Burleigh")
+        TestDatabase.Scalar("INSERT INTO Instruments (Name, Code, IsDocumentType, Active) VALUES ('Warranty Deed', 'WD', 1, 1)")
+        TestDatabase.Scalar("INSERT INTO Receipts (ReceiptNumber, CustomerName) VALUES ('R1', 'Acme Title')")
+        Dim docs = {AddDocument("1001", Now), AddDocument("1002", Now)}
+        TestDatabase.Scalar("UPDATE Documents SET Pages = 1, ReceiptID = CASE DocNumber WHEN '1001' THEN 1 ELSE 0 END")
+        For Each doc In docs
+            TestDatabase.Scalar("INSERT INTO DocInstruments (DocID, InstrumentID, IsPrimary) VALUES (?, 1, 1)", doc)
+        Next
+        Dim design As New LabelDefinition With {.Width = 3, .Height = 1}
+        design.PrimaryItems.Add(New LabelItem With {.ItemType = LabelItem.LabelItemType.Field, .Text = "[DocNumber] [CustomerName]"})
+        design.PrimaryItems.Add(New LabelItem With {.Text = "[CountyName] County", .Top = 0.5})
+        design.Save(IO.Path.Combine(folder, "doc.xml"))
+
+        Dim filled As New List(Of String)
+        For Each doc In docs
+            Dim label As New LabelDefinition
+            label.Open(IO.Path.Combine(folder, "doc.xml"))
+            label.GetRenderedLabel(doc, 1, 96, New ServerDataDC).Dispose()
+            filled.AddRange(label.PrimaryItems.Cast(Of LabelItem).Select(Function(i) i.Value))
+        Next
+        Assert.Equal({"1001 Acme Title", "Burleigh County", "1002 ", "Burleigh County"}, filled)
+    End Sub
+
     <Fact>
     Public Sub AMissingDatabaseIsRefusedAndNotCreated()
         Dim folder As String = TestDatabase.Connect()

@@ -1,11 +1,18 @@
 Imports Xunit
 
-' Tools ▸ Global Options: what is changed on its pages and saved with OK is there when it reopens.
+' Tools ▸ Global Options: what is changed on its pages and saved with OK is there when it reopens,
+' the default labels among them (label files in the resource folder's Labels folder).
 Public Class OptionsTests
 
     <Fact>
     Public Sub OptionsChangedOnSeveralPagesAreKeptWhenTheWindowReopens()
         Dim folder = TestDatabase.Connect()
+        modMain.SetOption("resource_path", folder)
+        IO.Directory.CreateDirectory(IO.Path.Combine(folder, "Labels"))
+        For Each name In {"Document", "Return"}
+            Dim label As New LabelDefinition With {.DisplayName = name, .Width = 3, .Height = 1}
+            label.Save(IO.Path.Combine(folder, "Labels", name & ".xml"))
+        Next
         ' The options window is opened from the main window, which takes the new column labels.
         modMain.MainForm = New frmMain
         modMain.MainForm.fStart = New frmStartPage
@@ -19,6 +26,9 @@ Public Class OptionsTests
             f.radPrompt.Checked = True
             f.txtAssessorTabLabel.Text = "Parcel"
             f.txtFNRDisclaimer.Text = "Not a survey."
+            f.txtBxLegalFormat.Text = "[Lot] [Block]"
+            f.cboDefaultDocLabel.Text = "Document"
+            f.cboDefaultReturnLabel.Text = "Return"
             f.btnOK.PerformClick()
             Assert.Equal(DialogResult.OK, f.DialogResult)
         End Using
@@ -32,6 +42,9 @@ Public Class OptionsTests
             Assert.True(f.radPrompt.Checked)
             Assert.Equal("Parcel", f.txtAssessorTabLabel.Text)
             Assert.Equal("Not a survey.", f.txtFNRDisclaimer.Text)
+            Assert.Equal("[Lot] [Block]", f.txtBxLegalFormat.Text)
+            Assert.Equal("Document", f.cboDefaultDocLabel.Text)
+            Assert.Equal("Return", f.cboDefaultReturnLabel.Text)
         End Using
         modMain.MainForm = Nothing
     End Sub

@@ -69,11 +69,13 @@ Public Class ReceiptTests
         rec.btnAddInstrument.PerformClick()
     End Sub
 
-    ' Payments...: the customer's name and one cash payment of the amount, then OK.
-    Private Shared Sub PayCash(ByVal rec As frmReceipt, ByVal amount As String)
+    ' Payments...: the customer (picked from the list when on file, else typed) and one cash payment
+    ' of the amount, then OK.
+    Private Shared Sub PayCash(ByVal rec As frmReceipt, ByVal amount As String, Optional ByVal customer As String = "John Smith")
         Answer(Sub(f)
                    Dim d = DirectCast(f, frmReceiptPayment)
-                   d.cboCustomer.Text = "John Smith"
+                   d.cboCustomer.SelectedIndex = d.cboCustomer.FindStringExact(customer)
+                   If d.cboCustomer.SelectedIndex < 0 Then d.cboCustomer.Text = customer
                    d.txtAmount.Text = amount
                    d.btnAdd.PerformClick()
                    d.btnOK.PerformClick()
@@ -115,6 +117,22 @@ Public Class ReceiptTests
         Assert.Equal(2L, CLng(TestDatabase.Scalar("SELECT COUNT(*) FROM Documents WHERE ReceiptID = ?", rec.iReceiptID)))
         Assert.Equal("100", TestDatabase.Scalar("SELECT MIN(Book) FROM DocInstruments"))
         Assert.Equal(30D, CDec(TestDatabase.Scalar("SELECT SUM(ChargeTotal) FROM ReceiptItems WHERE ReceiptID = ?", rec.iReceiptID)))
+        rec.Close()
+    End Sub
+
+    ' A customer on file has its credit checked when the receipt is saved.
+    <Fact>
+    Public Sub AReceiptForACustomerOnFileSaves()
+        TestDatabase.Connect()
+        AddInstruments()
+        TestDatabase.Scalar("INSERT INTO Customers (Name, CodeName, Active, Debit, Limit) VALUES ('Acme Title', 'ACME', 1, 0, 500)")
+        Dim rec = NewReceipt()
+        AddItem(rec, "3")
+        PayCash(rec, "16", "Acme Title")
+        rec.chkPrintReceipt.Checked = False
+        rec.chkPrintLabels.Checked = False
+        Assert.True(rec.ProcessReceipt())
+        Assert.Equal(1L, CLng(TestDatabase.Scalar("SELECT CustomerID FROM Receipts WHERE ReceiptID = ?", rec.iReceiptID)))
         rec.Close()
     End Sub
 

@@ -3,7 +3,7 @@ Imports System.IO
 Imports Xunit
 
 ' The Tools and File windows, driven as their menu items open them: security, password, check-out
-' administration, batch scan, export and import.
+' administration, batch scan, export and import, document labels, database updates.
 Public Class ToolsTests
 
     <Fact>
@@ -149,6 +149,57 @@ Public Class ToolsTests
     ''' Runs the action, closing every modal dialog it opens (message boxes, warning lists); returns
     ''' the texts of the dialogs closed.
     ''' </summary>
+    ' Tools > Print Document Labels: the record date and time range is passed as the text typed. The
+    ' override label names no file (no printer here), so each document found is counted, not printed.
+    <Fact>
+    Public Sub LabelsPrintForTheDocumentsRecordedInTheRangeTyped()
+        TestDatabase.Connect()
+        For Each recorded In {#12/1/2026 9:00:00 AM#, #12/1/2026 3:00:00 PM#, #12/2/2026 9:00:00 AM#}
+            TestDatabase.Scalar("INSERT INTO Documents (DocNumber, DepartmentID, Pages, RecordDateTime) VALUES (?, 1, 1, ?)", recorded.ToString("ddHH"), recorded)
+        Next
+        Dim counted As New List(Of String)
+        Using f As New frmPrintLabels
+            f.Show()
+            AddHandler f.lblStatus.TextChanged, Sub() If f.lblStatus.Text.StartsWith("Printing") Then counted.Add(f.lblStatus.Text)
+            f.chkOverrideLabel.Checked = True
+            f.DateAndTimeControl1.StartDatePicker.Text = "12/1/2026"
+            Assert.Empty(Dismissing(Sub() f.btnPrint.PerformClick()))
+            f.DateAndTimeControl1.txtStartTime.Text = "1:00 PM"
+            f.DateAndTimeControl1.EndDatePicker.Text = "12/2/2026"
+            f.DateAndTimeControl1.txtEndTime.Text = "8:00 AM"
+            Assert.Empty(Dismissing(Sub() f.btnPrint.PerformClick()))
+            Assert.Equal("Complete", f.lblStatus.Text)
+        End Using
+        Assert.Equal({"Printing labels for document 1 of 2...", "Printing labels for document 2 of 2...", "Printing labels for document 1 of 1..."}, counted)
+    End Sub
+
+    ' The database update window on a database at version 265 (before the title tables and
+    ' Documents.AutoIndexed): Update brings it to the newest version the program knows.
+    <Fact>
+    Public Sub DatabaseUpdatesBringAVersion265DatabaseToTheNewest()
+        TestDatabase.Connect()
+        For Each table In {"Titles", "TitleLiens", "TitleBodyTypes", "TitleBrands", "TitleColors", "TitleMakes", "TitleModels", "TitleOdometerFlags"}
+            TestDatabase.Scalar("DROP TABLE " & table)
+        Next
+        TestDatabase.Scalar("ALTER TABLE Documents DROP COLUMN AutoIndexed")
+        modMain.SetOption("db_ver", "265")
+        Dim current As Boolean
+        Using t As New System.Windows.Forms.Timer With {.Interval = 100}
+            AddHandler t.Tick, Sub()
+                                   For Each f In Application.OpenForms.OfType(Of frmDBUpdate).ToList
+                                       Dim update = f.Controls.OfType(Of Button).First(Function(b) b.Text = "Update")
+                                       If update.Enabled Then update.PerformClick()
+                                   Next
+                               End Sub
+            t.Start()
+            current = New DatabaseVersion().CheckDBVersion(Nothing)
+        End Using
+        Assert.True(current)
+        Assert.Equal("341", modMain.GetOption("db_ver"))
+        Assert.Equal(0L, CLng(TestDatabase.Scalar("SELECT COUNT(*) FROM TitleOdometerFlags")))
+        Assert.Null(TestDatabase.Scalar("SELECT AutoIndexed FROM Documents"))
+    End Sub
+
     Private Shared Function Dismissing(ByVal action As Action) As String
         Dim seen As New System.Text.StringBuilder
         Using t As New System.Windows.Forms.Timer With {.Interval = 100}

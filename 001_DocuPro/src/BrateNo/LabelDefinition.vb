@@ -237,7 +237,7 @@ Partial Public Class LabelDefinition
 
                         ' Image paths are relative to the layout file's folder. A missing file is
                         ' skipped without an error.
-                        Dim labelImageFilename As String = IO.Path.Combine(ImagePath, itm.ImageFile)
+                        Dim labelImageFilename As String = ImagePath & "\" & itm.ImageFile
                         If IO.File.Exists(labelImageFilename) Then
                             Dim img As New Bitmap(labelImageFilename)
                             rf = New Rectangle(itm.Left * g.DpiX, itm.Top * g.DpiY, itm.Width * g.DpiX, itm.Height * g.DpiY)
@@ -277,6 +277,9 @@ Partial Public Class LabelDefinition
             ' PaperSize is in hundredths of an inch, so a 4 inch width becomes 400.
             pd.DefaultPageSettings.PaperSize = New Printing.PaperSize("Custom", mWidth * 100, mHeight * 100)
         End If
+        ' On Mono's print surface text lands as if Pixel units were points (text in a rectangle is
+        ' dropped otherwise): at 72 dpi they are, so the label prints in place.
+        pd.DefaultPageSettings.PrinterResolution = New Printing.PrinterResolution With {.Kind = Printing.PrinterResolutionKind.Custom, .X = 72, .Y = 72}
         AddHandler pd.BeginPrint, AddressOf PDBeginPrint
         AddHandler pd.PrintPage, AddressOf PDPrintPage
 
@@ -357,10 +360,12 @@ Partial Public Class LabelDefinition
     ''' </summary>
     Private Sub LoadSettings()
         With mSettingsFields
-            .Add(New NameValuePair("[CountyName]", GetOption("county_name")))
-            .Add(New NameValuePair("[CountySeat]", GetOption("county_seat")))
-            .Add(New NameValuePair("[ClerkName]", GetOption("clerk_name")))
-            If GetOption("use_long_time_format") = "yes" Then
+            Dim k As New ServerDataDC
+            Utilities.Repository.CreateConnectionString(k.Connection.ConnectionString)
+            .Add(New NameValuePair("[CountyName]", Utilities.Repository.Options.GetValueFromOptions("county_name")))
+            .Add(New NameValuePair("[CountySeat]", Utilities.Repository.Options.GetValueFromOptions("county_seat")))
+            .Add(New NameValuePair("[ClerkName]", Utilities.Repository.Options.GetValueFromOptions("clerk_name")))
+            If Utilities.Repository.Options.GetValueFromOptions("use_long_time_format") = "yes" Then
                 _longTimeFormat = True
             End If
         End With
@@ -381,9 +386,8 @@ Partial Public Class LabelDefinition
         With dc
             ' The left join on Receipts keeps documents without a receipt, whose customer fields
             ' are then null. Only the primary instrument row is used.
-            ' Documents is joined by its column, so the receipt join is a plain LEFT JOIN.
-            Dim doc = (From di In .DocInstruments Join dd In .Documents On di.DocID Equals dd.DocID _
-            Group Join r In .Receipts On dd.ReceiptID Equals r.ReceiptID Into g = Group _
+            Dim doc = (From di In .DocInstruments _
+            Group Join r In .Receipts On di.Document.ReceiptID Equals r.ReceiptID Into g = Group _
             From r In g.DefaultIfEmpty() Where _
              di.DocID = DocID And di.IsPrimary _
             Select DocNumber = di.Document.DocNumber, _
@@ -734,7 +738,9 @@ Partial Public Class LabelDefinition
         If Not String.IsNullOrEmpty(_filename) Then
             Return IO.Path.GetDirectoryName(_filename)
         Else
-            Return GetOption(DocuProResourcePath) & "\Labels"
+            Dim labelPath As String
+            labelPath = Utilities.Repository.Paths.DocurProResourcePath
+            Return labelPath & Utilities.Keys.Resources.LabelsSubPath
         End If
 
     End Function
