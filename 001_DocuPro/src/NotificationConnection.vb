@@ -99,7 +99,8 @@ Public Class NotificationConnection
     End Function
 
     ''' <summary>
-    ''' Unsubscribes from the server and closes the client.
+    ''' Unsubscribes from the server and drops the client's channel: on Mono, closing a duplex
+    ''' channel waits on its callback loop and does not return, which held the closing main window.
     ''' </summary>
     Public Sub Close()
         Dim client As DocProBroadcast.TyDocProBroadcastClient
@@ -110,10 +111,9 @@ Public Class NotificationConnection
         If client Is Nothing Then Return
         Try
             client.Unsubscribe(ConnectionId)
-            client.Close()
         Catch ex As Exception
-            client.AbortQuietly()
         End Try
+        client.AbortQuietly()
     End Sub
 
 End Class

@@ -31,11 +31,12 @@ Public Class cUser
     End Function
 
     ''' <summary>
-    ''' Checks the password as the receipt login does (MD5, or both empty); a password of Nothing
-    ''' is the auto login, which checks none. On success loads the user and the default department.
+    ''' Checks the password as the receipt login does (MD5, or both empty) of an active user; a
+    ''' password of Nothing is the auto login, which checks none. On success loads the user and the
+    ''' default department.
     ''' </summary>
     Public Function Login(ByVal name As String, ByVal password As String, ByVal showErrors As Boolean) As Boolean
-        Dim cmd As New OleDbCommand("SELECT * FROM Users WHERE UserName = ?", SharedConnection)
+        Dim cmd As New OleDbCommand("SELECT * FROM Users WHERE UserName = ? AND Active = 1", SharedConnection)
         cmd.Parameters.AddWithValue("@UserName", name)
         Dim dr As OleDbDataReader = cmd.ExecuteReader()
         Dim found As Boolean = dr.Read()

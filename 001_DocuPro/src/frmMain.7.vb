@@ -29,7 +29,7 @@ Partial Public Class frmMain
         tbbManageCustomers.Enabled = CurrentUser.HasRights("cust_access")
         tbbViewCustomers.Enabled = CurrentUser.HasRights("cust_access")
 
-        fStart.navReceipts.Enabled = CurrentUser.HasRights("rec_access")
+        fStart.navReceipts.Enabled = CurrentUser.HasRights("rec_access") And IsLicensedFor("RC")
         ' Listed follows Enabled, so an item the user cannot open is also left out of the list.
         fStart.navReceipts.Listed = fStart.navReceipts.Enabled
         tbbViewReceipts.Enabled = fStart.navReceipts.Enabled

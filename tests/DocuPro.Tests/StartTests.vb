@@ -125,11 +125,42 @@ Public Class StartTests
         TestDatabase.Scalar("INSERT INTO UserRoles (UserID, RoleID) VALUES (2, 1)")
         Dim f As frmMain = OpenMain()
         Assert.False(f.fStart.navWorkflow.Listed)
+        Assert.False(f.fStart.navReceipts.Listed)
         WhenShown(Function(w) TypeOf w Is frmLogin, Sub(w) LogIn(DirectCast(w, frmLogin), "clerk"))
         f.fStart.ChangeUser()
         Assert.Equal("Jane Clerk", f.siUser.Caption)
         Assert.False(f.fStart.navWorkflow.Listed)
+        Assert.False(f.fStart.navReceipts.Listed)
         f.Close()
+    End Sub
+
+    <Fact>
+    Public Sub ClosingEndsTheLinkToARunningBroadcastServer()
+        TestDatabase.Connect()
+        Dim start As New ProcessStartInfo("mono", IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "DocProBroadcastServer.exe")) With {.UseShellExecute = False, .RedirectStandardOutput = True}
+        ' The server needs none of the run-time stand-ins, and Mono would warn of their relative paths.
+        start.EnvironmentVariables.Remove("MONO_PATH")
+        Using server = Process.Start(start)
+            Try
+                ' Its first line tells that it listens.
+                server.StandardOutput.ReadLine()
+                Dim f As New frmMain
+                f.RegisterWithDocuProServerNotification()
+                WaitFor(Function() NotificationConnection.CurrentConnection.IsSubscribed)
+                ' What the main window's FormClosing does, on a thread of its own so a hang fails the test.
+                Dim closing = Threading.Tasks.Task.Run(Sub() Call New NotificationConnectionManager().Unregister())
+                Assert.True(closing.Wait(10000))
+                Assert.False(NotificationConnection.CurrentConnection.IsSubscribed)
+            Finally
+                server.Kill()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub TheProgramsVersionIsItsVersionNumberAlone()
+        Dim info = GetType(frmMain).Assembly.GetCustomAttributes(GetType(Reflection.AssemblyInformationalVersionAttribute), False)
+        Assert.Matches("^[0-9.]+$", DirectCast(info.Single, Reflection.AssemblyInformationalVersionAttribute).InformationalVersion)
     End Sub
 
     ''' <summary>Opens the main window as Main does and logs the administrator in through frmLogin.</summary>

@@ -34,6 +34,22 @@ Public Class ToolsTests
     End Sub
 
     <Fact>
+    Public Sub AUserSavedInactiveInSecurityIsRefused()
+        TestDatabase.Connect()
+        Using f As New frmSecurity
+            f.Show()
+            f.btnNewUser.PerformClick()
+            f.txtUserName.Text = "clerk"
+            f.txtPassword.Text = "pw1"
+            f.txtConfirm.Text = "pw1"
+            f.chkActive.Checked = False
+            f.btnSaveUser.PerformClick()
+        End Using
+        Assert.Equal(1L, CLng(TestDatabase.Scalar("SELECT COUNT(*) FROM Users WHERE UserName = 'clerk'")))
+        Assert.False(New cUser().Login("clerk", "pw1", False))
+    End Sub
+
+    <Fact>
     Public Sub APasswordChangeNeedsTheCurrentPasswordAndTakesEffectAtTheNextLogin()
         TestDatabase.Connect()
         Using f As New frmChangePassword
