@@ -3,9 +3,9 @@
 ' (UseAutoLookup). DataSource is the party table the window loads and saves (PartyID, PartyName,
 ' FirstName, LastName, Address1, Address2, City, State, Zip, SortOrder, RekeyValid). GridView1 is
 ' the grid's view as the window uses it (rows, focus, colours, format conditions).
-' The grid is filled from the table and writes its edits back (each grid row's Tag is its
-' DataRow), rather than being data-bound: Mono's bound DataGridView doubles its new-row line when
-' the table is refilled and then fails on the first cell focused.
+' The grid holds the table as its DataSource, but is filled from it and writes its edits back
+' (each grid row's Tag is its DataRow) rather than being data-bound: Mono's bound DataGridView
+' doubles its new-row line when the table is refilled and then fails on the first cell focused.
 Imports System.Data.OleDb
 
 Public Class PartyListEdit
@@ -24,7 +24,7 @@ Public Class PartyListEdit
     Public Event RowLostFocus()
 
     Friend WithEvents lblCaption As New Label
-    Friend WithEvents gridParty As New DataGridView
+    Friend WithEvents gridParty As New PartyGrid
     Friend WithEvents btnMoveUp As New Button
     Friend WithEvents btnMoveDown As New Button
     Friend WithEvents btnDelete As New Button
@@ -97,6 +97,7 @@ Public Class PartyListEdit
             If value Is Nothing Then value = NewPartyTable()
             _table = value
             _table.DefaultView.Sort = If(_table.Columns.Contains("SortOrder"), "SortOrder", "")
+            gridParty.DataSource = _table
             FillGrid()
         End Set
     End Property
@@ -328,6 +329,13 @@ Public Class PartyListEdit
         End If
         If Not back.IsEmpty Then e.CellStyle.BackColor = back
     End Sub
+
+    ''' <summary>The grid of names and addresses; its DataSource is the party table, shown without binding.</summary>
+    Public Class PartyGrid
+        Inherits DataGridView
+
+        Public Shadows Property DataSource As Object
+    End Class
 
     ''' <summary>The grid as the document window drives it: rows by handle (the row index), focus and editing, colours.</summary>
     Public Class PartyGridView

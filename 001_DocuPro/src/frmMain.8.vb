@@ -500,6 +500,8 @@ Partial Public Class frmMain
     Public Sub TRSUpdated(ByVal township As String, ByVal range As String, ByVal section As String)
         If _govLotsForm Is Nothing = False Then
             If _govLotsForm.IsDisposed = False Then
+                _govLotsForm.GovLotLookup.ShowTemplate(township, range, section)
+                _govLotsForm.lblCaption.Text = "Township: " & township & ", Range: " & range & ", Section: " & section
             End If
         End If
     End Sub

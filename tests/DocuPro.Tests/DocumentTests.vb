@@ -102,6 +102,47 @@ Public Class DocumentTests
     End Sub
 
     <Fact>
+    Public Sub TheGovernmentLotDisplayShowsTheLotsOfTheSectionBeingKeyed()
+        Dim f = NewDocument(Prepare())
+        TestDatabase.Scalar("INSERT INTO TRS (Township, Range, Section) VALUES ('139', '80', '12')")
+        TestDatabase.Scalar("INSERT INTO GovernmentLots (TRSID, Lot, LegalCompare) VALUES (1, 'Lot 1', ?)", New BrateNo.LegalUtil.PatternProvider(BrateNo.LegalUtil.ResolutionModes.SixtyFourths).GetPattern("NE4NE4").ToInt64)
+        modMain.MainForm.tbbGovernmentLotDisplay.PerformClick()
+        Dim lookup = Application.OpenForms.OfType(Of frmGovernmentLotLookup).Single
+        Try
+            f.tabSections.SelectedTabPage = f.tabLegal
+            f.btnLegalNew.PerformClick()
+            f.txtTwp.Text = "139"
+            f.txtRge.Text = "80"
+            f.txtSec.Text = "13"
+            Assert.Empty(lookup.GovLotLookup.Lots.Items)
+            f.txtSec.Text = "12"
+            Assert.Equal("Township: 139, Range: 80, Section: 12", lookup.lblCaption.Text)
+            Assert.Equal({"Lot 1|NE4NE4"}, lookup.GovLotLookup.Lots.Items.Cast(Of ListViewItem).Select(Function(i) i.Text & "|" & i.SubItems(1).Text))
+        Finally
+            lookup.Close()
+            Discard(f)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub ADocumentFromTheValidationQueueHasItsPartiesKeyedAgain()
+        Dim f = NewDocument(Prepare())
+        TypeParty(f.pleGrantors, "SMITH JOHN")
+        TypeParty(f.pleGrantees, "JONES MARY")
+        WhenShown(Of frmWarnList)(Sub(d) d.btnOK.PerformClick())
+        Assert.True(f.SaveDoc())
+        Discard(f)
+        Dim again = modMain.OpenDocument(f.lDocID, modMain.DocOpenSource.ValidationQueue)
+        Try
+            Assert.Empty(again.pleGrantors.DataSource.Rows)
+            Assert.Empty(again.pleGrantees.DataSource.Rows)
+            Assert.Equal(Drawing.Color.FromArgb(255, 255, 211, 156), again.pleGrantors.GridView1.Appearance.Row.BackColor)
+        Finally
+            Discard(again)
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub ADocumentMissingItsRecordDateIsListedAndNotSaved()
         Dim instrument = Prepare()
         Dim f = NewDocument(instrument)
