@@ -44,7 +44,7 @@ Partial Class ReceiptSearchControl
                                 .ReceiptNumber = dr("ReceiptNumber") & "",
                                 .ReceiptDate = AsDate(dr("ReceiptDateTime")),
                                 .Type = dr("Type") & "",
-                                .Customer = dr("CustomerName") & "",
+                                .CustomerName = dr("CustomerName") & "",
                                 .Memo = dr("Memo") & "",
                                 .Void = AsBoolean(dr("Void")),
                                 .eRecorded = AsBoolean(dr("eRecorded")),

@@ -6,7 +6,7 @@ Public Class ReceiptSearchResults
     Public Property ReceiptNumber As String = ""
     Public Property ReceiptDate As Date?
     Public Property Type As String = ""
-    Public Property Customer As String = ""
+    Public Property CustomerName As String = ""
     Public Property CashDrawer As String = ""
     Public Property UserName As String = ""
     Public Property Fees As Decimal
@@ -14,6 +14,17 @@ Public Class ReceiptSearchResults
     Public Property Memo As String = ""
     Public Property Void As Boolean
     Public Property eRecorded As Boolean
+    ''' <summary>The receipt's day and its time of day, the receipts grid's Date and Time columns.</summary>
+    Public ReadOnly Property [Date] As Date?
+        Get
+            Return ReceiptDate?.Date
+        End Get
+    End Property
+    Public ReadOnly Property Time As Date?
+        Get
+            Return ReceiptDate
+        End Get
+    End Property
     ''' <summary>The receipt's date and time, for sorting; the grid hides it.</summary>
     Public Property SortDate As Date?
     Public Property SearchDocuments As New List(Of ReceiptSearchDocument)

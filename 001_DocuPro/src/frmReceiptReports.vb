@@ -1,6 +1,7 @@
 ''' <summary>
-''' The receipt reports window: the receipts of a date range, listed with the detail chosen, and
-''' their totals by payment type, account and instrument (ReceiptBuilder fills rptFNRReceipts).
+''' The receipt reports window: the receipts and payments on account of a date range, listed with
+''' the detail chosen, and their totals by payment type, account and instrument (ReceiptBuilder
+''' fills rptFNRReceipts).
 ''' </summary>
 Public Class frmReceiptReports
     Inherits ReportCriteriaForm
@@ -50,7 +51,7 @@ Public Class frmReceiptReports
         builder.AccrualAcctDetail = chkAccrual.Checked
         builder.VoidFilter = chkVoid.Checked
         builder.Start()
-        If rpt.dsPrimary Is Nothing OrElse rpt.dsPrimary.Tables("Receipts").Rows.Count = 0 Then
+        If rpt.dsPrimary Is Nothing OrElse rpt.dsPrimary.Tables("Receipts").Rows.Count + rpt.dsPrimary.Tables("POAs").Rows.Count = 0 Then
             NothingFound()
             Return Nothing
         End If

@@ -118,6 +118,25 @@ Public Class ReceiptTests
         rec.Close()
     End Sub
 
+    ' The start page's Receipts pane for a user with a receipt password: the login, then today's
+    ' receipts in the grid's default layout.
+    <Fact>
+    Public Sub TheReceiptsPaneListsTodaysReceiptsAfterTheReceiptLogin()
+        TestDatabase.Connect()
+        AddInstruments()
+        SavedReceipt()
+        TestDatabase.Scalar("UPDATE Users SET Password = ?, RequireReceiptLogin = 1 WHERE UserID = 1", modMain.GetMD5Hash("cash"))
+        modMain.CurrentUser.Login("docupro", "cash", False)
+        Dim page = modMain.MainForm.fStart
+        page.navBar.SelectedPane = page.navReceipts
+        page.txtPassword.Text = "cash"
+        page.btnReceiptLogin.PerformClick()
+        page.ReceiptsGridSelectorTreeView.SelectedNode = page.ReceiptsGridSelectorTreeView.Nodes(0)
+        Dim view = page.ReceiptsGridView
+        Assert.Equal(1, view.RowCount)
+        Assert.Equal({Today.ToShortDateString, "John Smith"}, {view.GetRowCellDisplayText(0, "Date"), view.GetRowCellDisplayText(0, "CustomerName")})
+    End Sub
+
     <Fact>
     Public Sub AReopenedReceiptIsVoidedWithAReasonAndItsDocumentsGo()
         TestDatabase.Connect()

@@ -108,6 +108,41 @@ Public Class ReportTests
     End Sub
 
     <Fact>
+    Public Sub WorkflowStatisticsCountTheValidatedDocuments()
+        TestDatabase.Connect()
+        ' Tasks 1 Created and 4 Validated, done today, as the workflow logs them.
+        For Each task In {1, 4, 4}
+            Id("INSERT INTO EventLog (Title, UserID, EventDateTime, ItemType, ItemID, WorkflowTaskID) VALUES ('Workflow', 1, ?, 2, 1, ?)", Now, task)
+        Next
+        Dim preview = New frmWorkFlowReport().ShowReport()
+        Dim text = Texts(preview)
+        ' The user's counts under Created, Scanned, Indexed, Validated and Returned.
+        Assert.Equal({"1", "0", "0", "2", "0"}, text.Skip(text.IndexOf("docupro") + 1).Take(5))
+        preview.Close()
+    End Sub
+
+    <Fact>
+    Public Sub TheReceiptReportShowsADayOfPaymentsOnAccountOnly()
+        TestDatabase.Connect()
+        ' A pay on account of $50 in cash, as the pay on account window writes it.
+        Dim poa = Id("INSERT INTO Receipts (ReceiptNumber, ReceiptDateTime, CustomerID, CustomerName, UserID, CashDrawerID, Type, Memo, Void) VALUES ('P7', ?, 1, 'Abstract Co', 1, 1, 'POA', '', 0)", Now)
+        Id("INSERT INTO Transactions (ReceiptID, ReceiptItemID, AccountID, Amount, DocumentID, TransactionType, PaymentType, PaymentReference, RefTransID, POAReceiptID, ReceiptVoid, Void, CreatedDateStamp) VALUES (?, 0, 0, 50, 0, 'POA', 'Cash', '', 0, 0, 0, 0, ?)", poa, Now)
+        ' A "No records were found" message would be closed, leaving no preview.
+        Dim closer As New Timer With {.Interval = 200, .Enabled = True}
+        AddHandler closer.Tick, Sub() Application.OpenForms.Cast(Of Form).Where(Function(w) w.GetType.Name = "MessageBoxForm").ToList.ForEach(Sub(w) w.Close())
+        Dim criteria As New frmReceiptReports With {.DetailChoice = 2}
+        Dim preview = criteria.ShowReport()
+        closer.Dispose()
+        Assert.NotNull(preview)
+        Dim text = Texts(preview)
+        For Each s In {"Pay on Account", "P7", "Abstract Co", "Cash "}
+            Assert.Contains(s, text)
+        Next
+        Assert.Equal("$50.00", text(text.IndexOf("Totals:") + 1))
+        preview.Close()
+    End Sub
+
+    <Fact>
     Public Sub TheStatementMailReachesTheSmtpServerWithItsPdf()
         TestDatabase.Connect()
         Seed()

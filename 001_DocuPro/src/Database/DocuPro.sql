@@ -1303,9 +1303,10 @@ CREATE TABLE [ePackageCheckouts] (
     [CheckedIn] BIT
 );
 
--- The e-recording queues (WorkflowTasks.Type 2, in ReportSort order; the last records).
-INSERT INTO [WorkflowTasks] ([TaskID], [TaskKey], [TaskName], [Type], [ReportSort]) VALUES (20, 20, 'Review', 2, 1);
-INSERT INTO [WorkflowTasks] ([TaskID], [TaskKey], [TaskName], [Type], [ReportSort]) VALUES (21, 21, 'Accept', 2, 2);
+-- The e-recording queues (WorkflowTasks.Type 2, in ReportSort order; the last records), sorted
+-- after the five workflow tasks the workflow statistics report takes as its columns.
+INSERT INTO [WorkflowTasks] ([TaskID], [TaskKey], [TaskName], [Type], [ReportSort]) VALUES (20, 20, 'Review', 2, 6);
+INSERT INTO [WorkflowTasks] ([TaskID], [TaskKey], [TaskName], [Type], [ReportSort]) VALUES (21, 21, 'Accept', 2, 7);
 INSERT INTO [WorkflowSteps] ([Name], [Instance]) VALUES ('Check Annotations', 'ERecordingModule.Workflow.CheckAnnotations');
 
 
