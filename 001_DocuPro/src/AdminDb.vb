@@ -1,12 +1,14 @@
-' AdminDb: the few data calls that the Tools and admin windows (security, settings, batch scan,
-' import, export, return, restore) share: a query's rows, a statement, a single value, each with
-' its values passed for the ? markers in order, on their own connection or on the caller's
-' connection and transaction.
+' AdminDb: the data calls that the program's added windows and modules share: a query's rows, a
+' statement, a single value, an insert's new identity, each with its values passed for the ?
+' markers in order, on a connection of its own (DBConStr) or on the caller's connection and
+' transaction. A caller's connection that is not open yet (a module's own database) is opened for
+' the call and closed after it.
 Imports System.Data.OleDb
 
 Friend NotInheritable Class AdminDb
 
-    Private Shared Function MakeCommand(ByVal sql As String, ByVal cn As OleDbConnection, ByVal tr As OleDbTransaction, ByVal values() As Object) As OleDbCommand
+    ''' <summary>A command with its values, for a caller that reads it itself.</summary>
+    Friend Shared Function Command(ByVal cn As OleDbConnection, ByVal tr As OleDbTransaction, ByVal sql As String, ByVal ParamArray values() As Object) As OleDbCommand
         Dim cmd As New OleDbCommand(sql, cn)
         If tr IsNot Nothing Then cmd.Transaction = tr
         For i As Integer = 0 To values.Length - 1
@@ -15,55 +17,66 @@ Friend NotInheritable Class AdminDb
         Return cmd
     End Function
 
-    ''' <summary>The rows of a query, on a connection of its own.</summary>
-    Friend Shared Function Table(ByVal sql As String, ByVal ParamArray values() As Object) As DataTable
-        Using cn As New OleDbConnection(DBConStr)
+    Private Shared Function Run(Of T)(ByVal cn As OleDbConnection, ByVal work As Func(Of T)) As T
+        If cn.State = ConnectionState.Open Then Return work()
+        Using cn
             cn.Open()
-            Return Table(cn, Nothing, sql, values)
+            Return work()
         End Using
     End Function
 
+    ''' <summary>The rows of a query, on a connection of its own.</summary>
+    Friend Shared Function Table(ByVal sql As String, ByVal ParamArray values() As Object) As DataTable
+        Return Table(New OleDbConnection(DBConStr), Nothing, sql, values)
+    End Function
+
     Friend Shared Function Table(ByVal cn As OleDbConnection, ByVal tr As OleDbTransaction, ByVal sql As String, ByVal ParamArray values() As Object) As DataTable
-        Dim dt As New DataTable
-        Using cmd = MakeCommand(sql, cn, tr, values), r = cmd.ExecuteReader()
-            dt.Load(r)
-        End Using
-        Return dt
+        Return Run(cn, Function()
+                           Dim dt As New DataTable
+                           Using cmd = Command(cn, tr, sql, values), r = cmd.ExecuteReader()
+                               dt.Load(r)
+                           End Using
+                           Return dt
+                       End Function)
     End Function
 
     ''' <summary>Runs a statement on a connection of its own; returns the rows it touched.</summary>
     Friend Shared Function Execute(ByVal sql As String, ByVal ParamArray values() As Object) As Integer
-        Using cn As New OleDbConnection(DBConStr)
-            cn.Open()
-            Return Execute(cn, Nothing, sql, values)
-        End Using
+        Return Execute(New OleDbConnection(DBConStr), Nothing, sql, values)
     End Function
 
     Friend Shared Function Execute(ByVal cn As OleDbConnection, ByVal tr As OleDbTransaction, ByVal sql As String, ByVal ParamArray values() As Object) As Integer
-        Using cmd = MakeCommand(sql, cn, tr, values)
-            Return cmd.ExecuteNonQuery()
-        End Using
+        Return Run(cn, Function()
+                           Using cmd = Command(cn, tr, sql, values)
+                               Return cmd.ExecuteNonQuery()
+                           End Using
+                       End Function)
     End Function
 
     ''' <summary>The first column of the first row, or Nothing.</summary>
     Friend Shared Function Scalar(ByVal sql As String, ByVal ParamArray values() As Object) As Object
-        Using cn As New OleDbConnection(DBConStr)
-            cn.Open()
-            Return Scalar(cn, Nothing, sql, values)
-        End Using
+        Return Scalar(New OleDbConnection(DBConStr), Nothing, sql, values)
     End Function
 
     Friend Shared Function Scalar(ByVal cn As OleDbConnection, ByVal tr As OleDbTransaction, ByVal sql As String, ByVal ParamArray values() As Object) As Object
-        Using cmd = MakeCommand(sql, cn, tr, values)
-            Dim v = cmd.ExecuteScalar()
-            Return If(IsDBNull(v), Nothing, v)
-        End Using
+        Return Run(cn, Function()
+                           Using cmd = Command(cn, tr, sql, values)
+                               Dim v = cmd.ExecuteScalar()
+                               Return If(IsDBNull(v), Nothing, v)
+                           End Using
+                       End Function)
     End Function
 
     ''' <summary>Inserts a row and returns its new identity.</summary>
+    Friend Shared Function Insert(ByVal sql As String, ByVal ParamArray values() As Object) As Integer
+        Return Insert(New OleDbConnection(DBConStr), Nothing, sql, values)
+    End Function
+
     Friend Shared Function Insert(ByVal cn As OleDbConnection, ByVal tr As OleDbTransaction, ByVal sql As String, ByVal ParamArray values() As Object) As Integer
-        Execute(cn, tr, sql, values)
-        Return CInt(Val(Scalar(cn, tr, "SELECT @@IDENTITY") & ""))
+        Return Run(cn, Function()
+                           Execute(cn, tr, sql, values)
+                           Return CInt(Val(Scalar(cn, tr, "SELECT @@IDENTITY") & ""))
+                       End Function)
     End Function
 
 End Class

@@ -41,18 +41,8 @@ Public Class DocCopyUtil
 
     Public Property ConnectionString As String
 
-    Private Function GetTable(ByVal sql As String, ByVal docId As Integer) As DataTable
-        Dim dt As New DataTable
-        Using con As New OleDbConnection(If(ConnectionString, DBConStr))
-            con.Open()
-            Using cmd As New OleDbCommand(sql, con)
-                cmd.Parameters.AddWithValue("@DocID", docId)
-                Using dr As OleDbDataReader = cmd.ExecuteReader
-                    dt.Load(dr)
-                End Using
-            End Using
-        End Using
-        Return dt
+    Private Function GetTable(ByVal sql As String, ByVal ParamArray values() As Object) As DataTable
+        Return AdminDb.Table(New OleDbConnection(If(ConnectionString, DBConStr)), Nothing, sql, values)
     End Function
 
     Private Function GetValue(ByVal column As String, ByVal docId As Integer) As Object
@@ -68,7 +58,7 @@ Public Class DocCopyUtil
 
     Public Function GetParties(ByVal docId As Integer, ByVal partyType As PartyTypeEnum) As DataTable
         Return GetTable("SELECT NULL AS PartyID, PartyName, Address1, Address2, City, State, Zip FROM Parties LEFT JOIN PartyAddresses ON Parties.PartyID = PartyAddresses.PartyID" &
-                        " WHERE DocID = ? AND PartyType = " & CInt(partyType) & " ORDER BY SortOrder", docId)
+                        " WHERE DocID = ? AND PartyType = ? ORDER BY SortOrder", docId, CInt(partyType))
     End Function
 
     Public Function GetLegals(ByVal docId As Integer) As DataTable

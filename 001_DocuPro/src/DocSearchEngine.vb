@@ -275,7 +275,7 @@ Public Class DocSearchEngine
             End If
         Next
         Dim area As Long = 0
-        Using con = OpenConnection(), cmd = NewCommand(con, sql, values)
+        Using con = OpenConnection(), cmd = AdminDb.Command(con, Nothing, sql, values.ToArray)
             Using dr = cmd.ExecuteReader
                 While dr.Read
                     area = area Or CLng(Val(dr(0) & ""))
@@ -388,7 +388,7 @@ Public Class DocSearchEngine
             Dim values As New List(Of Object)
             Dim where As String = BuildWhere(values)
             Using con = OpenConnection()
-                Using cmd = NewCommand(con, "SELECT COUNT(*) FROM Documents D" & where, values)
+                Using cmd = AdminDb.Command(con, Nothing, "SELECT COUNT(*) FROM Documents D" & where, values.ToArray)
                     _resultsFound = CInt(cmd.ExecuteScalar)
                 End Using
 
@@ -397,7 +397,7 @@ Public Class DocSearchEngine
                     max = CInt(Val(ReadOption("max_locate_docs")))
                     If max < 50 Then max = 400
                 End If
-                Dim sql As String = "SELECT " & If(max > 0, "TOP " & max & " ", "") &
+                Dim sql As String = "SELECT " & If(max > 0, "TOP (?) ", "") &
                     "D.DocID, D.DocNumber, I.Name AS Instrument, D.DocumentDate, D.RecordDateTime, D.Pages, D.Consideration, " &
                     "DI.Book, DI.Page, DI.VolCert, GR.PartyName AS Grantor, GE.PartyName AS Grantee, C.CityName, S.SubdivisionName, " &
                     "L.Block, L.Lot, L.Twp, L.Rge, L.Sec, L.Legal, L.Notes AS LegalNotes, L.Custom1, L.Custom2, L.Custom3, " &
@@ -414,7 +414,7 @@ Public Class DocSearchEngine
                     "LEFT JOIN Departments DP ON DP.DeptID = D.DepartmentID" &
                     where & " ORDER BY D.RecordDateTime, D.DocNumber"
                 Dim byID As New Dictionary(Of Integer, DocSearchResult)
-                Using cmd = NewCommand(con, sql, values), dr = cmd.ExecuteReader
+                Using cmd = AdminDb.Command(con, Nothing, sql, If(max > 0, {CObj(max)}.Concat(values), values).ToArray), dr = cmd.ExecuteReader
                     While dr.Read
                         Dim id As Integer = CInt(dr("DocID"))
                         If byID.ContainsKey(id) Then Continue While
@@ -437,7 +437,7 @@ Public Class DocSearchEngine
                 End Using
 
                 If results.Count > 0 Then
-                    Using cmd = NewCommand(con, "SELECT V.DocID, V.FieldID, V.FieldValue FROM CustomFieldValues V WHERE V.DocID IN (SELECT D.DocID FROM Documents D" & where & ")", values),
+                    Using cmd = AdminDb.Command(con, Nothing, "SELECT V.DocID, V.FieldID, V.FieldValue FROM CustomFieldValues V WHERE V.DocID IN (SELECT D.DocID FROM Documents D" & where & ")", values.ToArray),
                           dr = cmd.ExecuteReader
                         While dr.Read
                             Dim r As DocSearchResult = Nothing
@@ -493,7 +493,7 @@ Public Class DocSearchEngine
             values.AddRange(f.Values)
         Next
         Dim ids As New List(Of String)
-        Using con = OpenConnection(), cmd = NewCommand(con, sql, values), dr = cmd.ExecuteReader
+        Using con = OpenConnection(), cmd = AdminDb.Command(con, Nothing, sql, values.ToArray), dr = cmd.ExecuteReader
             While dr.Read
                 ids.Add(CInt(dr(0)).ToString)
             End While
@@ -510,11 +510,11 @@ Public Class DocSearchEngine
     Public Function GetDocDetails(ByVal docID As Integer) As DocumentDetail
         Dim d As New DocumentDetail With {.DocID = docID}
         Using con = OpenConnection()
-            Using cmd = NewCommand(con, "SELECT D.DocNumber, D.RecordDateTime, D.DocumentDate, D.Pages, D.Consideration, D.Notes, D.FileNumber, " &
+            Using cmd = AdminDb.Command(con, Nothing, "SELECT D.DocNumber, D.RecordDateTime, D.DocumentDate, D.Pages, D.Consideration, D.Notes, D.FileNumber, " &
                                         "I.Name AS Instrument, DI.Book, DI.Page, DI.VolCert, DP.DeptName FROM Documents D " &
                                         "LEFT JOIN DocInstruments DI ON DI.DocID = D.DocID AND DI.IsPrimary = 1 " &
                                         "LEFT JOIN Instruments I ON I.InstrumentID = DI.InstrumentID " &
-                                        "LEFT JOIN Departments DP ON DP.DeptID = D.DepartmentID WHERE D.DocID = ?", New List(Of Object) From {docID}),
+                                        "LEFT JOIN Departments DP ON DP.DeptID = D.DepartmentID WHERE D.DocID = ?", docID),
                   dr = cmd.ExecuteReader
                 If Not dr.Read Then Return Nothing
                 d.DocNumber = Text(dr("DocNumber")) : d.Instrument = Text(dr("Instrument"))
@@ -524,15 +524,15 @@ Public Class DocSearchEngine
                 If Not IsDBNull(dr("Pages")) Then d.Pages = CInt(dr("Pages"))
                 If Not IsDBNull(dr("Consideration")) Then d.Consideration = CDec(dr("Consideration"))
             End Using
-            Using cmd = NewCommand(con, "SELECT PartyName, PartyType FROM Parties WHERE DocID = ? ORDER BY PartyType, SortOrder", New List(Of Object) From {docID}),
+            Using cmd = AdminDb.Command(con, Nothing, "SELECT PartyName, PartyType FROM Parties WHERE DocID = ? ORDER BY PartyType, SortOrder", docID),
                   dr = cmd.ExecuteReader
                 While dr.Read
                     If Val(dr("PartyType") & "") = PartyType.Grantor Then d.Grantors.Add(Text(dr("PartyName"))) Else d.Grantees.Add(Text(dr("PartyName")))
                 End While
             End Using
-            Using cmd = NewCommand(con, "SELECT L.Lot, L.Block, C.CityName, S.SubdivisionName, L.Twp, L.Rge, L.Sec, L.Legal FROM Legals L " &
+            Using cmd = AdminDb.Command(con, Nothing, "SELECT L.Lot, L.Block, C.CityName, S.SubdivisionName, L.Twp, L.Rge, L.Sec, L.Legal FROM Legals L " &
                                         "LEFT JOIN Cities C ON C.CityID = L.CityID LEFT JOIN Subdivisions S ON S.SubdivisionID = L.SubdivisionID " &
-                                        "WHERE L.DocID = ? ORDER BY L.Sort", New List(Of Object) From {docID}),
+                                        "WHERE L.DocID = ? ORDER BY L.Sort", docID),
                   dr = cmd.ExecuteReader
                 While dr.Read
                     Dim parts As New List(Of String)
@@ -556,11 +556,11 @@ Public Class DocSearchEngine
     ''' </summary>
     Public Function GetRelatedDocs(ByVal docID As Integer) As List(Of RelatedDocDetail)
         Dim list As New List(Of RelatedDocDetail)
-        Using con = OpenConnection(), cmd = NewCommand(con,
+        Using con = OpenConnection(), cmd = AdminDb.Command(con, Nothing,
                 "SELECT R.RelatedDocID, R.RelatedDocNumber, R.RelatedBook, R.RelatedPage, RD.DocNumber, RDI.Book, RDI.Page, I.Name " &
                 "FROM RelatedDocs R LEFT JOIN Documents RD ON RD.DocID = R.RelatedDocID " &
                 "LEFT JOIN DocInstruments RDI ON RDI.DocID = RD.DocID AND RDI.IsPrimary = 1 " &
-                "LEFT JOIN Instruments I ON I.InstrumentID = RDI.InstrumentID WHERE R.DocID = ? ORDER BY R.SortOrder", New List(Of Object) From {docID}),
+                "LEFT JOIN Instruments I ON I.InstrumentID = RDI.InstrumentID WHERE R.DocID = ? ORDER BY R.SortOrder", docID),
               dr = cmd.ExecuteReader
             While dr.Read
                 Dim linked As Boolean = Not IsDBNull(dr("DocNumber"))
@@ -588,7 +588,7 @@ Public Class DocSearchEngine
 
     Private Function ReadFields(ByVal sql As String, ByVal id As Integer) As List(Of ExtendedFieldDetail)
         Dim list As New List(Of ExtendedFieldDetail)
-        Using con = OpenConnection(), cmd = NewCommand(con, sql, New List(Of Object) From {id}), dr = cmd.ExecuteReader
+        Using con = OpenConnection(), cmd = AdminDb.Command(con, Nothing, sql, id), dr = cmd.ExecuteReader
             While dr.Read
                 list.Add(New ExtendedFieldDetail With {.FieldID = CInt(dr("FieldID")), .Name = Text(dr("FieldName")),
                                                        .Type = Text(dr("FieldType")), .Value = If(IsDBNull(dr("FieldValue")), Nothing, dr("FieldValue"))})
@@ -599,7 +599,7 @@ Public Class DocSearchEngine
 
     Public Function GetExtendedFieldSets() As List(Of ExtendedFieldSetDetail)
         Dim list As New List(Of ExtendedFieldSetDetail)
-        Using con = OpenConnection(), cmd = NewCommand(con, "SELECT FieldGroupID, GroupName FROM CustomFieldGroups ORDER BY GroupName", New List(Of Object)),
+        Using con = OpenConnection(), cmd = AdminDb.Command(con, Nothing, "SELECT FieldGroupID, GroupName FROM CustomFieldGroups ORDER BY GroupName"),
               dr = cmd.ExecuteReader
             While dr.Read
                 list.Add(New ExtendedFieldSetDetail With {.FieldSetID = CInt(dr("FieldGroupID")), .FieldSetName = Text(dr("GroupName"))})
@@ -611,8 +611,8 @@ Public Class DocSearchEngine
     ''' <summary>The departments the user belongs to (UserDept), by name.</summary>
     Public Function GetUserDepts() As List(Of Department)
         Dim list As New List(Of Department)
-        Using con = OpenConnection(), cmd = NewCommand(con, "SELECT DP.DeptID, DP.DeptName FROM Departments DP INNER JOIN UserDept UD ON UD.DeptID = DP.DeptID " &
-                                                            "WHERE UD.UserID = ? ORDER BY DP.DeptName", New List(Of Object) From {CurrentUserID()}),
+        Using con = OpenConnection(), cmd = AdminDb.Command(con, Nothing, "SELECT DP.DeptID, DP.DeptName FROM Departments DP INNER JOIN UserDept UD ON UD.DeptID = DP.DeptID " &
+                                                            "WHERE UD.UserID = ? ORDER BY DP.DeptName", CurrentUserID()),
               dr = cmd.ExecuteReader
             While dr.Read
                 list.Add(New Department With {.DeptID = CInt(dr("DeptID")), .DeptName = Text(dr("DeptName"))})
@@ -642,29 +642,19 @@ Public Class DocSearchEngine
         Return con
     End Function
 
-    Private Shared Function NewCommand(ByVal con As OleDbConnection, ByVal sql As String, ByVal values As IEnumerable(Of Object)) As OleDbCommand
-        Dim cmd As New OleDbCommand(sql, con)
-        Dim i As Integer = 0
-        For Each v As Object In values
-            i += 1
-            cmd.Parameters.AddWithValue("@p" & i, If(v, DBNull.Value))
-        Next
-        Return cmd
-    End Function
-
     Private Function CurrentUserID() As Integer
         If UserID < 0 AndAlso CurrentUser IsNot Nothing Then Return CurrentUser.UserID
         Return UserID
     End Function
 
     Private Function ReadOption(ByVal key As String) As String
-        Using con = OpenConnection(), cmd = NewCommand(con, "SELECT OptionValue FROM Options WHERE OptionKey = ?", New List(Of Object) From {key})
+        Using con = OpenConnection(), cmd = AdminDb.Command(con, Nothing, "SELECT OptionValue FROM Options WHERE OptionKey = ?", key)
             Return cmd.ExecuteScalar & ""
         End Using
     End Function
 
     Private Function LookupName(ByVal sql As String, ByVal id As Integer) As String
-        Using con = OpenConnection(), cmd = NewCommand(con, sql, New List(Of Object) From {id})
+        Using con = OpenConnection(), cmd = AdminDb.Command(con, Nothing, sql, id)
             Return cmd.ExecuteScalar & ""
         End Using
     End Function

@@ -174,13 +174,17 @@ Public Module IndexReportData
     Private Function Finish(ByVal docs As DataTable) As DataSet
         docs.TableName = "Documents"
         If Not docs.Columns.Contains("Collateral") Then docs.Columns.Add("Collateral", GetType(String))
-        Dim ids = docs.Rows.Cast(Of DataRow)().Select(Function(r) CLng(r("DocID"))).Distinct().ToList()
+        Dim ids = docs.Rows.Cast(Of DataRow)().Select(Function(r) CObj(CLng(r("DocID")))).Distinct().ToList()
         If ids.Count > 0 Then
             Dim text As New Dictionary(Of Long, String)
-            For Each c As DataRow In ReportTable("SELECT DocID, Year, Make, VIN FROM Collateral WHERE DocID IN (" & String.Join(",", ids) & ") ORDER BY DocID, CollateralID").Rows
-                Dim id = CLng(c("DocID"))
-                Dim one = Trim(c("Year") & " " & c("Make") & " " & c("VIN"))
-                text(id) = If(text.ContainsKey(id), text(id) & "; ", "") & one
+            ' 2000 documents at a time: SQL Server takes at most 2100 values in one command.
+            For i As Integer = 0 To ids.Count - 1 Step 2000
+                Dim part = ids.Skip(i).Take(2000).ToArray()
+                For Each c As DataRow In ReportTable("SELECT DocID, Year, Make, VIN FROM Collateral WHERE DocID IN (" & String.Join(",", part.Select(Function(v) "?")) & ") ORDER BY DocID, CollateralID", part).Rows
+                    Dim id = CLng(c("DocID"))
+                    Dim one = Trim(c("Year") & " " & c("Make") & " " & c("VIN"))
+                    text(id) = If(text.ContainsKey(id), text(id) & "; ", "") & one
+                Next
             Next
             For Each r As DataRow In docs.Rows
                 Dim t As String = Nothing

@@ -28,21 +28,9 @@ Friend Module ReportLayout
         Return l
     End Function
 
-    ''' <summary>The rows of a query; values are passed for the ? markers in order.</summary>
+    ''' <summary>The rows of a query (its tokens made SQL by SQLCompat); values are passed for the ? markers in order.</summary>
     Friend Function ReportTable(ByVal sql As String, ByVal ParamArray values() As Object) As DataTable
-        Dim dt As New DataTable
-        Using cn As New OleDb.OleDbConnection(DBConStr)
-            cn.Open()
-            Using cmd As New OleDb.OleDbCommand(SQLCompat(sql), cn)
-                For i = 0 To values.Length - 1
-                    cmd.Parameters.AddWithValue("@p" & i, If(values(i), DBNull.Value))
-                Next
-                Using da As New OleDb.OleDbDataAdapter(cmd)
-                    da.Fill(dt)
-                End Using
-            End Using
-        End Using
-        Return dt
+        Return AdminDb.Table(SQLCompat(sql), values)
     End Function
 
 End Module

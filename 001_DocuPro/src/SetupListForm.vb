@@ -1,5 +1,3 @@
-Imports System.Data.OleDb
-
 ''' <summary>
 ''' The Manage menu's setup lists: a grid over the rows of one table (or of the rows of one table
 ''' that belong to a parent row) with Add, Edit, Delete (or Deactivate, for tables with an Active
@@ -76,52 +74,6 @@ Public Class SetupListForm
 
 #Region "Data"
 
-    ''' <summary>Opens a connection, makes the command with its ? values and hands it to work.</summary>
-    Private Shared Function Run(Of T)(sql As String, args() As Object, work As Func(Of OleDbCommand, T)) As T
-        Using cn As New OleDbConnection(DBConStr)
-            cn.Open()
-            Using cmd As New OleDbCommand(sql, cn)
-                AddArgs(cmd, args)
-                Return work(cmd)
-            End Using
-        End Using
-    End Function
-
-    Friend Shared Function Query(sql As String, ParamArray args() As Object) As DataTable
-        Return Run(sql, args, Function(cmd)
-                                  Dim dt As New DataTable
-                                  Using da As New OleDbDataAdapter(cmd)
-                                      da.Fill(dt)
-                                  End Using
-                                  Return dt
-                              End Function)
-    End Function
-
-    Friend Shared Function Execute(sql As String, ParamArray args() As Object) As Integer
-        Return Run(sql, args, Function(cmd) cmd.ExecuteNonQuery())
-    End Function
-
-    ''' <summary>Runs an INSERT and returns the new row's identity.</summary>
-    Friend Shared Function Insert(sql As String, ParamArray args() As Object) As Integer
-        Return Run(sql, args, Function(cmd)
-                                  cmd.ExecuteNonQuery()
-                                  cmd.Parameters.Clear()
-                                  cmd.CommandText = "SELECT @@IDENTITY"
-                                  Return CInt(cmd.ExecuteScalar())
-                              End Function)
-    End Function
-
-    Friend Shared Function Scalar(sql As String, ParamArray args() As Object) As Object
-        Return Run(sql, args, Function(cmd) cmd.ExecuteScalar())
-    End Function
-
-    Private Shared Sub AddArgs(cmd As OleDbCommand, args() As Object)
-        ' OLE DB binds by position to the ? markers; the names only label them.
-        For i As Integer = 0 To args.Length - 1
-            cmd.Parameters.AddWithValue("@p" & i, If(args(i), DBNull.Value))
-        Next
-    End Sub
-
     Private Function ParentClause() As String
         Return If(ParentColumn <> "", " AND [" & ParentColumn & "] = ?", "")
     End Function
@@ -134,7 +86,7 @@ Public Class SetupListForm
     End Property
 
     Public Function GetLookup(f As SetupField) As DataTable
-        If Not _lookups.ContainsKey(f.Column) Then _lookups(f.Column) = Query(f.LookupSql)
+        If Not _lookups.ContainsKey(f.Column) Then _lookups(f.Column) = AdminDb.Table(f.LookupSql)
         Return _lookups(f.Column)
     End Function
 
@@ -147,7 +99,7 @@ Public Class SetupListForm
         Dim sql As String = "SELECT " & String.Join(", ", cols) & " FROM [" & TableName & "]"
         If ParentColumn <> "" Then sql &= " WHERE [" & ParentColumn & "] = ?"
         If OrderBy <> "" Then sql &= " ORDER BY " & OrderBy
-        _rows = If(ParentColumn <> "", Query(sql, ParentID), Query(sql))
+        _rows = If(ParentColumn <> "", AdminDb.Table(sql, ParentID), AdminDb.Table(sql))
 
         ' Lookups are read again on every load, so rows added in another list show here.
         _lookups.Clear()
@@ -177,43 +129,29 @@ Public Class SetupListForm
     Public Function SaveRow(id As Object, values As Dictionary(Of String, Object)) As Object
         Dim isNew As Boolean = id Is Nothing
         Dim saved As List(Of SetupField) = Fields.Where(Function(f) values.ContainsKey(f.Column)).ToList
-        Using cn As New OleDbConnection(DBConStr)
-            cn.Open()
-            Using cmd As New OleDbCommand("", cn)
-                If isNew Then
-                    Dim cols As List(Of String) = saved.Select(Function(f) "[" & f.Column & "]").ToList
-                    For Each f As SetupField In saved
-                        cmd.Parameters.AddWithValue("@" & f.Column, f.ToDbValue(values(f.Column)))
-                    Next
-                    If ParentColumn <> "" Then
-                        cols.Add("[" & ParentColumn & "]")
-                        cmd.Parameters.AddWithValue("@" & ParentColumn, ParentID)
-                    End If
-                    cmd.CommandText = "INSERT INTO [" & TableName & "] (" & String.Join(", ", cols) & ") VALUES (" &
-                                      String.Join(", ", cols.Select(Function(c) "?")) & ")"
-                    cmd.ExecuteNonQuery()
-                    If values.ContainsKey(KeyColumn) Then
-                        ' The key is one of the fields (a link table such as UserDept).
-                        id = values(KeyColumn)
-                    Else
-                        cmd.Parameters.Clear()
-                        cmd.CommandText = "SELECT @@IDENTITY"
-                        id = CInt(cmd.ExecuteScalar())
-                    End If
-                Else
-                    For Each f As SetupField In saved
-                        cmd.Parameters.AddWithValue("@" & f.Column, f.ToDbValue(values(f.Column)))
-                    Next
-                    cmd.Parameters.AddWithValue("@id", id)
-                    If ParentColumn <> "" Then cmd.Parameters.AddWithValue("@parent", ParentID)
-                    cmd.CommandText = "UPDATE [" & TableName & "] SET " &
-                                      String.Join(", ", saved.Select(Function(f) "[" & f.Column & "] = ?")) &
-                                      " WHERE [" & KeyColumn & "] = ?" & ParentClause()
-                    cmd.ExecuteNonQuery()
-                    If values.ContainsKey(KeyColumn) Then id = values(KeyColumn)
-                End If
-            End Using
-        End Using
+        Dim args As List(Of Object) = saved.Select(Function(f) f.ToDbValue(values(f.Column))).ToList
+        If isNew Then
+            Dim cols As List(Of String) = saved.Select(Function(f) "[" & f.Column & "]").ToList
+            If ParentColumn <> "" Then
+                cols.Add("[" & ParentColumn & "]")
+                args.Add(ParentID)
+            End If
+            Dim sql As String = "INSERT INTO [" & TableName & "] (" & String.Join(", ", cols) & ") VALUES (" &
+                                String.Join(", ", cols.Select(Function(c) "?")) & ")"
+            If values.ContainsKey(KeyColumn) Then
+                ' The key is one of the fields (a link table such as UserDept).
+                AdminDb.Execute(sql, args.ToArray)
+                id = values(KeyColumn)
+            Else
+                id = AdminDb.Insert(sql, args.ToArray)
+            End If
+        Else
+            args.Add(id)
+            If ParentColumn <> "" Then args.Add(ParentID)
+            AdminDb.Execute("UPDATE [" & TableName & "] SET " & String.Join(", ", saved.Select(Function(f) "[" & f.Column & "] = ?")) &
+                            " WHERE [" & KeyColumn & "] = ?" & ParentClause(), args.ToArray)
+            If values.ContainsKey(KeyColumn) Then id = values(KeyColumn)
+        End If
         RowsChanged = True
         If isNew Then OnRowAdded(id)
         RaiseEvent RowSaved(Me, id, values)
@@ -226,16 +164,16 @@ Public Class SetupListForm
     ''' </summary>
     Public Function DeleteRow(id As Object) As String
         If ActiveColumn <> "" Then
-            Execute("UPDATE [" & TableName & "] SET [" & ActiveColumn & "] = ? WHERE [" & KeyColumn & "] = ?", False, id)
+            AdminDb.Execute("UPDATE [" & TableName & "] SET [" & ActiveColumn & "] = ? WHERE [" & KeyColumn & "] = ?", False, id)
         Else
             For Each check As KeyValuePair(Of String, String) In InUseChecks
-                If Val(Scalar(check.Key, id) & "") > 0 Then Return check.Value
+                If Val(AdminDb.Scalar(check.Key, id) & "") > 0 Then Return check.Value
             Next
             For Each sql As String In CascadeDeletes
-                Execute(sql, id)
+                AdminDb.Execute(sql, id)
             Next
             Dim del As String = "DELETE FROM [" & TableName & "] WHERE [" & KeyColumn & "] = ?" & ParentClause()
-            If ParentColumn <> "" Then Execute(del, id, ParentID) Else Execute(del, id)
+            If ParentColumn <> "" Then AdminDb.Execute(del, id, ParentID) Else AdminDb.Execute(del, id)
         End If
         RowsChanged = True
         Return ""

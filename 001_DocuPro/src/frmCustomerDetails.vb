@@ -14,7 +14,7 @@ Public Class frmCustomerDetails
     End Sub
 
     Public Sub LoadCustomer(ByVal customerId As Integer)
-        Dim dt As DataTable = SetupListForm.Query("SELECT * FROM Customers WHERE CustomerID = ?", customerId)
+        Dim dt As DataTable = AdminDb.Table("SELECT * FROM Customers WHERE CustomerID = ?", customerId)
         If dt.Rows.Count = 0 Then Return
         Dim r As DataRow = dt.Rows(0)
         Me.CustomerID = customerId
@@ -41,12 +41,12 @@ Public Class frmCustomerDetails
                                   txtCity.Text.Trim, txtState.Text.Trim, txtZip.Text.Trim, txtEMail.Text.Trim,
                                   chkActive.Checked, chkDebit.Checked, limit}
         If CustomerID = 0 Then
-            CustomerID = SetupListForm.Insert("INSERT INTO Customers (Name, CodeName, Address1, Address2, City, State, Zip, EMail, Active, Debit, Limit) " &
-                                  "VALUES (?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?)", values)
+            CustomerID = AdminDb.Insert("INSERT INTO Customers (Name, CodeName, Address1, Address2, City, State, Zip, EMail, Active, Debit, Limit) " &
+                            "VALUES (?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?)", values)
         Else
-            SetupListForm.Execute("UPDATE Customers SET Name = ?, CodeName = ?, Address1 = ?, Address2 = ?, City = ?, State = ?, " &
-                                  "Zip = ?, EMail = ?, Active = ?, Debit = ?, Limit = ? WHERE CustomerID = ?",
-                                  values.Concat({CObj(CustomerID)}).ToArray)
+            AdminDb.Execute("UPDATE Customers SET Name = ?, CodeName = ?, Address1 = ?, Address2 = ?, City = ?, State = ?, " &
+                            "Zip = ?, EMail = ?, Active = ?, Debit = ?, Limit = ? WHERE CustomerID = ?",
+                            values.Concat({CObj(CustomerID)}).ToArray)
         End If
         Return ""
     End Function

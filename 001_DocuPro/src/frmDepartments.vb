@@ -32,7 +32,7 @@ Public Class frmDepartments
 
     Protected Overrides Sub OnRowAdded(id As Object)
         If CurrentUser IsNot Nothing AndAlso CurrentUser.UserID > 0 Then
-            Execute("INSERT INTO UserDept (UserID, DeptID, [Default]) VALUES (?, ?, ?)", CurrentUser.UserID, id, False)
+            AdminDb.Execute("INSERT INTO UserDept (UserID, DeptID, [Default]) VALUES (?, ?, ?)", CurrentUser.UserID, id, False)
         End If
     End Sub
 
@@ -53,7 +53,7 @@ Public Class frmDepartments
     ''' <summary>A user has one default department: making this one the default clears the others.</summary>
     Private Sub UserDept_RowSaved(sender As Object, id As Object, values As Dictionary(Of String, Object))
         If values.ContainsKey("Default") AndAlso CBool(values("Default")) Then
-            Execute("UPDATE UserDept SET [Default] = ? WHERE UserID = ? AND DeptID <> ?", False, id, DirectCast(sender, SetupListForm).ParentID)
+            AdminDb.Execute("UPDATE UserDept SET [Default] = ? WHERE UserID = ? AND DeptID <> ?", False, id, DirectCast(sender, SetupListForm).ParentID)
         End If
     End Sub
 

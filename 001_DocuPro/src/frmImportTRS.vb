@@ -37,13 +37,13 @@ Public Class frmImportTRS
             Dim twp() As String = SplitTRSPart(parts(0))
             Dim rge() As String = SplitTRSPart(parts(1))
             Dim sec As String = CStr(Val(parts(2)))
-            Dim existing As Object = SetupListForm.Scalar("SELECT COUNT(*) FROM TRS WHERE [Township] = ? AND TwpFrac = ? AND [Range] = ? AND RgeFrac = ? AND [Section] = ?",
-                                                          twp(0), twp(1), rge(0), rge(1), sec)
+            Dim existing As Object = AdminDb.Scalar("SELECT COUNT(*) FROM TRS WHERE [Township] = ? AND TwpFrac = ? AND [Range] = ? AND RgeFrac = ? AND [Section] = ?",
+                                                    twp(0), twp(1), rge(0), rge(1), sec)
             If Val(existing & "") > 0 Then
                 skipped += 1
             Else
-                SetupListForm.Execute("INSERT INTO TRS ([Township], [TwpFrac], [TwpDir], [Range], [RgeFrac], [RgeDir], [Section]) VALUES (?, ?, ?, ?, ?, ?, ?)",
-                                      twp(0), twp(1), twp(2), rge(0), rge(1), rge(2), sec)
+                AdminDb.Execute("INSERT INTO TRS ([Township], [TwpFrac], [TwpDir], [Range], [RgeFrac], [RgeDir], [Section]) VALUES (?, ?, ?, ?, ?, ?, ?)",
+                                twp(0), twp(1), twp(2), rge(0), rge(1), rge(2), sec)
                 added += 1
             End If
         Next

@@ -46,7 +46,7 @@ Public Class frmInstruments
 
     Protected Overrides Sub OnRowAdded(id As Object)
         If CurrentUser IsNot Nothing AndAlso CurrentUser.CurrentDeptID > 0 Then
-            Execute("INSERT INTO DeptInstruments (DeptID, InstrumentID) VALUES (?, ?)", CurrentUser.CurrentDeptID, id)
+            AdminDb.Execute("INSERT INTO DeptInstruments (DeptID, InstrumentID) VALUES (?, ?)", CurrentUser.CurrentDeptID, id)
         End If
     End Sub
 

@@ -28,7 +28,7 @@ Public Class frmWorkflow
     End Sub
 
     Protected Overrides Sub OnRowAdded(id As Object)
-        Execute("INSERT INTO WorkflowSchemaTasks (SchemaID, TaskID, TaskOrder, DueInHours) SELECT ?, TaskID, TaskID, 24 FROM WorkflowTasks", id)
+        AdminDb.Execute("INSERT INTO WorkflowSchemaTasks (SchemaID, TaskID, TaskOrder, DueInHours) SELECT ?, TaskID, TaskID, 24 FROM WorkflowTasks", id)
     End Sub
 
     Public Function TasksList(schemaID As Object) As SetupListForm

@@ -4,6 +4,7 @@
 ' TorrensMemorials, TorrensTransfers, TorrensLookups (and Documents, Instruments, States read-only).
 Imports System.Data.OleDb
 Imports System.Globalization
+Imports AdminDb = DocuPro.AdminDb
 Imports AutoTorrensModule.Domain
 Imports AutoTorrensModule.Model.Data
 
@@ -42,36 +43,9 @@ Namespace Global.AutoTorrensModule
 
 #Region " Data access "
     Friend NotInheritable Class TorrensDb
-        ' The shared parameter handling of DocuPro.AdminDb, on a connection of the module's own.
-        Private Shared Function Open() As OleDbConnection
-            Dim conn As New OleDbConnection(Repository.ConnectionString)
-            conn.Open()
-            Return conn
-        End Function
-
-        Friend Shared Function Table(ByVal sql As String, ByVal ParamArray args() As Object) As DataTable
-            Using conn = Open()
-                Return DocuPro.AdminDb.Table(conn, Nothing, sql, args)
-            End Using
-        End Function
-
-        Friend Shared Function Exec(ByVal sql As String, ByVal ParamArray args() As Object) As Integer
-            Using conn = Open()
-                Return DocuPro.AdminDb.Execute(conn, Nothing, sql, args)
-            End Using
-        End Function
-
-        Friend Shared Function Scalar(ByVal sql As String, ByVal ParamArray args() As Object) As Object
-            Using conn = Open()
-                Return DocuPro.AdminDb.Scalar(conn, Nothing, sql, args)
-            End Using
-        End Function
-
-        ''' <summary>Runs an INSERT and returns the new row's identity.</summary>
-        Friend Shared Function Insert(ByVal sql As String, ByVal ParamArray args() As Object) As Integer
-            Using conn = Open()
-                Return DocuPro.AdminDb.Insert(conn, Nothing, sql, args)
-            End Using
+        ''' <summary>A new connection to the module's database, which AdminDb opens and closes.</summary>
+        Friend Shared Function Connection() As OleDbConnection
+            Return New OleDbConnection(Repository.ConnectionString)
         End Function
 
         Friend Shared Function ToDate(ByVal v As Object) As Date?
@@ -130,9 +104,10 @@ Namespace Global.AutoTorrensModule
         End Function
 
         Private Function Query(ByVal where As String, ByVal top As Integer, ByVal loadTransfers As Boolean, ByVal args() As Object) As List(Of ITorrensCertificate)
-            Dim sql = String.Format(SelectSql, If(top > 0, "TOP " & top, "")) & where
+            Dim sql = String.Format(SelectSql, If(top > 0, "TOP (?)", "")) & where
+            If top > 0 Then args = {CObj(top)}.Concat(args).ToArray
             Dim list As New List(Of ITorrensCertificate)
-            For Each r As DataRow In TorrensDb.Table(sql, args).Rows
+            For Each r As DataRow In AdminDb.Table(TorrensDb.Connection, Nothing, sql, args).Rows
                 list.Add(Read(r))
             Next
             If list.Count > 0 Then
@@ -194,13 +169,13 @@ Namespace Global.AutoTorrensModule
         End Sub
 
         Public Function NumberInUse(ByVal number As String, ByVal excludeId As Integer) As Boolean
-            Return TorrensDb.ToInt(TorrensDb.Scalar("SELECT COUNT(*) FROM TorrensCertificates WHERE CertificateNumber = ? AND CertificateID <> ?", number, excludeId)) > 0
+            Return TorrensDb.ToInt(AdminDb.Scalar(TorrensDb.Connection, Nothing, "SELECT COUNT(*) FROM TorrensCertificates WHERE CertificateNumber = ? AND CertificateID <> ?", number, excludeId)) > 0
         End Function
 
         ''' <summary>One more than the highest numeric certificate number.</summary>
         Public Function NextNumber() As String
             Dim highest As Long = 0
-            For Each r As DataRow In TorrensDb.Table("SELECT CertificateNumber FROM TorrensCertificates").Rows
+            For Each r As DataRow In AdminDb.Table(TorrensDb.Connection, Nothing, "SELECT CertificateNumber FROM TorrensCertificates").Rows
                 Dim n As Long
                 If Long.TryParse(TorrensDb.ToStr(r(0)).Trim, n) AndAlso n > highest Then highest = n
             Next
@@ -214,11 +189,11 @@ Namespace Global.AutoTorrensModule
                 c.OwnerCounty, TorrensDb.Zero(c.OwnerStateId), c.OwnerType, c.ConsiderationType, c.Consideration, c.Legal, CInt(c.Status), c.CancelledDate,
                 TorrensDb.Zero(c.CancelledByCertificateId), c.RecordedDocumentId, c.FileNumber, c.RecordDate}
             If c.Id <= 0 Then
-                c.Id = TorrensDb.Insert("INSERT INTO TorrensCertificates (DeedDocID, CertificateNumber, CertificateDate, CertificateType, Owner, OwnerAddress, OwnerCity," &
+                c.Id = AdminDb.Insert(TorrensDb.Connection, Nothing, "INSERT INTO TorrensCertificates (DeedDocID, CertificateNumber, CertificateDate, CertificateType, Owner, OwnerAddress, OwnerCity," &
                     " OwnerCounty, OwnerState, OwnerType, ConsiderationType, Consideration, Legal, Status, CancelledDate, CancelledByCertifcateID, RecordedDocID," &
                     " FileNumber, RecordDate) VALUES (?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?)", args)
             Else
-                TorrensDb.Exec("UPDATE TorrensCertificates SET DeedDocID = ?, CertificateNumber = ?, CertificateDate = ?, CertificateType = ?, Owner = ?, OwnerAddress = ?," &
+                AdminDb.Execute(TorrensDb.Connection, Nothing, "UPDATE TorrensCertificates SET DeedDocID = ?, CertificateNumber = ?, CertificateDate = ?, CertificateType = ?, Owner = ?, OwnerAddress = ?," &
                     " OwnerCity = ?, OwnerCounty = ?, OwnerState = ?, OwnerType = ?, ConsiderationType = ?, Consideration = ?, Legal = ?, Status = ?, CancelledDate = ?," &
                     " CancelledByCertifcateID = ?, RecordedDocID = ?, FileNumber = ?, RecordDate = ? WHERE CertificateID = ?", args.Concat({CObj(c.Id)}).ToArray)
             End If
@@ -244,7 +219,7 @@ Namespace Global.AutoTorrensModule
             source.Status = CertificateStatus.Cancelled
             source.CancelledDate = Now
             source.CancelledByCertificateId = byCertificateId
-            TorrensDb.Exec("UPDATE TorrensCertificates SET Status = 2, CancelledDate = ?, CancelledByUser = ?, CancelledByCertifcateID = ? WHERE CertificateID = ?",
+            AdminDb.Execute(TorrensDb.Connection, Nothing, "UPDATE TorrensCertificates SET Status = 2, CancelledDate = ?, CancelledByUser = ?, CancelledByCertifcateID = ? WHERE CertificateID = ?",
                     source.CancelledDate, TorrensDb.Zero(EventManager.CurrentUserId), byCertificateId, source.Id)
         End Sub
 
@@ -252,10 +227,10 @@ Namespace Global.AutoTorrensModule
         ''' cancelled by transfer become active again.</summary>
         Public Sub Delete(ByVal c As ITorrensCertificate)
             If c Is Nothing OrElse c.Id <= 0 Then Return
-            TorrensDb.Exec("UPDATE TorrensCertificates SET Status = 1, CancelledDate = NULL, CancelledByUser = NULL, CancelledByCertifcateID = NULL WHERE CancelledByCertifcateID = ?", c.Id)
-            TorrensDb.Exec("DELETE FROM TorrensMemorials WHERE CertificateID = ?", c.Id)
-            TorrensDb.Exec("DELETE FROM TorrensTransfers WHERE TransferToID = ?", c.Id)
-            TorrensDb.Exec("DELETE FROM TorrensCertificates WHERE CertificateID = ?", c.Id)
+            AdminDb.Execute(TorrensDb.Connection, Nothing, "UPDATE TorrensCertificates SET Status = 1, CancelledDate = NULL, CancelledByUser = NULL, CancelledByCertifcateID = NULL WHERE CancelledByCertifcateID = ?", c.Id)
+            AdminDb.Execute(TorrensDb.Connection, Nothing, "DELETE FROM TorrensMemorials WHERE CertificateID = ?", c.Id)
+            AdminDb.Execute(TorrensDb.Connection, Nothing, "DELETE FROM TorrensTransfers WHERE TransferToID = ?", c.Id)
+            AdminDb.Execute(TorrensDb.Connection, Nothing, "DELETE FROM TorrensCertificates WHERE CertificateID = ?", c.Id)
         End Sub
     End Class
 #End Region
@@ -274,27 +249,36 @@ Namespace Global.AutoTorrensModule
             Return GetForCertificates({certificateId})
         End Function
 
+        ''' <summary>The certificates' memorials, read for 2000 certificates at a time (SQL Server takes
+        ''' at most 2100 values in one command).</summary>
         Friend Function GetForCertificates(ByVal ids As IEnumerable(Of Integer)) As List(Of ITorrensMemorial)
-            Dim sql = "SELECT * FROM TorrensMemorials WHERE CertificateID IN (" & String.Join(",", ids.Select(Function(i) CInt(i).ToString)) & ") ORDER BY SortOrder, MemorialID"
-            Return TorrensDb.Table(sql).Rows.Cast(Of DataRow).Select(Function(r) CType(Read(r), ITorrensMemorial)).ToList
+            Dim all = ids.Cast(Of Object).ToList
+            Dim list As New List(Of ITorrensMemorial)
+            For i As Integer = 0 To all.Count - 1 Step 2000
+                Dim part = all.Skip(i).Take(2000).ToArray
+                Dim sql = "SELECT * FROM TorrensMemorials WHERE CertificateID IN (" & String.Join(",", part.Select(Function(v) "?")) & ") ORDER BY SortOrder, MemorialID"
+                list.AddRange(AdminDb.Table(TorrensDb.Connection, Nothing, sql, part).Rows.Cast(Of DataRow).Select(Function(r) CType(Read(r), ITorrensMemorial)))
+            Next
+            Return list
         End Function
 
         Public Sub Save(ByVal m As ITorrensMemorial)
             Dim args As Object() = {m.TorrensCertificateId, m.DocumentId, m.DocumentNumber, m.InstrumentType, m.RecordDate, m.DocumentDate, m.Consideration,
                 m.RunningFavor, m.Signature, m.SortOrder, m.Notes}
             If m.Id <= 0 Then
-                m.Id = TorrensDb.Insert("INSERT INTO TorrensMemorials (CertificateID, DocumentID, DocumentNumber, InstrumentType, RecordDateTime, DocumentDate, Consideration," &
+                m.Id = AdminDb.Insert(TorrensDb.Connection, Nothing, "INSERT INTO TorrensMemorials (CertificateID, DocumentID, DocumentNumber, InstrumentType, RecordDateTime, DocumentDate, Consideration," &
                     " RunningFavor, Signature, SortOrder, Notes) VALUES (?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?)", args)
             Else
-                TorrensDb.Exec("UPDATE TorrensMemorials SET CertificateID = ?, DocumentID = ?, DocumentNumber = ?, InstrumentType = ?, RecordDateTime = ?, DocumentDate = ?," &
+                AdminDb.Execute(TorrensDb.Connection, Nothing, "UPDATE TorrensMemorials SET CertificateID = ?, DocumentID = ?, DocumentNumber = ?, InstrumentType = ?, RecordDateTime = ?, DocumentDate = ?," &
                     " Consideration = ?, RunningFavor = ?, Signature = ?, SortOrder = ?, Notes = ? WHERE MemorialID = ?", args.Concat({CObj(m.Id)}).ToArray)
             End If
         End Sub
 
         ''' <summary>Stores the certificate's memorials and removes the stored ones no longer in its list.</summary>
         Friend Sub SaveAll(ByVal c As ITorrensCertificate)
-            Dim keep = c.Memorials.Where(Function(m) m.Id > 0).Select(Function(m) m.Id.ToString).ToList
-            TorrensDb.Exec("DELETE FROM TorrensMemorials WHERE CertificateID = ?" & If(keep.Count > 0, " AND MemorialID NOT IN (" & String.Join(",", keep) & ")", ""), c.Id)
+            Dim keep = c.Memorials.Where(Function(m) m.Id > 0).Select(Function(m) CObj(m.Id)).ToList
+            AdminDb.Execute(TorrensDb.Connection, Nothing, "DELETE FROM TorrensMemorials WHERE CertificateID = ?" & If(keep.Count > 0, " AND MemorialID NOT IN (" & String.Join(",", keep.Select(Function(v) "?")) & ")", ""),
+                            {CObj(c.Id)}.Concat(keep).ToArray)
             For Each m In c.Memorials
                 m.TorrensCertificateId = c.Id
                 Save(m)
@@ -308,7 +292,7 @@ Namespace Global.AutoTorrensModule
         ''' <summary>The transfers into a certificate, each with the certificate it came from.</summary>
         Public Function GetForCertificate(ByVal certificateId As Integer) As List(Of ITorrensTransfer)
             Dim list As New List(Of ITorrensTransfer)
-            For Each r As DataRow In TorrensDb.Table("SELECT * FROM TorrensTransfers WHERE TransferToID = ? ORDER BY TransferID", certificateId).Rows
+            For Each r As DataRow In AdminDb.Table(TorrensDb.Connection, Nothing, "SELECT * FROM TorrensTransfers WHERE TransferToID = ? ORDER BY TransferID", certificateId).Rows
                 Dim t As New TorrensTransfer With {
                     .Id = TorrensDb.ToInt(r("TransferID")), .TransferredFromCertificateId = TorrensDb.ToInt(r("TransferFromID")), .TransferredToCertificateId = TorrensDb.ToInt(r("TransferToID")),
                     .TransferredFromCertificateNumber = TorrensDb.ToStr(r("TransferredFromCertificateNumber")), .TransferDate = TorrensDb.ToDate(r("TransferDate"))}
@@ -326,9 +310,9 @@ Namespace Global.AutoTorrensModule
             If Not t.TransferDate.HasValue Then t.TransferDate = Now
             Dim args As Object() = {TorrensDb.Zero(t.TransferredFromCertificateId), TorrensDb.Zero(t.TransferredToCertificateId), t.TransferredFromCertificateNumber, t.TransferDate}
             If t.Id <= 0 Then
-                t.Id = TorrensDb.Insert("INSERT INTO TorrensTransfers (TransferFromID, TransferToID, TransferredFromCertificateNumber, TransferDate) VALUES (?, ?, ?, ?)", args)
+                t.Id = AdminDb.Insert(TorrensDb.Connection, Nothing, "INSERT INTO TorrensTransfers (TransferFromID, TransferToID, TransferredFromCertificateNumber, TransferDate) VALUES (?, ?, ?, ?)", args)
             Else
-                TorrensDb.Exec("UPDATE TorrensTransfers SET TransferFromID = ?, TransferToID = ?, TransferredFromCertificateNumber = ?, TransferDate = ? WHERE TransferID = ?", args.Concat({CObj(t.Id)}).ToArray)
+                AdminDb.Execute(TorrensDb.Connection, Nothing, "UPDATE TorrensTransfers SET TransferFromID = ?, TransferToID = ?, TransferredFromCertificateNumber = ?, TransferDate = ? WHERE TransferID = ?", args.Concat({CObj(t.Id)}).ToArray)
             End If
         End Sub
     End Class
@@ -338,7 +322,7 @@ Namespace Global.AutoTorrensModule
     Public Class ReportRepository
         ''' <summary>The report definition chosen for a certificate type; 0 when none is.</summary>
         Public Function RetrieveReport(ByVal certificateTypeId As Integer) As Integer
-            Return TorrensDb.ToInt(TorrensDb.Scalar("SELECT ReportDefinitionID FROM TorrensLookups WHERE LookupID = ?", certificateTypeId))
+            Return TorrensDb.ToInt(AdminDb.Scalar(TorrensDb.Connection, Nothing, "SELECT ReportDefinitionID FROM TorrensLookups WHERE LookupID = ?", certificateTypeId))
         End Function
 
         ''' <summary>The stored Torrens report designs (ReportDefinitionID, Name).</summary>
@@ -346,7 +330,7 @@ Namespace Global.AutoTorrensModule
             Dim t As New DataTable
             t.Columns.Add("ReportDefinitionID", GetType(Integer))
             t.Columns.Add("Name", GetType(String))
-            For Each r As DataRow In TorrensDb.Table("SELECT ReportDefinitionID, Name FROM ReportDefinitions WHERE ReportType = ? ORDER BY Name", CInt(Global.DocuPro.ReportDesigner.ReportTypeEnum.Torrens)).Rows
+            For Each r As DataRow In AdminDb.Table(TorrensDb.Connection, Nothing, "SELECT ReportDefinitionID, Name FROM ReportDefinitions WHERE ReportType = ? ORDER BY Name", CInt(Global.DocuPro.ReportDesigner.ReportTypeEnum.Torrens)).Rows
                 t.Rows.Add(TorrensDb.ToInt(r(0)), TorrensDb.ToStr(r(1)))
             Next
             Return t
@@ -360,7 +344,7 @@ Namespace Global.AutoTorrensModule
             t.Columns.Add("LookupID", GetType(Integer))
             t.Columns.Add("Name", GetType(String))
             t.Columns.Add("ReportDefinitionID", GetType(Integer)).DefaultValue = 0
-            For Each r As DataRow In TorrensDb.Table("SELECT LookupID, Name, ReportDefinitionID FROM TorrensLookups WHERE LookupType = ? ORDER BY Name", CInt(type)).Rows
+            For Each r As DataRow In AdminDb.Table(TorrensDb.Connection, Nothing, "SELECT LookupID, Name, ReportDefinitionID FROM TorrensLookups WHERE LookupType = ? ORDER BY Name", CInt(type)).Rows
                 t.Rows.Add(TorrensDb.ToInt(r(0)), TorrensDb.ToStr(r(1)), TorrensDb.ToInt(r(2)))
             Next
             t.AcceptChanges()
@@ -372,28 +356,28 @@ Namespace Global.AutoTorrensModule
             For Each r As DataRow In table.Rows
                 Select Case r.RowState
                     Case DataRowState.Deleted
-                        TorrensDb.Exec("DELETE FROM TorrensLookups WHERE LookupID = ?", TorrensDb.ToInt(r("LookupID", DataRowVersion.Original)))
+                        AdminDb.Execute(TorrensDb.Connection, Nothing, "DELETE FROM TorrensLookups WHERE LookupID = ?", TorrensDb.ToInt(r("LookupID", DataRowVersion.Original)))
                     Case DataRowState.Added
                         If TorrensDb.ToStr(r("Name")).Trim <> "" Then
-                            TorrensDb.Exec("INSERT INTO TorrensLookups (LookupType, Name, ReportDefinitionID) VALUES (?, ?, ?)", CInt(type), TorrensDb.ToStr(r("Name")).Trim, TorrensDb.ToInt(r("ReportDefinitionID")))
+                            AdminDb.Execute(TorrensDb.Connection, Nothing, "INSERT INTO TorrensLookups (LookupType, Name, ReportDefinitionID) VALUES (?, ?, ?)", CInt(type), TorrensDb.ToStr(r("Name")).Trim, TorrensDb.ToInt(r("ReportDefinitionID")))
                         End If
                     Case DataRowState.Modified
-                        TorrensDb.Exec("UPDATE TorrensLookups SET Name = ?, ReportDefinitionID = ? WHERE LookupID = ?", TorrensDb.ToStr(r("Name")).Trim, TorrensDb.ToInt(r("ReportDefinitionID")), TorrensDb.ToInt(r("LookupID")))
+                        AdminDb.Execute(TorrensDb.Connection, Nothing, "UPDATE TorrensLookups SET Name = ?, ReportDefinitionID = ? WHERE LookupID = ?", TorrensDb.ToStr(r("Name")).Trim, TorrensDb.ToInt(r("ReportDefinitionID")), TorrensDb.ToInt(r("LookupID")))
                 End Select
             Next
             table.AcceptChanges()
         End Sub
 
         Public Function GetStates() As DataTable
-            Return TorrensDb.Table("SELECT StateID, Abbreviation FROM States ORDER BY Abbreviation")
+            Return AdminDb.Table(TorrensDb.Connection, Nothing, "SELECT StateID, Abbreviation FROM States ORDER BY Abbreviation")
         End Function
 
         Public Function GetInstruments() As DataTable
-            Return TorrensDb.Table("SELECT InstrumentID, Name FROM Instruments ORDER BY Name")
+            Return AdminDb.Table(TorrensDb.Connection, Nothing, "SELECT InstrumentID, Name FROM Instruments ORDER BY Name")
         End Function
 
         Public Function GetDepartments() As DataTable
-            Return TorrensDb.Table("SELECT DeptID, DeptName FROM Departments ORDER BY DeptName")
+            Return AdminDb.Table(TorrensDb.Connection, Nothing, "SELECT DeptID, DeptName FROM Departments ORDER BY DeptName")
         End Function
     End Class
 
@@ -401,7 +385,7 @@ Namespace Global.AutoTorrensModule
         ''' <summary>The program's document with this number, or Nothing.</summary>
         Public Function FindByNumber(ByVal number As String) As ITorrensDocument
             If String.IsNullOrWhiteSpace(number) Then Return Nothing
-            Dim t = TorrensDb.Table("SELECT DocID, DocNumber, RecordDateTime FROM Documents WHERE DocNumber = ? ORDER BY DocID DESC", number.Trim)
+            Dim t = AdminDb.Table(TorrensDb.Connection, Nothing, "SELECT DocID, DocNumber, RecordDateTime FROM Documents WHERE DocNumber = ? ORDER BY DocID DESC", number.Trim)
             If t.Rows.Count = 0 Then Return Nothing
             Return New TorrensDocument With {.Id = TorrensDb.ToInt(t.Rows(0)("DocID")), .Number = TorrensDb.ToStr(t.Rows(0)("DocNumber")), .Recorded = TorrensDb.ToDate(t.Rows(0)("RecordDateTime"))}
         End Function
@@ -410,14 +394,14 @@ Namespace Global.AutoTorrensModule
         ''' the program's document of that number; False when there is none.</summary>
         Public Function FillMemorial(ByVal m As ITorrensMemorial) As Boolean
             If String.IsNullOrWhiteSpace(m.DocumentNumber) Then Return False
-            Dim t = TorrensDb.Table("SELECT DocID, DocumentDate, RecordDateTime, Consideration FROM Documents WHERE DocNumber = ? ORDER BY DocID DESC", m.DocumentNumber.Trim)
+            Dim t = AdminDb.Table(TorrensDb.Connection, Nothing, "SELECT DocID, DocumentDate, RecordDateTime, Consideration FROM Documents WHERE DocNumber = ? ORDER BY DocID DESC", m.DocumentNumber.Trim)
             If t.Rows.Count = 0 Then Return False
             Dim r = t.Rows(0)
             m.DocumentId = TorrensDb.ToInt(r("DocID"))
             m.DocumentDate = TorrensDb.ToDate(r("DocumentDate"))
             m.RecordDate = TorrensDb.ToDate(r("RecordDateTime"))
             If Not m.Consideration.HasValue Then m.Consideration = TorrensDb.ToDec(r("Consideration"))
-            Dim instrument = TorrensDb.Scalar("SELECT TOP 1 i.Name FROM DocInstruments di INNER JOIN Instruments i ON i.InstrumentID = di.InstrumentID WHERE di.DocID = ? ORDER BY di.IsPrimary DESC", m.DocumentId)
+            Dim instrument = AdminDb.Scalar(TorrensDb.Connection, Nothing, "SELECT TOP 1 i.Name FROM DocInstruments di INNER JOIN Instruments i ON i.InstrumentID = di.InstrumentID WHERE di.DocID = ? ORDER BY di.IsPrimary DESC", m.DocumentId)
             If instrument IsNot Nothing Then m.InstrumentType = instrument.ToString
             Return True
         End Function

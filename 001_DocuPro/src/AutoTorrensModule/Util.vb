@@ -46,12 +46,12 @@ Namespace Global.AutoTorrensModule
         Public Const DeedDateKey As String = "at_deed_date_recorded"
 
         Public Shared Function GetSetting(ByVal key As String) As String
-            Return TorrensDb.ToStr(TorrensDb.Scalar("SELECT OptionValue FROM Options WHERE OptionKey = ? AND (UserID IS NULL OR UserID = 0)", key))
+            Return TorrensDb.ToStr(DocuPro.AdminDb.Scalar(TorrensDb.Connection, Nothing, "SELECT OptionValue FROM Options WHERE OptionKey = ? AND (UserID IS NULL OR UserID = 0)", key))
         End Function
 
         Public Shared Sub SetSetting(ByVal key As String, ByVal value As String)
-            If TorrensDb.Exec("UPDATE Options SET OptionValue = ? WHERE OptionKey = ? AND (UserID IS NULL OR UserID = 0)", value, key) = 0 Then
-                TorrensDb.Exec("INSERT INTO Options (OptionKey, OptionValue) VALUES (?, ?)", key, value)
+            If DocuPro.AdminDb.Execute(TorrensDb.Connection, Nothing, "UPDATE Options SET OptionValue = ? WHERE OptionKey = ? AND (UserID IS NULL OR UserID = 0)", value, key) = 0 Then
+                DocuPro.AdminDb.Execute(TorrensDb.Connection, Nothing, "INSERT INTO Options (OptionKey, OptionValue) VALUES (?, ?)", key, value)
             End If
         End Sub
 

@@ -18,7 +18,7 @@ Namespace Global.PRIA_Conversion
                 If file Is Nothing Then Continue For
                 file.DocumentImages.Clear()
                 file.SecondaryImages.Clear()
-                For Each r As DataRow In Repository.Query("SELECT eRecordDocumentImageID, IsPrimary, Image FROM eRecordDocumentImages WHERE eRecordDocumentID = ? ORDER BY IsPrimary DESC, eRecordDocumentImageID", d.Id).Rows
+                For Each r As DataRow In DocuPro.AdminDb.Table(Repository.Connection, Nothing, "SELECT eRecordDocumentImageID, IsPrimary, Image FROM eRecordDocumentImages WHERE eRecordDocumentID = ? ORDER BY IsPrimary DESC, eRecordDocumentImageID", d.Id).Rows
                     Dim img As New EmbeddedDocument With {
                         .ImageID = Repository.ToInt(r("eRecordDocumentImageID")),
                         .Image = If(IsDBNull(r("Image")), Nothing, DirectCast(r("Image"), Byte()))}

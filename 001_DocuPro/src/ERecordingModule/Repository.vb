@@ -6,6 +6,7 @@
 ' builds.
 
 Imports System.Data.OleDb
+Imports AdminDb = DocuPro.AdminDb
 Imports ERecordingModule.Model.Entities
 
 Namespace Global.ERecordingModule
@@ -38,54 +39,9 @@ Namespace Global.ERecordingModule
         End Property
 
 #Region "Data access"
-        Friend Shared Function NewCommand(ByVal connection As OleDbConnection, ByVal sql As String, ByVal args As Object()) As OleDbCommand
-            Dim cmd As New OleDbCommand(sql, connection)
-            For i As Integer = 0 To args.Length - 1
-                cmd.Parameters.AddWithValue("@p" & i, If(args(i), DBNull.Value))
-            Next
-            Return cmd
-        End Function
-
-        Friend Shared Function Query(ByVal sql As String, ParamArray args As Object()) As DataTable
-            Using cn As New OleDbConnection(ConnectionString)
-                cn.Open()
-                Using cmd = NewCommand(cn, sql, args), rd = cmd.ExecuteReader
-                    Dim dt As New DataTable
-                    dt.Load(rd)
-                    Return dt
-                End Using
-            End Using
-        End Function
-
-        Friend Shared Function Scalar(ByVal sql As String, ParamArray args As Object()) As Object
-            Using cn As New OleDbConnection(ConnectionString)
-                cn.Open()
-                Using cmd = NewCommand(cn, sql, args)
-                    Return cmd.ExecuteScalar
-                End Using
-            End Using
-        End Function
-
-        Friend Shared Function Execute(ByVal sql As String, ParamArray args As Object()) As Integer
-            Using cn As New OleDbConnection(ConnectionString)
-                cn.Open()
-                Using cmd = NewCommand(cn, sql, args)
-                    Return cmd.ExecuteNonQuery
-                End Using
-            End Using
-        End Function
-
-        ''' <summary>Runs an INSERT and returns the new row's id.</summary>
-        Friend Shared Function Insert(ByVal sql As String, ParamArray args As Object()) As Integer
-            Using cn As New OleDbConnection(ConnectionString)
-                cn.Open()
-                Using cmd = NewCommand(cn, sql, args)
-                    cmd.ExecuteNonQuery()
-                End Using
-                Using cmd As New OleDbCommand("SELECT @@IDENTITY", cn)
-                    Return ToInt(cmd.ExecuteScalar)
-                End Using
-            End Using
+        ''' <summary>A new connection to the module's database, which AdminDb opens and closes.</summary>
+        Friend Shared Function Connection() As OleDbConnection
+            Return New OleDbConnection(ConnectionString)
         End Function
 
         Friend Shared Function ToInt(ByVal value As Object) As Integer
@@ -124,7 +80,7 @@ Namespace Global.ERecordingModule
         End Function
 
         Friend Shared Function GetOption(ByVal key As String) As String
-            Return ToStr(Scalar("SELECT OptionValue FROM Options WHERE OptionKey = ?", key))
+            Return ToStr(AdminDb.Scalar(Connection, Nothing, "SELECT OptionValue FROM Options WHERE OptionKey = ?", key))
         End Function
 
         Friend Shared ReadOnly Property CurrentUserID As Integer
@@ -139,7 +95,7 @@ Namespace Global.ERecordingModule
     Public Class QueueRepository
 
         Public Function GetQueues() As List(Of IQueue)
-            Dim dt = Repository.Query("SELECT TaskID, TaskName FROM WorkflowTasks WHERE Type = ? ORDER BY ReportSort, TaskID", TypeDefinition.QueueTaskType)
+            Dim dt = AdminDb.Table(Repository.Connection, Nothing, "SELECT TaskID, TaskName FROM WorkflowTasks WHERE Type = ? ORDER BY ReportSort, TaskID", TypeDefinition.QueueTaskType)
             Dim list As New List(Of IQueue)
             For Each r As DataRow In dt.Rows
                 list.Add(New Queue With {.Id = Repository.ToInt(r("TaskID")), .Name = Repository.ToStr(r("TaskName"))})
@@ -152,7 +108,7 @@ Namespace Global.ERecordingModule
         Public Function GetQueuesForUser(ByVal userID As Integer) As List(Of IQueue)
             Dim all = GetQueues()
             Dim assigned As New HashSet(Of Integer)
-            For Each r As DataRow In Repository.Query("SELECT TaskID FROM UserWorkflowTasks WHERE UserID = ?", userID).Rows
+            For Each r As DataRow In AdminDb.Table(Repository.Connection, Nothing, "SELECT TaskID FROM UserWorkflowTasks WHERE UserID = ?", userID).Rows
                 assigned.Add(Repository.ToInt(r("TaskID")))
             Next
             Dim mine = all.Where(Function(q) assigned.Contains(q.Id)).ToList
@@ -188,7 +144,7 @@ Namespace Global.ERecordingModule
         ''' converter fills those when the package is opened). Nothing when there is no such package.
         ''' </summary>
         Public Function GetSinglePackageForViewing(ByVal ePackageId As Integer, ByVal converter As Global.PRIA_Conversion.ConversionController) As IRequestPackage
-            Dim dt = Repository.Query(PackageSelect & "WHERE ePackage.ePackageID = ?", ePackageId)
+            Dim dt = AdminDb.Table(Repository.Connection, Nothing, PackageSelect & "WHERE ePackage.ePackageID = ?", ePackageId)
             If dt.Rows.Count = 0 Then Return Nothing
             Dim r = dt.Rows(0)
             Dim pkg As New RequestPackage With {
@@ -203,7 +159,7 @@ Namespace Global.ERecordingModule
             status.Description = CType(Repository.ToInt(r("StatusID")), TypeDefinition.StatusType)
             DirectCast(pkg.QueueManager, QueueManager).CurrentQueue = Repository.Queues.FindQueue(Repository.ToInt(r("CurrentQueueID")))
 
-            For Each d As DataRow In Repository.Query("SELECT * FROM eRecordDocuments WHERE ePackageID = ? ORDER BY Sequence", ePackageId).Rows
+            For Each d As DataRow In AdminDb.Table(Repository.Connection, Nothing, "SELECT * FROM eRecordDocuments WHERE ePackageID = ? ORDER BY Sequence", ePackageId).Rows
                 Dim doc As New ERecordDocument With {
                     .Id = Repository.ToInt(d("eRecordDocumentID")),
                     .Sequence = Repository.ToInt(d("Sequence")),
@@ -213,11 +169,11 @@ Namespace Global.ERecordingModule
                     .MortgageConsideration = Repository.ToDec(d("MortgageConsideration")),
                     .IsApproved = Repository.ToBoolN(d("IsApproved")),
                     .DocID = Repository.ToInt(d("DocID"))}
-                For Each p As DataRow In Repository.Query("SELECT PartyType, FullName FROM eRecordDocumentParties WHERE eRecordDocumentID = ? ORDER BY SortOrder", doc.Id).Rows
+                For Each p As DataRow In AdminDb.Table(Repository.Connection, Nothing, "SELECT PartyType, FullName FROM eRecordDocumentParties WHERE eRecordDocumentID = ? ORDER BY SortOrder", doc.Id).Rows
                     Dim party As New DocumentParty With {.FullName = Repository.ToStr(p("FullName"))}
                     If Repository.ToInt(p("PartyType")) = 2 Then doc.Grantees.Add(party) Else doc.Grantors.Add(party)
                 Next
-                Dim taxes = Repository.Query("SELECT DeedTax, MortgageTax, PublicTrustTax FROM ePackageDocumentTaxes WHERE ePackageID = ? AND DocSequence = ?", ePackageId, doc.Sequence)
+                Dim taxes = AdminDb.Table(Repository.Connection, Nothing, "SELECT DeedTax, MortgageTax, PublicTrustTax FROM ePackageDocumentTaxes WHERE ePackageID = ? AND DocSequence = ?", ePackageId, doc.Sequence)
                 If taxes.Rows.Count > 0 Then
                     doc.Taxes.DeedTax = Repository.ToDec(taxes.Rows(0)("DeedTax"))
                     doc.Taxes.MortgageTax = Repository.ToDec(taxes.Rows(0)("MortgageTax"))
@@ -227,7 +183,7 @@ Namespace Global.ERecordingModule
             Next
 
             Dim records As New Dictionary(Of Integer, StatusRecord)
-            For Each h As DataRow In Repository.Query("SELECT StatusHistoryID, HistoryType, QueueID, EntryDateTime FROM eStatusHistory WHERE ePackageID = ? ORDER BY EntryDateTime, StatusHistoryID", ePackageId).Rows
+            For Each h As DataRow In AdminDb.Table(Repository.Connection, Nothing, "SELECT StatusHistoryID, HistoryType, QueueID, EntryDateTime FROM eStatusHistory WHERE ePackageID = ? ORDER BY EntryDateTime, StatusHistoryID", ePackageId).Rows
                 Dim rec As New StatusRecord With {
                     .HistoryType = CType(Repository.ToInt(h("HistoryType")), StatusHistoryType),
                     .QueueId = Repository.ToInt(h("QueueID")),
@@ -235,7 +191,7 @@ Namespace Global.ERecordingModule
                 records(Repository.ToInt(h("StatusHistoryID"))) = rec
                 status.AllStatusRecords.Add(rec)
             Next
-            For Each e As DataRow In Repository.Query("SELECT * FROM ePackageErrors WHERE ePackageID = ? ORDER BY ePackageErrorID", ePackageId).Rows
+            For Each e As DataRow In AdminDb.Table(Repository.Connection, Nothing, "SELECT * FROM ePackageErrors WHERE ePackageID = ? ORDER BY ePackageErrorID", ePackageId).Rows
                 Dim err = ReadError(e)
                 Dim historyId = Repository.ToInt(e("StatusHistoryID"))
                 If records.ContainsKey(historyId) Then records(historyId).Errors.Add(err)
@@ -258,19 +214,19 @@ Namespace Global.ERecordingModule
             Dim total As Integer = 0
             Dim queues = If(queueId.HasValue, New List(Of Integer) From {queueId.Value}, Repository.Queues.GetQueuesForUser(userID).Select(Function(q) q.Id).ToList)
             For Each id In queues
-                total += Repository.ToInt(Repository.Scalar("SELECT COUNT(*) FROM ePackage WHERE StatusID = ? AND CurrentQueueID = ?", CInt(TypeDefinition.StatusType.Pending), id))
+                total += Repository.ToInt(AdminDb.Scalar(Repository.Connection, Nothing, "SELECT COUNT(*) FROM ePackage WHERE StatusID = ? AND CurrentQueueID = ?", CInt(TypeDefinition.StatusType.Pending), id))
             Next
             Return total
         End Function
 
         ''' <summary>The grid rows of the pending packages of one queue.</summary>
         Public Function RetrievePendingPackages(ByVal queueId As Integer) As ERecordingPackages
-            Return ReadRows(Repository.Query(PackageSelect & "WHERE ePackage.StatusID = ? AND ePackage.CurrentQueueID = ? ORDER BY ePackage.ReceivedDateTime, ePackage.ePackageID", CInt(TypeDefinition.StatusType.Pending), queueId))
+            Return ReadRows(AdminDb.Table(Repository.Connection, Nothing, PackageSelect & "WHERE ePackage.StatusID = ? AND ePackage.CurrentQueueID = ? ORDER BY ePackage.ReceivedDateTime, ePackage.ePackageID", CInt(TypeDefinition.StatusType.Pending), queueId))
         End Function
 
         ''' <summary>The grid rows of the packages that left the queues with the status since the date, newest first.</summary>
         Public Function RetrieveProcessedPackages(ByVal status As TypeDefinition.StatusType, ByVal since As Date) As ERecordingPackages
-            Return ReadRows(Repository.Query(PackageSelect & "WHERE ePackage.StatusID = ? AND ePackage.StatusDateTime >= ? ORDER BY ePackage.StatusDateTime DESC", CInt(status), since))
+            Return ReadRows(AdminDb.Table(Repository.Connection, Nothing, PackageSelect & "WHERE ePackage.StatusID = ? AND ePackage.StatusDateTime >= ? ORDER BY ePackage.StatusDateTime DESC", CInt(status), since))
         End Function
 
         Private Function ReadRows(ByVal dt As DataTable) As ERecordingPackages
@@ -285,10 +241,10 @@ Namespace Global.ERecordingModule
                     .Vendor = Repository.ToStr(r("VendorName")),
                     .Submitter = Repository.ToStr(r("SubmitterName")),
                     .QueueId = Repository.ToInt(r("CurrentQueueID")),
-                    .DocumentCount = Repository.ToInt(Repository.Scalar("SELECT COUNT(*) FROM eRecordDocuments WHERE ePackageID = ?", id))}
+                    .DocumentCount = Repository.ToInt(AdminDb.Scalar(Repository.Connection, Nothing, "SELECT COUNT(*) FROM eRecordDocuments WHERE ePackageID = ?", id))}
                 Dim receiptID = Repository.ToInt(r("ReceiptID"))
                 If receiptID > 0 Then
-                    For Each rc As DataRow In Repository.Query("SELECT Receipts.ReceiptID, Receipts.ReceiptNumber, Receipts.ReceiptDateTime, Receipts.CustomerName, Users.FullName, CashDrawers.Name AS DrawerName " &
+                    For Each rc As DataRow In AdminDb.Table(Repository.Connection, Nothing, "SELECT Receipts.ReceiptID, Receipts.ReceiptNumber, Receipts.ReceiptDateTime, Receipts.CustomerName, Users.FullName, CashDrawers.Name AS DrawerName " &
                                                                 "FROM Receipts LEFT OUTER JOIN Users ON Receipts.UserID = Users.UserID LEFT OUTER JOIN CashDrawers ON Receipts.CashDrawerID = CashDrawers.CashDrawerID WHERE Receipts.ReceiptID = ?", receiptID).Rows
                         row.Receipt.Add(New ERecordingPackageReceipt With {
                             .ReceiptID = Repository.ToInt(rc("ReceiptID")), .ReceiptNumber = Repository.ToStr(rc("ReceiptNumber")),
@@ -296,7 +252,7 @@ Namespace Global.ERecordingModule
                             .User = Repository.ToStr(rc("FullName")), .CashDrawer = Repository.ToStr(rc("DrawerName"))})
                     Next
                 End If
-                For Each dc As DataRow In Repository.Query("SELECT Documents.DocID, Documents.DocNumber, Documents.RecordDateTime, Instruments.Name, DocInstruments.Book, DocInstruments.Page " &
+                For Each dc As DataRow In AdminDb.Table(Repository.Connection, Nothing, "SELECT Documents.DocID, Documents.DocNumber, Documents.RecordDateTime, Instruments.Name, DocInstruments.Book, DocInstruments.Page " &
                                                             "FROM ePackageDocuments INNER JOIN Documents ON ePackageDocuments.DocID = Documents.DocID " &
                                                             "LEFT OUTER JOIN DocInstruments ON Documents.DocID = DocInstruments.DocID AND DocInstruments.IsPrimary = 1 " &
                                                             "LEFT OUTER JOIN Instruments ON DocInstruments.InstrumentID = Instruments.InstrumentID " &
@@ -316,26 +272,26 @@ Namespace Global.ERecordingModule
         ''' says so, and its documents lose the link to the receipt's package.
         ''' </summary>
         Public Sub VoidedReceiptPackageProcess(ByVal receiptID As Integer)
-            For Each r As DataRow In Repository.Query("SELECT ePackageID, CurrentQueueID FROM ePackage WHERE ReceiptID = ?", receiptID).Rows
+            For Each r As DataRow In AdminDb.Table(Repository.Connection, Nothing, "SELECT ePackageID, CurrentQueueID FROM ePackage WHERE ReceiptID = ?", receiptID).Rows
                 Dim id = Repository.ToInt(r("ePackageID"))
-                Repository.Execute("UPDATE ePackage SET StatusID = ?, StatusDateTime = ? WHERE ePackageID = ?", CInt(TypeDefinition.StatusType.Voided), Now, id)
+                AdminDb.Execute(Repository.Connection, Nothing, "UPDATE ePackage SET StatusID = ?, StatusDateTime = ? WHERE ePackageID = ?", CInt(TypeDefinition.StatusType.Voided), Now, id)
                 AddHistory(id, StatusHistoryType.Voided, Repository.ToInt(r("CurrentQueueID")))
             Next
         End Sub
 
 #Region "Used by the controllers"
         Public Function AddHistory(ByVal ePackageId As Integer, ByVal type As StatusHistoryType, ByVal queueId As Integer) As Integer
-            Return Repository.Insert("INSERT INTO eStatusHistory (ePackageID, HistoryType, QueueID, UserID, EntryDateTime) VALUES (?, ?, ?, ?, ?)", ePackageId, CInt(type), queueId, Repository.CurrentUserID, Now)
+            Return AdminDb.Insert(Repository.Connection, Nothing, "INSERT INTO eStatusHistory (ePackageID, HistoryType, QueueID, UserID, EntryDateTime) VALUES (?, ?, ?, ?, ?)", ePackageId, CInt(type), queueId, Repository.CurrentUserID, Now)
         End Function
 
         ''' <summary>Stores the documents' decisions, amounts and taxes as the reviewer left them.</summary>
         Public Sub SaveDocuments(ByVal package As IRequestPackage)
             For Each d In package.Package.Documents
-                Repository.Execute("UPDATE eRecordDocuments SET IsApproved = ?, Consideration = ?, MortgageConsideration = ? WHERE eRecordDocumentID = ?",
+                AdminDb.Execute(Repository.Connection, Nothing, "UPDATE eRecordDocuments SET IsApproved = ?, Consideration = ?, MortgageConsideration = ? WHERE eRecordDocumentID = ?",
                                    If(d.IsApproved.HasValue, CObj(d.IsApproved.Value), DBNull.Value), Repository.NullIf(d.Consideration), Repository.NullIf(d.MortgageConsideration), d.Id)
-                Repository.Execute("DELETE FROM ePackageDocumentTaxes WHERE ePackageID = ? AND DocSequence = ?", package.ePackageId, d.Sequence)
+                AdminDb.Execute(Repository.Connection, Nothing, "DELETE FROM ePackageDocumentTaxes WHERE ePackageID = ? AND DocSequence = ?", package.ePackageId, d.Sequence)
                 If d.Taxes.DeedTax.HasValue OrElse d.Taxes.MortgageTax.HasValue OrElse d.Taxes.PublicTrustTax.HasValue Then
-                    Repository.Execute("INSERT INTO ePackageDocumentTaxes (ePackageID, DocSequence, MortgageTax, DeedTax, PublicTrustTax) VALUES (?, ?, ?, ?, ?)",
+                    AdminDb.Execute(Repository.Connection, Nothing, "INSERT INTO ePackageDocumentTaxes (ePackageID, DocSequence, MortgageTax, DeedTax, PublicTrustTax) VALUES (?, ?, ?, ?, ?)",
                                        package.ePackageId, d.Sequence, Repository.NullIf(d.Taxes.MortgageTax), Repository.NullIf(d.Taxes.DeedTax), Repository.NullIf(d.Taxes.PublicTrustTax))
                 End If
             Next
@@ -346,7 +302,7 @@ Namespace Global.ERecordingModule
             For Each d In package.Package.Documents
                 Dim img = TryCast(d.EmbeddedFile.PrimaryImage, EmbeddedDocument)
                 If img IsNot Nothing AndAlso img.ImageID > 0 AndAlso img.Image IsNot Nothing Then
-                    Repository.Execute("UPDATE eRecordDocumentImages SET Image = ? WHERE eRecordDocumentImageID = ?", img.Image, img.ImageID)
+                    AdminDb.Execute(Repository.Connection, Nothing, "UPDATE eRecordDocumentImages SET Image = ? WHERE eRecordDocumentImageID = ?", img.Image, img.ImageID)
                 End If
             Next
         End Sub
@@ -356,35 +312,35 @@ Namespace Global.ERecordingModule
         ''' entry.
         ''' </summary>
         Public Sub SaveErrors(ByVal package As IRequestPackage, ByVal statusHistoryId As Integer)
-            Repository.Execute("UPDATE ePackageErrors SET Active = 0 WHERE ePackageID = ?", package.ePackageId)
+            AdminDb.Execute(Repository.Connection, Nothing, "UPDATE ePackageErrors SET Active = 0 WHERE ePackageID = ?", package.ePackageId)
             For Each e In package.Status.Errors
-                Repository.Execute("INSERT INTO ePackageErrors (ePackageID, StatusHistoryID, eRecordDocumentID, PRIADocumentIndex, RejectionReasonID, IsRejection, Message, Active) VALUES (?, ?, ?, ?, ?, ?, ?, 1)",
+                AdminDb.Execute(Repository.Connection, Nothing, "INSERT INTO ePackageErrors (ePackageID, StatusHistoryID, eRecordDocumentID, PRIADocumentIndex, RejectionReasonID, IsRejection, Message, Active) VALUES (?, ?, ?, ?, ?, ?, ?, 1)",
                                    package.ePackageId, statusHistoryId, e.ERecordDocumentID, e.PRIADocumentIndex, e.RejectionReasonId, e.IsRejection, If(e.Message, ""))
             Next
         End Sub
 
         Public Sub SetStatus(ByVal package As IRequestPackage, ByVal status As TypeDefinition.StatusType)
-            Repository.Execute("UPDATE ePackage SET StatusID = ?, StatusDateTime = ? WHERE ePackageID = ?", CInt(status), Now, package.ePackageId)
+            AdminDb.Execute(Repository.Connection, Nothing, "UPDATE ePackage SET StatusID = ?, StatusDateTime = ? WHERE ePackageID = ?", CInt(status), Now, package.ePackageId)
             package.Status.Description = status
         End Sub
 
         Public Sub MoveToQueue(ByVal package As IRequestPackage, ByVal queue As IQueue)
-            Repository.Execute("UPDATE ePackage SET CurrentQueueID = ? WHERE ePackageID = ?", queue.Id, package.ePackageId)
+            AdminDb.Execute(Repository.Connection, Nothing, "UPDATE ePackage SET CurrentQueueID = ? WHERE ePackageID = ?", queue.Id, package.ePackageId)
             Dim qm = TryCast(package.QueueManager, QueueManager)
             If qm IsNot Nothing Then qm.CurrentQueue = queue
         End Sub
 
         ''' <summary>Links the recorded receipt and documents to the package (ePackageDocuments) and marks it recorded.</summary>
         Public Sub MarkRecorded(ByVal package As IRequestPackage, ByVal receiptID As Integer, ByVal docIdsBySequence As Dictionary(Of Integer, Integer))
-            Repository.Execute("DELETE FROM ePackageDocuments WHERE ePackageID = ?", package.ePackageId)
+            AdminDb.Execute(Repository.Connection, Nothing, "DELETE FROM ePackageDocuments WHERE ePackageID = ?", package.ePackageId)
             For Each d In package.Package.Documents
                 Dim docID As Integer = 0
                 If docIdsBySequence.TryGetValue(d.Sequence, docID) Then
-                    Repository.Execute("INSERT INTO ePackageDocuments (ePackageID, DocID, DocumentSequence) VALUES (?, ?, ?)", package.ePackageId, docID, d.Sequence)
-                    Repository.Execute("UPDATE eRecordDocuments SET DocID = ? WHERE eRecordDocumentID = ?", docID, d.Id)
+                    AdminDb.Execute(Repository.Connection, Nothing, "INSERT INTO ePackageDocuments (ePackageID, DocID, DocumentSequence) VALUES (?, ?, ?)", package.ePackageId, docID, d.Sequence)
+                    AdminDb.Execute(Repository.Connection, Nothing, "UPDATE eRecordDocuments SET DocID = ? WHERE eRecordDocumentID = ?", docID, d.Id)
                 End If
             Next
-            Repository.Execute("UPDATE ePackage SET ReceiptID = ? WHERE ePackageID = ?", receiptID, package.ePackageId)
+            AdminDb.Execute(Repository.Connection, Nothing, "UPDATE ePackage SET ReceiptID = ? WHERE ePackageID = ?", receiptID, package.ePackageId)
             SetStatus(package, TypeDefinition.StatusType.Recorded)
             Dim historyId = AddHistory(package.ePackageId, StatusHistoryType.Recorded, package.CurrentQueueId)
             SaveErrors(package, historyId)
@@ -394,8 +350,8 @@ Namespace Global.ERecordingModule
         Public Sub Reset(ByVal package As IRequestPackage)
             Dim first = Repository.Queues.GetQueues().FirstOrDefault
             If first IsNot Nothing Then MoveToQueue(package, first)
-            Repository.Execute("UPDATE eRecordDocuments SET IsApproved = NULL WHERE ePackageID = ?", package.ePackageId)
-            Repository.Execute("UPDATE ePackageErrors SET Active = 0 WHERE ePackageID = ?", package.ePackageId)
+            AdminDb.Execute(Repository.Connection, Nothing, "UPDATE eRecordDocuments SET IsApproved = NULL WHERE ePackageID = ?", package.ePackageId)
+            AdminDb.Execute(Repository.Connection, Nothing, "UPDATE ePackageErrors SET Active = 0 WHERE ePackageID = ?", package.ePackageId)
             For Each d In package.Package.Documents
                 d.IsApproved = Nothing
             Next
@@ -410,25 +366,25 @@ Namespace Global.ERecordingModule
     Public Class CheckoutRepository
 
         Public Sub CheckOut(ByVal package As IRequestPackage)
-            Repository.Execute("INSERT INTO ePackageCheckouts (ePackageID, UserID, Workstation, CheckOutDateTime, CheckedIn) VALUES (?, ?, ?, ?, 0)",
+            AdminDb.Execute(Repository.Connection, Nothing, "INSERT INTO ePackageCheckouts (ePackageID, UserID, Workstation, CheckOutDateTime, CheckedIn) VALUES (?, ?, ?, ?, 0)",
                                package.ePackageId, Repository.CurrentUserID, Environment.MachineName, Now)
         End Sub
 
         Public Sub CheckIn(ByVal package As IRequestPackage)
             If package Is Nothing Then Return
-            Repository.Execute("UPDATE ePackageCheckouts SET CheckedIn = 1 WHERE ePackageID = ? AND UserID = ? AND CheckedIn = 0", package.ePackageId, Repository.CurrentUserID)
+            AdminDb.Execute(Repository.Connection, Nothing, "UPDATE ePackageCheckouts SET CheckedIn = 1 WHERE ePackageID = ? AND UserID = ? AND CheckedIn = 0", package.ePackageId, Repository.CurrentUserID)
         End Sub
 
         ''' <summary>False while another user (or this user elsewhere) holds the package.</summary>
         Public Function CanAccess(ByVal package As IRequestPackage) As Boolean
             If package Is Nothing Then Return False
-            Return Repository.ToInt(Repository.Scalar("SELECT COUNT(*) FROM ePackageCheckouts WHERE ePackageID = ? AND CheckedIn = 0 AND NOT (UserID = ? AND Workstation = ?)",
+            Return Repository.ToInt(AdminDb.Scalar(Repository.Connection, Nothing, "SELECT COUNT(*) FROM ePackageCheckouts WHERE ePackageID = ? AND CheckedIn = 0 AND NOT (UserID = ? AND Workstation = ?)",
                                                       package.ePackageId, Repository.CurrentUserID, Environment.MachineName)) = 0
         End Function
 
         ''' <summary>The open checkout of the package, or Nothing.</summary>
         Public Function GetCheckOutInformation(Of T As IRequestPackage)(ByVal package As T) As CheckOutInformation
-            Dim dt = Repository.Query("SELECT TOP 1 ePackageCheckouts.UserID, ePackageCheckouts.Workstation, ePackageCheckouts.CheckOutDateTime, Users.UserName, Users.FullName, Users.CashDrawerID " &
+            Dim dt = AdminDb.Table(Repository.Connection, Nothing, "SELECT TOP 1 ePackageCheckouts.UserID, ePackageCheckouts.Workstation, ePackageCheckouts.CheckOutDateTime, Users.UserName, Users.FullName, Users.CashDrawerID " &
                                       "FROM ePackageCheckouts LEFT OUTER JOIN Users ON ePackageCheckouts.UserID = Users.UserID " &
                                       "WHERE ePackageCheckouts.ePackageID = ? AND ePackageCheckouts.CheckedIn = 0 ORDER BY ePackageCheckouts.CheckOutDateTime DESC", package.ePackageId)
             If dt.Rows.Count = 0 Then Return Nothing
@@ -450,7 +406,7 @@ Namespace Global.ERecordingModule
         ''' </summary>
         Public Function GetDepartment(ByVal departmentFromPackage As Integer) As Integer
             If Repository.GetOption("eRecording_UsePackageDepartment") = "yes" Then
-                Dim mapped = Repository.ToInt(Repository.Scalar("SELECT DeptID FROM Departments WHERE PriaTranslationValue = ?", departmentFromPackage))
+                Dim mapped = Repository.ToInt(AdminDb.Scalar(Repository.Connection, Nothing, "SELECT DeptID FROM Departments WHERE PriaTranslationValue = ?", departmentFromPackage))
                 If mapped > 0 Then Return mapped
             End If
             Return CInt(Val(Repository.GetOption("erecording_department")))
@@ -467,16 +423,16 @@ Namespace Global.ERecordingModule
 
         ''' <summary>The instrument with the package's code, e-recordable ones first.</summary>
         Public Function FindInstrumentTypeByCode(ByVal code As String) As IInstrumentType
-            Return Read(Repository.Query("SELECT TOP 1 InstrumentID, Name, Code FROM Instruments WHERE Code = ? ORDER BY eRecord DESC, Active DESC, InstrumentID", If(code, "")))
+            Return Read(AdminDb.Table(Repository.Connection, Nothing, "SELECT TOP 1 InstrumentID, Name, Code FROM Instruments WHERE Code = ? ORDER BY eRecord DESC, Active DESC, InstrumentID", If(code, "")))
         End Function
 
         Public Function FindInstrumentTypeById(ByVal id As Integer) As IInstrumentType
-            Return Read(Repository.Query("SELECT InstrumentID, Name, Code FROM Instruments WHERE InstrumentID = ?", id))
+            Return Read(AdminDb.Table(Repository.Connection, Nothing, "SELECT InstrumentID, Name, Code FROM Instruments WHERE InstrumentID = ?", id))
         End Function
 
         ''' <summary>True when the instrument names a document label.</summary>
         Public Function FindInstrumentLabelsDefined(ByVal id As Integer) As Boolean
-            Dim dt = Repository.Query("SELECT DocLabel, DocLabel2 FROM Instruments WHERE InstrumentID = ?", id)
+            Dim dt = AdminDb.Table(Repository.Connection, Nothing, "SELECT DocLabel, DocLabel2 FROM Instruments WHERE InstrumentID = ?", id)
             If dt.Rows.Count = 0 Then Return False
             Return Repository.ToStr(dt.Rows(0)("DocLabel")).Trim <> "" OrElse Repository.ToStr(dt.Rows(0)("DocLabel2")).Trim <> ""
         End Function
@@ -489,8 +445,8 @@ Namespace Global.ERecordingModule
         Public Function GetRejectionReasons(ByVal filter As TypeDefinition.ValidationFilterType) As List(Of IRecordingError)
             Dim sql = "SELECT RejectionReasonID, Reason, IsRejection, IsActive, SortOrder FROM eRejectionReasons WHERE IsActive = 1"
             Dim dt = If(filter = TypeDefinition.ValidationFilterType.NotApplicable,
-                        Repository.Query(sql & " ORDER BY SortOrder, RejectionReasonID"),
-                        Repository.Query(sql & " AND FilterType = ? ORDER BY SortOrder, RejectionReasonID", CInt(filter)))
+                        AdminDb.Table(Repository.Connection, Nothing, sql & " ORDER BY SortOrder, RejectionReasonID"),
+                        AdminDb.Table(Repository.Connection, Nothing, sql & " AND FilterType = ? ORDER BY SortOrder, RejectionReasonID", CInt(filter)))
             Dim list As New List(Of IRecordingError)
             For Each r As DataRow In dt.Rows
                 list.Add(New RecordingError With {

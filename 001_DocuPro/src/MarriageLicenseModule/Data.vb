@@ -5,6 +5,7 @@
 ' windows. Tables: MarriageLicenses, MarriageLookups, Options.
 Imports System.Data.OleDb
 Imports System.Globalization
+Imports AdminDb = DocuPro.AdminDb
 Imports MarriageLicenseModule.Domain
 
 Namespace Global.MarriageLicenseModule
@@ -87,36 +88,9 @@ Namespace Global.MarriageLicenseModule.Data
             "Exported, ReceiptID, DocID, RecordedDocID FROM MarriageLicenses "
 
 #Region " Data access "
-        ' The shared parameter handling of DocuPro.AdminDb, on a connection of the module's own.
-        Private Shared Function Open() As OleDbConnection
-            Dim conn As New OleDbConnection(EntityDataManager.ConnectionString)
-            conn.Open()
-            Return conn
-        End Function
-
-        Friend Shared Function Table(ByVal sql As String, ByVal ParamArray args() As Object) As DataTable
-            Using conn = Open()
-                Return DocuPro.AdminDb.Table(conn, Nothing, sql, args)
-            End Using
-        End Function
-
-        Friend Shared Function Exec(ByVal sql As String, ByVal ParamArray args() As Object) As Integer
-            Using conn = Open()
-                Return DocuPro.AdminDb.Execute(conn, Nothing, sql, args)
-            End Using
-        End Function
-
-        Friend Shared Function Scalar(ByVal sql As String, ByVal ParamArray args() As Object) As Object
-            Using conn = Open()
-                Return DocuPro.AdminDb.Scalar(conn, Nothing, sql, args)
-            End Using
-        End Function
-
-        ''' <summary>Runs an INSERT and returns the new row's identity.</summary>
-        Friend Shared Function Insert(ByVal sql As String, ByVal ParamArray args() As Object) As Integer
-            Using conn = Open()
-                Return DocuPro.AdminDb.Insert(conn, Nothing, sql, args)
-            End Using
+        ''' <summary>A new connection to the module's database, which AdminDb opens and closes.</summary>
+        Friend Shared Function Connection() As OleDbConnection
+            Return New OleDbConnection(EntityDataManager.ConnectionString)
         End Function
 
         Friend Shared Function ToDate(ByVal v As Object) As Date?
@@ -145,14 +119,14 @@ Namespace Global.MarriageLicenseModule.Data
 
 #Region " Licenses "
         Public Shared Function GetLicense(ByVal licenseId As Integer) As MarriageLicense
-            Dim dt = Table("SELECT * FROM MarriageLicenses WHERE MarriageLicenseID = ?", licenseId)
+            Dim dt = AdminDb.Table(Connection, Nothing, "SELECT * FROM MarriageLicenses WHERE MarriageLicenseID = ?", licenseId)
             If dt.Rows.Count = 0 Then Return Nothing
             Return FromRow(dt.Rows(0))
         End Function
 
         ''' <summary>The license of a number; an empty license (Id 0) when there is none.</summary>
         Public Shared Function GetSingleLicense(ByVal licenseNumber As String) As MarriageLicense
-            Dim dt = Table("SELECT * FROM MarriageLicenses WHERE LicenseNumber = ? ORDER BY MarriageLicenseID DESC", If(licenseNumber, ""))
+            Dim dt = AdminDb.Table(Connection, Nothing, "SELECT * FROM MarriageLicenses WHERE LicenseNumber = ? ORDER BY MarriageLicenseID DESC", If(licenseNumber, ""))
             If dt.Rows.Count = 0 Then Return New MarriageLicense With {.ApplicationDate = Nothing}
             Return FromRow(dt.Rows(0))
         End Function
@@ -188,7 +162,7 @@ Namespace Global.MarriageLicenseModule.Data
             Dim sql = GridSelect.Replace("SELECT ", If(top > 0, "SELECT TOP " & top & " ", "SELECT ")) &
                       If(where.Count > 0, "WHERE " & String.Join(" AND ", where) & " ", "") &
                       "ORDER BY ApplicationDate DESC, MarriageLicenseID DESC"
-            Dim dt = Table(sql, args.ToArray)
+            Dim dt = AdminDb.Table(Connection, Nothing, sql, args.ToArray)
             ' Status as text for the grid.
             dt.Columns.Add("StatusText", GetType(String))
             For Each r As DataRow In dt.Rows
@@ -199,7 +173,7 @@ Namespace Global.MarriageLicenseModule.Data
 
         ''' <summary>Issued or returned licenses not yet sent to the state.</summary>
         Public Shared Function GetUnexportedLicenses() As List(Of MarriageLicense)
-            Dim dt = Table("SELECT * FROM MarriageLicenses WHERE ISNULL(Exported, 0) = 0 AND Status IN (?, ?) ORDER BY MarriageLicenseID",
+            Dim dt = AdminDb.Table(Connection, Nothing, "SELECT * FROM MarriageLicenses WHERE ISNULL(Exported, 0) = 0 AND Status IN (?, ?) ORDER BY MarriageLicenseID",
                            CInt(LicenseStatus.Issued), CInt(LicenseStatus.Returned))
             Return dt.Rows.Cast(Of DataRow).Select(Function(r) FromRow(r)).ToList
         End Function
@@ -208,7 +182,7 @@ Namespace Global.MarriageLicenseModule.Data
             If licenses Is Nothing Then Return
             Dim now = Date.Now
             For Each l In licenses
-                Exec("UPDATE MarriageLicenses SET Exported = 1, ExportedDate = ? WHERE MarriageLicenseID = ?", now, l.Id)
+                AdminDb.Execute(Connection, Nothing, "UPDATE MarriageLicenses SET Exported = 1, ExportedDate = ? WHERE MarriageLicenseID = ?", now, l.Id)
                 l.Exported = True
                 l.ExportedDate = now
             Next
@@ -231,7 +205,7 @@ Namespace Global.MarriageLicenseModule.Data
             If license.IsNew Then
                 cols.AddRange({"EnteredBy", "EnteredDate", "ModifiedBy", "ModifiedDate"})
                 values.AddRange({userId, now, userId, now})
-                license.Id = Insert("INSERT INTO MarriageLicenses (" & String.Join(", ", cols) & ") VALUES (" &
+                license.Id = AdminDb.Insert(Connection, Nothing, "INSERT INTO MarriageLicenses (" & String.Join(", ", cols) & ") VALUES (" &
                                     String.Join(", ", cols.Select(Function(c) "?")) & ")", values.ToArray)
                 license.EnteredBy = userId
                 license.EnteredDate = now
@@ -239,7 +213,7 @@ Namespace Global.MarriageLicenseModule.Data
                 cols.AddRange({"ModifiedBy", "ModifiedDate"})
                 values.AddRange({userId, now})
                 values.Add(license.Id)
-                Exec("UPDATE MarriageLicenses SET " & String.Join(", ", cols.Select(Function(c) c & " = ?")) &
+                AdminDb.Execute(Connection, Nothing, "UPDATE MarriageLicenses SET " & String.Join(", ", cols.Select(Function(c) c & " = ?")) &
                      " WHERE MarriageLicenseID = ?", values.ToArray)
             End If
             license.ModifiedBy = userId
@@ -292,7 +266,7 @@ Namespace Global.MarriageLicenseModule.Data
             Dim nextNumber = Math.Max(1, CInt(Val(GetSetting(Global.DocuPro.MarriageLicense.MarriageOptions.NextLicenseNumber))))
             Dim prefix = GetSetting(Global.DocuPro.MarriageLicense.MarriageOptions.LicensePrefix)
             ' A number already taken (entered by hand) is passed over.
-            While ToInt(Scalar("SELECT COUNT(*) FROM MarriageLicenses WHERE LicenseNumber = ?", prefix & nextNumber)) > 0
+            While ToInt(AdminDb.Scalar(Connection, Nothing, "SELECT COUNT(*) FROM MarriageLicenses WHERE LicenseNumber = ?", prefix & nextNumber)) > 0
                 nextNumber += 1
             End While
             SetSetting(Global.DocuPro.MarriageLicense.MarriageOptions.NextLicenseNumber, (nextNumber + 1).ToString)
@@ -301,13 +275,13 @@ Namespace Global.MarriageLicenseModule.Data
 
         ''' <summary>True when another license than licenseId has the number.</summary>
         Public Shared Function LicenseNumberExists(ByVal licenseNumber As String, ByVal licenseId As Integer) As Boolean
-            Return ToInt(Scalar("SELECT COUNT(*) FROM MarriageLicenses WHERE LicenseNumber = ? AND MarriageLicenseID <> ?", licenseNumber, licenseId)) > 0
+            Return ToInt(AdminDb.Scalar(Connection, Nothing, "SELECT COUNT(*) FROM MarriageLicenses WHERE LicenseNumber = ? AND MarriageLicenseID <> ?", licenseNumber, licenseId)) > 0
         End Function
 #End Region
 
 #Region " Lookups "
         Public Shared Function GetLookups(ByVal lookupType As TypeDefinition.ValidationType, Optional ByVal includeInactive As Boolean = False) As List(Of LookupValue)
-            Dim dt = Table("SELECT * FROM MarriageLookups WHERE LookupType = ?" & If(includeInactive, "", " AND ISNULL(Inactive, 0) = 0") &
+            Dim dt = AdminDb.Table(Connection, Nothing, "SELECT * FROM MarriageLookups WHERE LookupType = ?" & If(includeInactive, "", " AND ISNULL(Inactive, 0) = 0") &
                            " ORDER BY Description", CInt(lookupType))
             Return dt.Rows.Cast(Of DataRow).Select(Function(r) New LookupValue With {
                 .Id = ToInt(r("MarriageLookupID")), .LookupType = lookupType, .Code = ToStr(r("Code")),
@@ -316,10 +290,10 @@ Namespace Global.MarriageLicenseModule.Data
 
         Public Shared Function SaveLookup(ByVal value As LookupValue) As Integer
             If value.Id <= 0 Then
-                value.Id = Insert("INSERT INTO MarriageLookups (LookupType, Code, Description, Inactive) VALUES (?, ?, ?, ?)",
+                value.Id = AdminDb.Insert(Connection, Nothing, "INSERT INTO MarriageLookups (LookupType, Code, Description, Inactive) VALUES (?, ?, ?, ?)",
                                   CInt(value.LookupType), value.Code, value.Description, If(value.Inactive, 1, 0))
             Else
-                Exec("UPDATE MarriageLookups SET Code = ?, Description = ?, Inactive = ? WHERE MarriageLookupID = ?",
+                AdminDb.Execute(Connection, Nothing, "UPDATE MarriageLookups SET Code = ?, Description = ?, Inactive = ? WHERE MarriageLookupID = ?",
                      value.Code, value.Description, If(value.Inactive, 1, 0), value.Id)
             End If
             Return value.Id
@@ -330,30 +304,30 @@ Namespace Global.MarriageLicenseModule.Data
         Public Shared Function DeleteLookup(ByVal value As LookupValue) As Boolean
             Dim column = If(value.LookupType = TypeDefinition.ValidationType.Race, "RaceID",
                          If(value.LookupType = TypeDefinition.ValidationType.EndReason, "EndReasonID", "ProofID"))
-            Dim used = ToInt(Scalar("SELECT COUNT(*) FROM MarriageLicenses WHERE Applicant1" & column & " = ? OR Applicant2" & column & " = ?", value.Id, value.Id)) > 0
+            Dim used = ToInt(AdminDb.Scalar(Connection, Nothing, "SELECT COUNT(*) FROM MarriageLicenses WHERE Applicant1" & column & " = ? OR Applicant2" & column & " = ?", value.Id, value.Id)) > 0
             If used Then
                 value.Inactive = True
                 SaveLookup(value)
                 Return False
             End If
-            Exec("DELETE FROM MarriageLookups WHERE MarriageLookupID = ?", value.Id)
+            AdminDb.Execute(Connection, Nothing, "DELETE FROM MarriageLookups WHERE MarriageLookupID = ?", value.Id)
             Return True
         End Function
 
         Public Shared Function GetLookupDescription(ByVal id As Integer) As String
             If id <= 0 Then Return ""
-            Return ToStr(Scalar("SELECT Description FROM MarriageLookups WHERE MarriageLookupID = ?", id))
+            Return ToStr(AdminDb.Scalar(Connection, Nothing, "SELECT Description FROM MarriageLookups WHERE MarriageLookupID = ?", id))
         End Function
 #End Region
 
 #Region " Settings "
         Public Shared Function GetSetting(ByVal key As String) As String
-            Return ToStr(Scalar("SELECT OptionValue FROM Options WHERE OptionKey = ? AND ISNULL(UserID, 0) = 0 AND ISNULL(Workstation, '') = ''", key))
+            Return ToStr(AdminDb.Scalar(Connection, Nothing, "SELECT OptionValue FROM Options WHERE OptionKey = ? AND ISNULL(UserID, 0) = 0 AND ISNULL(Workstation, '') = ''", key))
         End Function
 
         Public Shared Sub SetSetting(ByVal key As String, ByVal value As String)
-            If Exec("UPDATE Options SET OptionValue = ? WHERE OptionKey = ? AND ISNULL(UserID, 0) = 0 AND ISNULL(Workstation, '') = ''", value, key) = 0 Then
-                Exec("INSERT INTO Options (OptionKey, OptionValue) VALUES (?, ?)", key, value)
+            If AdminDb.Execute(Connection, Nothing, "UPDATE Options SET OptionValue = ? WHERE OptionKey = ? AND ISNULL(UserID, 0) = 0 AND ISNULL(Workstation, '') = ''", value, key) = 0 Then
+                AdminDb.Execute(Connection, Nothing, "INSERT INTO Options (OptionKey, OptionValue) VALUES (?, ?)", key, value)
             End If
         End Sub
 #End Region

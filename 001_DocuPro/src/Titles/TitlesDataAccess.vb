@@ -4,6 +4,7 @@
 Imports System.Data.OleDb
 Imports System.Globalization
 Imports System.Reflection
+Imports AdminDb = DocuPro.AdminDb
 
 Namespace Global.CSA.Titles
 
@@ -79,15 +80,6 @@ Namespace Global.CSA.Titles.Data
             Return con
         End Function
 
-        Public Function Command(con As OleDbConnection, tran As OleDbTransaction, sql As String, ParamArray values() As Object) As OleDbCommand
-            Dim cmd As New OleDbCommand(sql, con)
-            If tran IsNot Nothing Then cmd.Transaction = tran
-            For Each v In values
-                cmd.Parameters.AddWithValue("?", If(v, DBNull.Value))
-            Next
-            Return cmd
-        End Function
-
         Public Function Query(Of T As New)(sql As String, ParamArray values() As Object) As List(Of T)
             Using con = Open()
                 Return Query(Of T)(con, Nothing, sql, values)
@@ -96,7 +88,7 @@ Namespace Global.CSA.Titles.Data
 
         Public Function Query(Of T As New)(con As OleDbConnection, tran As OleDbTransaction, sql As String, ParamArray values() As Object) As List(Of T)
             Dim list As New List(Of T)
-            Using cmd = Command(con, tran, sql, values)
+            Using cmd = AdminDb.Command(con, tran, sql, values)
                 Using r = cmd.ExecuteReader()
                     While r.Read()
                         Dim item As New T
@@ -151,34 +143,24 @@ Namespace Global.CSA.Titles.Data
         ''' <summary>Inserts a row and returns its new ID.</summary>
         Public Function Insert(con As OleDbConnection, tran As OleDbTransaction, table As String, columns As String(), source As Object) As Integer
             Dim sql = "INSERT INTO " & table & " (" & String.Join(", ", columns.Select(Function(c) "[" & c & "]")) & ") VALUES (" &
-                      String.Join(", ", columns.Select(Function(c) "?")) & "); SELECT SCOPE_IDENTITY()"
-            Using cmd = Command(con, tran, sql, Values(source, columns))
-                Return CInt(cmd.ExecuteScalar())
-            End Using
+                      String.Join(", ", columns.Select(Function(c) "?")) & ")"
+            Return AdminDb.Insert(con, tran, sql, Values(source, columns))
         End Function
 
         Public Sub Update(con As OleDbConnection, tran As OleDbTransaction, table As String, columns As String(), source As Object, id As Integer)
             Dim sql = "UPDATE " & table & " SET " & String.Join(", ", columns.Select(Function(c) "[" & c & "] = ?")) & " WHERE ID = ?"
             Dim args = Values(source, columns).Concat({CObj(id)}).ToArray()
-            Using cmd = Command(con, tran, sql, args)
-                cmd.ExecuteNonQuery()
-            End Using
+            AdminDb.Execute(con, tran, sql, args)
         End Sub
 
         ''' <summary>A titles setting from the Options table ("" when none).</summary>
         Public Function GetOption(con As OleDbConnection, tran As OleDbTransaction, key As String) As String
-            Using cmd = Command(con, tran, "SELECT TOP 1 OptionValue FROM Options WHERE OptionKey = ? AND UserID IS NULL AND Workstation IS NULL", key)
-                Return cmd.ExecuteScalar() & ""
-            End Using
+            Return AdminDb.Scalar(con, tran, "SELECT TOP 1 OptionValue FROM Options WHERE OptionKey = ? AND UserID IS NULL AND Workstation IS NULL", key) & ""
         End Function
 
         Public Sub SetOption(con As OleDbConnection, tran As OleDbTransaction, key As String, value As String)
-            Using cmd = Command(con, tran, "UPDATE Options SET OptionValue = ? WHERE OptionKey = ? AND UserID IS NULL AND Workstation IS NULL", value, key)
-                If cmd.ExecuteNonQuery() > 0 Then Return
-            End Using
-            Using cmd = Command(con, tran, "INSERT INTO Options (OptionKey, OptionValue) VALUES (?, ?)", key, value)
-                cmd.ExecuteNonQuery()
-            End Using
+            If AdminDb.Execute(con, tran, "UPDATE Options SET OptionValue = ? WHERE OptionKey = ? AND UserID IS NULL AND Workstation IS NULL", value, key) > 0 Then Return
+            AdminDb.Execute(con, tran, "INSERT INTO Options (OptionKey, OptionValue) VALUES (?, ?)", key, value)
         End Sub
 
     End Module

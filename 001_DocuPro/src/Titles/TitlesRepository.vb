@@ -4,6 +4,7 @@
 ' the start page and frmMain.
 Imports System.Data.OleDb
 Imports System.Text.RegularExpressions
+Imports AdminDb = DocuPro.AdminDb
 Imports CSA.Titles.Domain
 Imports CSA.Titles.Data.Criteria
 
@@ -216,9 +217,7 @@ Namespace Global.CSA.Titles.Data
             Do
                 number = FormatNumber(format, nextValue)
                 nextValue += 1
-                Using cmd = TitlesDb.Command(con, tran, "SELECT COUNT(*) FROM Titles WHERE Number = ?", number)
-                    If CInt(cmd.ExecuteScalar()) = 0 Then Exit Do
-                End Using
+                If CInt(AdminDb.Scalar(con, tran, "SELECT COUNT(*) FROM Titles WHERE Number = ?", number)) = 0 Then Exit Do
             Loop
             TitlesDb.SetOption(con, tran, Options.Keys.NextAutoNumber, nextValue.ToString())
             Return number
@@ -246,18 +245,16 @@ Namespace Global.CSA.Titles.Data
             If action = LogActionTypes.Cancelled Then details &= ": " & title.CancelledDescription
             Dim user = EventManager.CurrentUser
             Dim userID As Object = If(user IsNot Nothing, CObj(user.UserID), CObj(title.IssuedBy))
-            Using cmd = TitlesDb.Command(con, tran,
+            AdminDb.Execute(con, tran,
                 "INSERT INTO EventLog ([Title], [UserID], [EventDateTime], [Details], [ItemType], [ItemID], [Workstation], [EntryDateTime]) VALUES (?, ?, ?, ?, ?, ?, ?, ?)",
                 heading, userID, Now, details, TitleEventItemType, title.ID, Environment.MachineName, Now)
-                cmd.ExecuteNonQuery()
-            End Using
         End Sub
 
         ''' <summary>Puts the saved values back into the title and reads its liens again.</summary>
         Public Sub CancelChanges(title As Title)
             If title.ID <= 0 Then Return
             Using con = TitlesDb.Open()
-                Using cmd = TitlesDb.Command(con, Nothing, TitlesDb.TitleSelect & "WHERE t.ID = ?", title.ID)
+                Using cmd = AdminDb.Command(con, Nothing, TitlesDb.TitleSelect & "WHERE t.ID = ?", title.ID)
                     Using r = cmd.ExecuteReader()
                         If r.Read() Then TitlesDb.Fill(title, r)
                     End Using
@@ -274,9 +271,7 @@ Namespace Global.CSA.Titles.Data
         Public Sub DeleteLien(lien As TitleLien)
             If lien.LienID.HasValue Then
                 Using con = TitlesDb.Open()
-                    Using cmd = TitlesDb.Command(con, Nothing, "DELETE FROM TitleLiens WHERE ID = ?", lien.LienID.Value)
-                        cmd.ExecuteNonQuery()
-                    End Using
+                    AdminDb.Execute(con, Nothing, "DELETE FROM TitleLiens WHERE ID = ?", lien.LienID.Value)
                 End Using
             End If
             If lien.Owner IsNot Nothing Then lien.Owner.Remove(lien)
