@@ -87,6 +87,19 @@ Public Class AdminTests
     End Sub
 
     <Fact>
+    Public Sub ImportTRSAddsTheSectionsTheTableLacks()
+        TestDatabase.Connect()
+        Dim file = IO.Path.GetTempFileName()
+        IO.File.WriteAllLines(file, {"152N, 67W, 12", "12.5S, 67W, 3", "152N, 67W, 12", "no section"})
+        Using f As New frmImportTRS
+            f.Show()
+            f.txtFile.Text = file
+            f.btnImport.PerformClick()
+            Assert.Equal("2 sections added, 1 already listed, 1 lines not read.", f.lblResult.Text)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub ACustomerAddedInTheDetailsIsOfferedOnAReceiptPaymentWhileActive()
         TestDatabase.Connect()
         For Each c In {New With {.Name = "Abstract Co", .Active = True}, New With {.Name = "Gone Title", .Active = False}}

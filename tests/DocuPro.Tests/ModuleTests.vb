@@ -222,6 +222,20 @@ Public Class TorrensTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub TheTorrensPaneListsNoMoreCertificatesThanItsMaximum()
+        TestDatabase.Connect()
+        For Each number In {"101", "102"}
+            AutoTorrensModule.Repository.Torrens.Save(New TorrensCertificate With {.Number = number, .Owner = "JANE ROE", .CertificateDate = Today, .Status = CertificateStatus.Active})
+        Next
+        Dim found As Integer = -1
+        Using grid As New AutoTorrensModule.TorrensGridControl
+            AddHandler grid.SearchComplete, Sub(n) found = n
+            grid.LoadTorrensSearch(New AutoTorrensModule.Model.Data.TorrensSearchCriteria With {.Owner = "ROE", .MaxReturns = "1"})
+        End Using
+        Assert.Equal(1, found)
+    End Sub
+
 End Class
 
 ' Marriage licenses: the start page's marriage pane (task, search and grid controls) and the license window.
