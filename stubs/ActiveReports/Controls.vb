@@ -535,13 +535,13 @@ Namespace DataDynamics.ActiveReports
             Return st
         End Function
 
-        ''' <summary>The font sized in pixels for a device of s pixels per inch.</summary>
+        ''' <summary>The font sized in the drawing's own units, s to the inch (device pixels, or points on a printer).</summary>
         Friend Function MakeFont(ByVal s As Single) As Font
             Dim px = Math.Max(1.0F, FontSize) * s / 72.0F
             Try
-                Return New Font(FontFamily, px, FontStyle, GraphicsUnit.Pixel)
+                Return New Font(FontFamily, px, FontStyle, GraphicsUnit.World)
             Catch ex As ArgumentException
-                Return New Font(Drawing.FontFamily.GenericSansSerif, px, FontStyle, GraphicsUnit.Pixel)
+                Return New Font(Drawing.FontFamily.GenericSansSerif, px, FontStyle, GraphicsUnit.World)
             End Try
         End Function
 

@@ -114,14 +114,17 @@ Namespace DataDynamics.ActiveReports.Document
         Public Property PageNumber As Integer
         Public ReadOnly Property Items As New List(Of PageItem)
 
-        ''' <summary>Draws the page with its top-left corner at the graphics' origin, in device pixels.</summary>
-        Public Sub Draw(ByVal g As Graphics)
+        ''' <summary>
+        ''' Draws the page with its top-left corner at the graphics' origin, in device pixels; on a printer in
+        ''' points, as Mono's printer places text in points whatever the page unit.
+        ''' </summary>
+        Public Sub Draw(ByVal g As Graphics, Optional ByVal onPrinter As Boolean = False)
             Dim unit = g.PageUnit
-            g.PageUnit = GraphicsUnit.Pixel
+            g.PageUnit = If(onPrinter, GraphicsUnit.Point, GraphicsUnit.Pixel)
             g.SmoothingMode = SmoothingMode.AntiAlias
             g.TextRenderingHint = Text.TextRenderingHint.AntiAlias
             For Each it In Items
-                it.Draw(g, g.DpiX)
+                it.Draw(g, If(onPrinter, 72.0F, g.DpiX))
             Next
             g.PageUnit = unit
         End Sub
@@ -202,17 +205,18 @@ Namespace DataDynamics.ActiveReports.Document
                 End If
                 Dim list = If(pd.PrinterSettings.PrintRange = PrintRange.SomePages,
                               PagesInRange(pd.PrinterSettings.FromPage & "-" & pd.PrinterSettings.ToPage), Pages.ToList())
-                If Not showPrintProgressDialog Then pd.PrintController = New StandardPrintController
+                ' With progress shown, the printer's own controller (Windows' default shows a progress window).
+                pd.PrintController = If(showPrintProgressDialog, Printer.PrintController, New StandardPrintController)
                 Dim index As Integer = 0
-                AddHandler pd.QueryPageSettings, Sub(s, e)
-                                                     If index < list.Count Then e.PageSettings.Landscape = list(index).Width > list(index).Height
-                                                 End Sub
+                ' The paper and its orientation, for the whole job (Mono reads them only here).
+                Dim first = list(0)
+                pd.DefaultPageSettings.Landscape = first.Width > first.Height
+                pd.DefaultPageSettings.PaperSize = New PaperSize("Custom", CInt(Math.Min(first.Width, first.Height) * 100), CInt(Math.Max(first.Width, first.Height) * 100))
                 AddHandler pd.PrintPage, Sub(s, e)
                                              Dim pg = list(index)
                                              ' The page's own coordinates start at the paper's edge.
-                                             e.Graphics.TranslateTransform(-e.PageSettings.HardMarginX * e.Graphics.DpiX / 100.0F, -e.PageSettings.HardMarginY * e.Graphics.DpiY / 100.0F)
-                                             ' (in device pixels, the unit Page.Draw sets)
-                                             pg.Draw(e.Graphics)
+                                             e.Graphics.TranslateTransform(-e.PageSettings.HardMarginX * 0.72F, -e.PageSettings.HardMarginY * 0.72F)
+                                             pg.Draw(e.Graphics, True)
                                              index += 1
                                              e.HasMorePages = index < list.Count
                                          End Sub

@@ -71,6 +71,46 @@ Public Class ReportTests
         preview.Close()
     End Sub
 
+    ''' <summary>A printer that keeps the job's paper and each page as a picture in points (72 dpi), as Mono's printer draws.</summary>
+    Private Class PageRecorder
+        Inherits Drawing.Printing.PrintController
+        Public Paper As Drawing.Printing.PageSettings
+        Public ReadOnly Pages As New List(Of Drawing.Bitmap)
+        Public Overrides Sub OnStartPrint(ByVal document As Drawing.Printing.PrintDocument, ByVal e As Drawing.Printing.PrintEventArgs)
+            Paper = document.DefaultPageSettings
+        End Sub
+        Public Overrides Function OnStartPage(ByVal document As Drawing.Printing.PrintDocument, ByVal e As Drawing.Printing.PrintPageEventArgs) As Drawing.Graphics
+            Dim page As New Drawing.Bitmap(792, 612)
+            page.SetResolution(72, 72)
+            Pages.Add(page)
+            Dim g = Drawing.Graphics.FromImage(page)
+            g.Clear(Drawing.Color.White)
+            Return g
+        End Function
+    End Class
+
+    ' The Fee & Reception report of the preview, printed to a named printer (no dialog): the job asks
+    ' for the report's landscape letter paper, and the title lands at its place on the page. Mono
+    ' prints only where a printer is installed (none is sent anything here).
+    <Fact>
+    Public Sub ALandscapeReportPrintsOnLandscapePaperWithItsTextInPlace()
+        If Drawing.Printing.PrinterSettings.InstalledPrinters.Count = 0 Then Return
+        TestDatabase.Connect()
+        Seed()
+        Dim preview = New frmFeeAndReceptionReport_II With {.ReportKind = 0}.ShowReport()
+        Dim printer As New PageRecorder
+        preview.arView.Document.Printer.PrintController = printer
+        preview.arView.Document.Print(False, True)
+        Assert.True(printer.Paper.Landscape)
+        Assert.Equal({850, 1100}, {printer.Paper.PaperSize.Width, printer.Paper.PaperSize.Height})
+        Dim title = preview.arView.Document.Pages(0).Items.OfType(Of DataDynamics.ActiveReports.Document.TextItem).First(Function(t) t.Text = "Fee and Reception by Document").Bounds
+        Dim page = printer.Pages.Single
+        Dim ink = Function(x As Single, y As Single) Enumerable.Range(0, 18).Any(Function(i) page.GetPixel(CInt(x * 72) + i, CInt(y * 72) + 9).R < 128)
+        Assert.True(ink(title.X, title.Y), "the title's first letter")
+        Assert.False(ink(title.X - 0.3F, title.Y), "left of the title")
+        preview.Close()
+    End Sub
+
     <Fact>
     Public Sub TheGrantorIndexShowsPartiesLegalsAndRelations()
         TestDatabase.Connect()
