@@ -195,15 +195,20 @@ Namespace DevExpress.XtraBars
     End Class
 
     Friend Module BarViews
-        ''' <summary>Detaches the tool strip items (and their drop-downs) from the bar items they show, then removes them.</summary>
+        ''' <summary>Detaches the tool strip items (and their drop-downs) from the bar items they show, then removes and disposes them
+        ''' (an edit box left to the finalizer would be disposed on its thread).</summary>
         Public Sub Release(ByVal items As ToolStripItemCollection)
-            For Each v As ToolStripItem In items.Cast(Of ToolStripItem).ToList()
+            Dim views = items.Cast(Of ToolStripItem).ToList()
+            For Each v As ToolStripItem In views
                 Dim dd = TryCast(v, ToolStripDropDownItem)
                 If dd IsNot Nothing AndAlso dd.HasDropDownItems Then Release(dd.DropDownItems)
                 Dim t = TryCast(v.Tag, ViewTag)
                 If t IsNot Nothing AndAlso t.Item IsNot Nothing Then t.Item.Views.Remove(v)
             Next
             items.Clear()
+            For Each v As ToolStripItem In views
+                v.Dispose()
+            Next
         End Sub
 
         ''' <summary>Fills a tool strip collection with the views of the given links, with separators for BeginGroup.</summary>

@@ -79,6 +79,8 @@ Public Class ControlsTests
             Assert.Contains("Preview", captions())
 
             ' Direct indexing opens a document window: its menu bar replaces the start page's until it closes.
+            ' The quick search box the merge takes off the bar is let go of then, not left to the finalizer.
+            Dim searchBox = BarButtons(main).OfType(Of ToolStripTextBox).Single()
             Using Answering(asked)
                 main.tbbBackIndex.PerformClick()
                 Application.DoEvents()
@@ -89,6 +91,7 @@ Public Class ControlsTests
                 Application.DoEvents()
                 Assert.Contains("Preview", captions())
                 Assert.DoesNotContain(doc.mnuDocument.Caption, captions())
+                Assert.True(searchBox.IsDisposed)
             End Using
         Finally
             CloseMain(main)
