@@ -1160,7 +1160,8 @@ Namespace DevExpress.XtraGrid.Views.Grid
             End Set
         End Property
 
-        ''' <summary>Handles of the selected rows, in row order (the focused row when nothing is selected).</summary>
+        ''' <summary>Handles of the selected rows, in row order (in single selection the focused row when nothing is selected;
+        ''' none in multiple selection).</summary>
         Public Function GetSelectedRows() As Integer()
             Dim g = Grid
             If g Is Nothing Then Return If(IsValidRowHandle(mFocused), {mFocused}, New Integer() {})
@@ -1168,7 +1169,7 @@ Namespace DevExpress.XtraGrid.Views.Grid
             If rows.Count = 0 Then
                 rows = g.SelectedCells.Cast(Of DataGridViewCell).Select(Function(c) c.RowIndex).Distinct().ToList()
             End If
-            If rows.Count = 0 AndAlso IsValidRowHandle(FocusedRowHandle) Then rows.Add(FocusedRowHandle)
+            If rows.Count = 0 AndAlso Not g.MultiSelect AndAlso IsValidRowHandle(FocusedRowHandle) Then rows.Add(FocusedRowHandle)
             rows.Sort()
             Return rows.ToArray()
         End Function

@@ -8,8 +8,8 @@ Public Class ControlsTests
     Private Shared ReadOnly answered As New List(Of Form)
 
     ''' <summary>Answers the modal windows the code opens while the test waits: the login window as the
-    ''' administrator, any other (a message box) is recorded and answered No.</summary>
-    Private Shared Function Answering(ByVal asked As List(Of String)) As Timer
+    ''' administrator, any other (a message box) is recorded and answered No, or as given.</summary>
+    Private Shared Function Answering(ByVal asked As List(Of String), Optional ByVal answer As DialogResult = DialogResult.No) As Timer
         Dim t As New Timer With {.Interval = 100}
         AddHandler t.Tick, Sub()
                                For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
@@ -20,7 +20,7 @@ Public Class ControlsTests
                                        CType(f, frmLogin).txtUserName.Text = "docupro"
                                        CType(f, frmLogin).btnOK.PerformClick()
                                    Else
-                                       f.DialogResult = DialogResult.No
+                                       f.DialogResult = answer
                                    End If
                                Next
                            End Sub
@@ -131,6 +131,13 @@ Public Class ControlsTests
             Assert.True(page.RemoveWorkflowTask(docs(1)))
             Assert.Equal(2, view.RowCount)
             Assert.Equal(docs(2), CInt(view.GetRowCellValue(view.FocusedRowHandle, "DocID")))
+
+            ' Check in with no row selected offers to check in every document of the list, not the focused one.
+            view.ClearSelection()
+            Using Answering(asked, DialogResult.Yes)
+                GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(page.linkCheckIn, {EventArgs.Empty})
+            End Using
+            Assert.Equal(0L, CLng(TestDatabase.Scalar("SELECT COUNT(*) FROM DocumentCheckout WHERE DocID = ?", docs(0))))
         Finally
             CloseMain(main)
         End Try
