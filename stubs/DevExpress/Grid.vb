@@ -1084,7 +1084,7 @@ Namespace DevExpress.XtraGrid.Views.Grid
                     Dim check = TryCast(e.RepositoryItem, RepositoryItemCheckEdit)
                     Dim combo = TryCast(e.RepositoryItem, RepositoryItemComboBox)
                     If check IsNot Nothing Then
-                        g.Rows(r).Cells(dc.Index) = New DataGridViewCheckBoxCell With {.TrueValue = check.ValueChecked, .FalseValue = check.ValueUnchecked}
+                        ReplaceCell(g.Rows(r), dc.Index, New CheckEditCell With {.Edit = check, .TrueValue = check.ValueChecked, .FalseValue = check.ValueUnchecked})
                     ElseIf combo IsNot Nothing Then
                         Dim cell As New DataGridViewComboBoxCell With {.FlatStyle = FlatStyle.Flat}
                         For Each i In combo.Items
@@ -1092,7 +1092,7 @@ Namespace DevExpress.XtraGrid.Views.Grid
                         Next
                         Dim v = g.Rows(r).Cells(dc.Index).Value
                         If v IsNot Nothing AndAlso Not IsDBNull(v) AndAlso Not cell.Items.Contains(v) Then cell.Items.Add(v)
-                        g.Rows(r).Cells(dc.Index) = cell
+                        ReplaceCell(g.Rows(r), dc.Index, cell)
                     Else
                         Dim te = TryCast(e.RepositoryItem, RepositoryItemTextEdit)
                         If te IsNot Nothing AndAlso te.MaxLength > 0 Then
@@ -1106,6 +1106,28 @@ Namespace DevExpress.XtraGrid.Views.Grid
             Next
         End Sub
 
+        ''' <summary>Puts a cell in place of a row's cell. Mono's cell collection inserts on set, pushing the old cell past
+        ''' the last column; that one is taken out.</summary>
+        Private Shared Sub ReplaceCell(ByVal row As DataGridViewRow, ByVal index As Integer, ByVal cell As DataGridViewCell)
+            Dim count = row.Cells.Count
+            row.Cells(index) = cell
+            If row.Cells.Count > count Then row.Cells.RemoveAt(index + 1)
+        End Sub
+
+        ''' <summary>The check box cell of a RepositoryItemCheckEdit: checked when the value counts as checked, storing
+        ''' ValueChecked or ValueUnchecked (Mono's check box cell draws Boolean values only).</summary>
+        Private Class CheckEditCell
+            Inherits DataGridViewCheckBoxCell
+            Public Edit As RepositoryItemCheckEdit
+            Protected Overrides Function GetValue(ByVal rowIndex As Integer) As Object
+                Return Edit.IsChecked(MyBase.GetValue(rowIndex))
+            End Function
+            Protected Overrides Function SetValue(ByVal rowIndex As Integer, ByVal value As Object) As Boolean
+                If TypeOf value Is Boolean Then value = If(CBool(value), Edit.ValueChecked, Edit.ValueUnchecked)
+                Return MyBase.SetValue(rowIndex, value)
+            End Function
+        End Class
+
         Private Sub Hook(ByVal g As DataGridView)
             If mHooked Is g Then Return
             mHooked = g
@@ -1116,6 +1138,8 @@ Namespace DevExpress.XtraGrid.Views.Grid
             AddHandler g.SelectionChanged, Sub(s, e) If Not mBinding Then RaiseEvent SelectionChanged(Me, New SelectionChangedEventArgs(FocusedRowHandle))
             AddHandler g.MouseDown, AddressOf Grid_MouseDown
             AddHandler g.DataError, Sub(s, e) e.ThrowException = False
+            ' Mono binds its rows anew when the grid's handle is made or its binding context changes.
+            AddHandler g.DataBindingComplete, Sub(s, e) If Not mBinding Then ApplyCellEditors(g)
             AddHandler g.ColumnWidthChanged, Sub(s, e)
                                                  Dim c = TryCast(e.Column.Tag, GridColumn)
                                                  If c IsNot Nothing AndAlso Not mBinding Then c.SetWidthSilently(e.Column.Width)

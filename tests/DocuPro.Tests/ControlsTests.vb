@@ -168,4 +168,36 @@ Public Class ControlsTests
         Assert.Equal(40, gray)
     End Sub
 
+    <Fact>
+    Public Sub TheExtendedTabsYesNoFieldsShowCheckBoxesThatFollowTheirValues()
+        DocumentTests.Prepare()
+        TestDatabase.Scalar("INSERT INTO CustomFieldGroups (GroupName, TabName) VALUES ('Deed', 'Deed')")
+        TestDatabase.Scalar("UPDATE Instruments SET FieldGroupID = 1, ShowExtendedTab = 1")
+        TestDatabase.Scalar("INSERT INTO Documents (DocNumber, DepartmentID, RecordDateTime, CreatorID) VALUES ('2024-0001', 1, ?, 1)", #1/6/2024#)
+        TestDatabase.Scalar("INSERT INTO DocInstruments (DocID, InstrumentID, IsPrimary) VALUES (1, 1, 1)")
+        For Each field In {"Homestead|True", "Corner lot|False"}
+            TestDatabase.Scalar("INSERT INTO CustomFields (FieldGroupID, FieldName, FieldType) VALUES (1, ?, 'bool')", field.Split("|"c)(0))
+            TestDatabase.Scalar("INSERT INTO CustomFieldValues (FieldID, DocID, FieldValue) SELECT MAX(FieldID), 1, ? FROM CustomFields", field.Split("|"c)(1))
+        Next
+        Dim f As New frmDocument
+        f.OpenDoc(1)
+        f.Show()
+        Try
+            ' The Extended tab is licensed (XF): its fields are loaded and shown as OpenDoc does once the licence is there.
+            f.LoadCustomFields()
+            f.LoadCustomFieldValues()
+            f.tabExtended.PageVisible = True
+            f.tabSections.SelectedTabPage = f.tabExtended
+            Application.DoEvents()
+            Dim values = f.gcFields.Controls.OfType(Of DataGridView).Single.Rows.Cast(Of DataGridViewRow).Select(Function(r) r.Cells(1)).ToList()
+            Assert.Equal(New Object() {True, False}, values.Select(Function(c) c.FormattedValue).ToArray())
+            ' Ticking the box stores the editor's checked value.
+            values(1).Value = True
+            Assert.Equal("True", f.gvFields.GetRowCellValue(1, "FieldValue"))
+        Finally
+            f.bDirty = False
+            f.Close()
+        End Try
+    End Sub
+
 End Class
