@@ -125,6 +125,7 @@ Namespace Microsoft.VisualBasic.PowerPacks
         Private _collection As INotifyCollectionChanged
         Private _currentIndex As Integer = -1
         Private _building As Boolean
+        Private _refreshing As Boolean
 
         ''' <summary>Raised when an item's copy of the template has been made and bound.</summary>
         Public Event ItemCloned As EventHandler(Of DataRepeaterItemEventArgs)
@@ -306,7 +307,10 @@ Namespace Microsoft.VisualBasic.PowerPacks
             item.ResumeLayout(False)
             ' Added to the repeater, the copies bind through the form's binding context and take
             ' their values; the handlers come after, so those first values raise none of them.
+            ' Mono binds them only when told of that context, which it makes unasked while the
+            ' repeater is hidden (the Liens tab not yet shown): the item is handed it here.
             Controls.Add(item)
+            item.BindingContext = BindingContext
             For Each pair As KeyValuePair(Of Control, Control) In pairs
                 CopyHandlers(pair.Key, pair.Value)
             Next
@@ -442,14 +446,21 @@ Namespace Microsoft.VisualBasic.PowerPacks
             If notifying IsNot Nothing Then RemoveHandler notifying.PropertyChanged, AddressOf DataItemPropertyChanged
         End Sub
 
-        ''' <summary>An item's data changed: its controls show the new values (except the one being typed in) and it is drawn again.</summary>
+        ''' <summary>An item's data changed: its controls show the new values (except the one being typed in) and it is drawn again.
+        ''' A value a control writes back while it is shown again does not start another round (Mono's text box tells of
+        ''' a change when given Nothing for its empty text).</summary>
         Private Sub DataItemPropertyChanged(sender As Object, e As PropertyChangedEventArgs)
-            If _building Then Return
-            For Each item As DataRepeaterItem In _items.ToArray()
-                If item.DataItem IsNot sender Then Continue For
-                RefreshBindings(item, e.PropertyName)
-                OnDrawItem(New DataRepeaterItemEventArgs(item))
-            Next
+            If _building OrElse _refreshing Then Return
+            _refreshing = True
+            Try
+                For Each item As DataRepeaterItem In _items.ToArray()
+                    If item.DataItem IsNot sender Then Continue For
+                    RefreshBindings(item, e.PropertyName)
+                    OnDrawItem(New DataRepeaterItemEventArgs(item))
+                Next
+            Finally
+                _refreshing = False
+            End Try
         End Sub
 
         Private Shared Sub RefreshBindings(parent As Control, propertyName As String)

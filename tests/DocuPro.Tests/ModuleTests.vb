@@ -126,6 +126,11 @@ Public Class TitleTests
         f = New TitleForm
         f.LoadTitle(id)
         f.Show()
+        ' Its liens show in their items when the Liens tab is shown.
+        f.TabControl1.SelectedIndex = 1
+        Application.DoEvents()
+        Dim items = f.LienRepeater.Controls.OfType(Of Microsoft.VisualBasic.PowerPacks.DataRepeaterItem).OrderBy(Function(i) i.ItemIndex)
+        Assert.Equal({"FIRST BANK", "SECOND BANK"}, items.Select(Function(i) i.Controls(f.LienHolderTextBox.Name).Text))
         Click(f.UnlockTool)
         For Each lien As TitleLien In f.LiensBinding.List
             lien.Released = True
