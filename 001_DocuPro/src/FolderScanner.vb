@@ -1,8 +1,9 @@
 ' A plain stand-in for the scanner that frmScan drives: its "feeder" is a folder named by the
 ' scan_folder option (per workstation, else for the office, else Images\Scanner under the
 ' resource path). Acquiring takes every image file in that folder in name order, delivers each
-' page as a single-page TIFF file and moves the taken files to the Scanned folder beside them,
-' as paper leaves a scanner's tray.
+' page as a single-page black and white (1 bit per pixel) TIFF file, as the office's scanner is
+' set to scan, and moves the taken files to the Scanned folder beside them, as paper leaves a
+' scanner's tray.
 Imports System.IO
 Imports Atalasoft.Imaging
 Imports Atalasoft.Imaging.Codec
@@ -59,10 +60,10 @@ Public Class FolderScanner
                 Continue For
             End Try
             For frame As Integer = 0 To frames - 1
-                Using img As New AtalaImage(New MemoryStream(bytes), frame)
+                Using img As New AtalaImage(New MemoryStream(bytes), frame), page = img.GetChangedPixelFormat(PixelFormat.Pixel1bppIndexed)
                     Dim target = Path.Combine(outputFolder, Guid.NewGuid().ToString() & ".tif")
                     Using fs As New FileStream(target, FileMode.Create)
-                        img.Save(fs, New TiffEncoder(TiffCompression.Group4FaxEncoding), Nothing)
+                        page.Save(fs, New TiffEncoder(TiffCompression.Group4FaxEncoding), Nothing)
                     End Using
                     pages.Add(target)
                 End Using

@@ -12,11 +12,15 @@ Public Class ImageTests
         modMain.SetOption("resource_path", folder)
         modMain.SetOption("scan_folder", Path.Combine(folder, "Feeder"))
         Directory.CreateDirectory(Path.Combine(folder, "Feeder"))
-        For Each name In {"a.png", "b.png"}
-            Using bmp As New Drawing.Bitmap(200, 300, Drawing.Imaging.PixelFormat.Format1bppIndexed)
-                bmp.Save(Path.Combine(folder, "Feeder", name), Drawing.Imaging.ImageFormat.Png)
-            End Using
-        Next
+        ' A black and white page and a grey one: the scanner, set to black and white, delivers both in 1 bit.
+        Using bmp As New Drawing.Bitmap(200, 300, Drawing.Imaging.PixelFormat.Format1bppIndexed)
+            bmp.Save(Path.Combine(folder, "Feeder", "a.png"), Drawing.Imaging.ImageFormat.Png)
+        End Using
+        Using bmp As New Drawing.Bitmap(200, 300), g = Drawing.Graphics.FromImage(bmp)
+            g.Clear(Drawing.Color.LightGray)
+            g.FillRectangle(Drawing.Brushes.DimGray, 20, 20, 160, 30)
+            bmp.Save(Path.Combine(folder, "Feeder", "b.png"), Drawing.Imaging.ImageFormat.Png)
+        End Using
         Dim f = DocumentTests.NewDocument(instrument)
         TypeParty(f)
         ' Document > Scan: the scanner takes both pages from its feeder, Done puts them at the end.
@@ -26,6 +30,7 @@ Public Class ImageTests
                                             End Sub)
         f.ScanPage()
         Assert.Equal(2, f.iTotalImages)
+        Assert.False(f.ContainsInvalidImages())
         f.LoadImage(2)
         f.ImageControl.imgMain.Annotations.CurrentLayer.Items.Add(New Atalasoft.Annotate.UI.RectangleAnnotation(New Drawing.RectangleF(10, 10, 50, 20), New Atalasoft.Annotate.AnnotationBrush(Drawing.Color.Black), Nothing) With {.Name = DocImageControl.RedactionName})
         Assert.True(f.SaveDoc())
