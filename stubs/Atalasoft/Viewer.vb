@@ -91,7 +91,8 @@ Namespace Atalasoft.Imaging.WinControls
         Public Event AnnotationDeleted As EventHandler(Of AnnotationEventArgs)
 
         Public Sub New()
-            DoubleBuffered = True
+            ' Not double-buffered: Mono's back buffer of a scrolling control never reaches the screen
+            ' until it is scrolled, so a loaded page stayed grey.
             AutoScroll = True
             BackColor = SystemColors.AppWorkspace
             AddHandler Images.Changed, Sub() ImageUpdated()

@@ -32,6 +32,13 @@ Public Class ImageTests
         Assert.Equal(2, f.iTotalImages)
         Assert.False(f.ContainsInvalidImages())
         f.LoadImage(2)
+        ' The page shows on screen as soon as it is loaded.
+        Application.DoEvents()
+        Dim viewer = f.ImageControl.imgMain
+        Using shot As New Drawing.Bitmap(viewer.ClientSize.Width, viewer.ClientSize.Height), g = Drawing.Graphics.FromImage(shot)
+            g.CopyFromScreen(viewer.PointToScreen(Drawing.Point.Empty), Drawing.Point.Empty, shot.Size)
+            Assert.Equal(Drawing.Color.White.ToArgb, shot.GetPixel(5, 5).ToArgb)
+        End Using
         f.ImageControl.imgMain.Annotations.CurrentLayer.Items.Add(New Atalasoft.Annotate.UI.RectangleAnnotation(New Drawing.RectangleF(10, 10, 50, 20), New Atalasoft.Annotate.AnnotationBrush(Drawing.Color.Black), Nothing) With {.Name = DocImageControl.RedactionName})
         Assert.True(f.SaveDoc())
         Dim id = f.lDocID
