@@ -1,12 +1,9 @@
 ' Tools ▸ Database Server: the database this program is connected to (CurrentConnectionInfo and
 ' the schema version, option db_ver) and the connections saved for this user (DatabaseConnections,
 ' which DBConnect reads at start): they can be added, changed, removed and one made the default.
-Imports System.ComponentModel
-
 Public Class frmDatabaseInfo
 
     Private ReadOnly _saved As New DatabaseConnections
-    Private _rows As BindingList(Of DatabaseConnectionInfo)
 
     Public Sub New()
         InitializeComponent()
@@ -25,23 +22,34 @@ Public Class frmDatabaseInfo
         Else
             lblCurrent.Text = "Connected to database " & info.Database & " on server " & info.Server & " (" & info.Name & ")." & vbCrLf & "Database version: " & version
         End If
-        _rows = New BindingList(Of DatabaseConnectionInfo)(_saved.Connections.ToList) With {.AllowNew = True, .AllowRemove = True}
-        grdConnections.DataSource = _rows
+        ' The grid is filled from the connections and read back on OK rather than data-bound:
+        ' Mono's bound grid fails on the row a user adds.
+        For Each column In {"Name", "Server", "Database"}
+            grdConnections.Columns.Add(column, column)
+        Next
+        grdConnections.Columns.Add(New DataGridViewCheckBoxColumn With {.Name = "IsDefault", .HeaderText = "IsDefault"})
+        For Each c In _saved.Connections
+            grdConnections.Rows.Add(c.Name, c.Server, c.Database, c.IsDefault)
+        Next
     End Sub
 
     Private Sub grdConnections_CellValueChanged(sender As Object, e As DataGridViewCellEventArgs) Handles grdConnections.CellValueChanged
         ' Only one connection is the default.
-        If e.RowIndex < 0 OrElse e.RowIndex >= _rows.Count OrElse grdConnections.Columns(e.ColumnIndex).DataPropertyName <> "IsDefault" Then Return
-        If Not _rows(e.RowIndex).IsDefault Then Return
-        For i As Integer = 0 To _rows.Count - 1
-            If i <> e.RowIndex Then _rows(i).IsDefault = False
+        If e.RowIndex < 0 OrElse grdConnections.Columns(e.ColumnIndex).Name <> "IsDefault" OrElse Not IsDefault(grdConnections.Rows(e.RowIndex)) Then Return
+        For Each row As DataGridViewRow In grdConnections.Rows
+            If row.Index <> e.RowIndex AndAlso Not row.IsNewRow Then row.Cells("IsDefault").Value = False
         Next
-        grdConnections.Refresh()
     End Sub
+
+    Private Shared Function IsDefault(row As DataGridViewRow) As Boolean
+        Return CBool(If(row.Cells("IsDefault").Value, False))
+    End Function
 
     Private Sub btnOK_Click(sender As Object, e As EventArgs) Handles btnOK.Click
         grdConnections.EndEdit()
-        Dim list = _rows.Where(Function(c) Not String.IsNullOrWhiteSpace(c.Server) OrElse Not String.IsNullOrWhiteSpace(c.Database)).ToList
+        Dim list = grdConnections.Rows.Cast(Of DataGridViewRow).Where(Function(r) Not r.IsNewRow).
+            Select(Function(r) New DatabaseConnectionInfo With {.Name = r.Cells("Name").Value & "", .Server = r.Cells("Server").Value & "", .Database = r.Cells("Database").Value & "", .IsDefault = IsDefault(r)}).
+            Where(Function(c) Not String.IsNullOrWhiteSpace(c.Server) OrElse Not String.IsNullOrWhiteSpace(c.Database)).ToList
         For Each c In list
             If String.IsNullOrWhiteSpace(c.Name) Then c.Name = c.Server & " " & c.Database
         Next

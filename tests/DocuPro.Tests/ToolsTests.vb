@@ -51,6 +51,32 @@ Public Class ToolsTests
     End Sub
 
     <Fact>
+    Public Sub AConnectionTypedInTheNewRowOfDatabaseServerIsSaved()
+        TestDatabase.Connect()
+        ' The saved connections live in the user's application data (XDG_DATA_HOME under Mono): a folder of the test's own.
+        Dim before = Environment.GetEnvironmentVariable("XDG_DATA_HOME")
+        Environment.SetEnvironmentVariable("XDG_DATA_HOME", Path.Combine(Path.GetTempPath(), "docupro-" & Guid.NewGuid.ToString("N")))
+        Try
+            Using f As New frmDatabaseInfo
+                f.Show()
+                Dim g = f.grdConnections
+                Dim r = g.Rows.Count - 1
+                For c = 0 To 2
+                    g.CurrentCell = g.Rows(r).Cells(c)
+                    g.BeginEdit(False)
+                    g.EditingControl.Text = {"Archive", "/tmp/archive", "old"}(c)
+                    g.NotifyCurrentCellDirty(True)
+                    g.EndEdit()
+                Next
+                f.btnOK.PerformClick()
+            End Using
+            Assert.Equal({"Archive|/tmp/archive|old|True"}, New DatabaseConnections().Connections.Select(Function(c) c.Name & "|" & c.Server & "|" & c.Database & "|" & c.IsDefault))
+        Finally
+            Environment.SetEnvironmentVariable("XDG_DATA_HOME", before)
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub TheAdministratorChecksInADocumentThatAnotherUserHolds()
         TestDatabase.Connect()
         TestDatabase.Scalar("INSERT INTO Users (UserName, FullName, Password, Active) VALUES ('clerk', 'Carol Clerk', '', 1)")
