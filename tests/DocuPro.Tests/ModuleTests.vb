@@ -154,6 +154,23 @@ Public Class TitleTests
         Assert.True(preview.arView.Document.Pages.Count > 0)
     End Sub
 
+    <Fact>
+    Public Sub AMakeTypedInTheNewRowOfTheMakesListIsSaved()
+        TestDatabase.Connect()
+        ' Manage > Titles > Makes.
+        Using f As New TitleEditLookup With {.Lookup = LookupType.Make}
+            f.Show()
+            ToolsTests.TypeInNewRow(AllControls(f).OfType(Of DataGridView).Single, "FO", "FORD")
+            Dim save = AllControls(f).OfType(Of Button).First(Function(b) b.Text = "&Save")
+            Assert.True(f.ClientRectangle.Contains(f.RectangleToClient(save.RectangleToScreen(save.ClientRectangle))))
+            Using Answering(Sub(d) d.DialogResult = DialogResult.Cancel)
+                save.PerformClick()
+            End Using
+            Assert.Equal(DialogResult.OK, f.DialogResult)
+        End Using
+        Assert.Equal("FORD|1", TestDatabase.Scalar("SELECT Name || '|' || Active FROM TitleMakes WHERE Code = 'FO'"))
+    End Sub
+
 End Class
 
 ' Torrens certificates: the certificate window as the start page's Torrens pane opens it.

@@ -50,6 +50,18 @@ Public Class ToolsTests
         Assert.True(New cUser().Login("docupro", "s3cret", False))
     End Sub
 
+    ''' <summary>Types an entry into a grid's new-row line, cell by cell, as a user does.</summary>
+    Friend Shared Sub TypeInNewRow(ByVal g As DataGridView, ParamArray values As String())
+        Dim r = g.Rows.Count - 1
+        For c = 0 To values.Length - 1
+            g.CurrentCell = g.Rows(r).Cells(c)
+            g.BeginEdit(False)
+            g.EditingControl.Text = values(c)
+            g.NotifyCurrentCellDirty(True)
+            g.EndEdit()
+        Next
+    End Sub
+
     <Fact>
     Public Sub AConnectionTypedInTheNewRowOfDatabaseServerIsSaved()
         TestDatabase.Connect()
@@ -59,15 +71,7 @@ Public Class ToolsTests
         Try
             Using f As New frmDatabaseInfo
                 f.Show()
-                Dim g = f.grdConnections
-                Dim r = g.Rows.Count - 1
-                For c = 0 To 2
-                    g.CurrentCell = g.Rows(r).Cells(c)
-                    g.BeginEdit(False)
-                    g.EditingControl.Text = {"Archive", "/tmp/archive", "old"}(c)
-                    g.NotifyCurrentCellDirty(True)
-                    g.EndEdit()
-                Next
+                TypeInNewRow(f.grdConnections, "Archive", "/tmp/archive", "old")
                 f.btnOK.PerformClick()
             End Using
             Assert.Equal({"Archive|/tmp/archive|old|True"}, New DatabaseConnections().Connections.Select(Function(c) c.Name & "|" & c.Server & "|" & c.Database & "|" & c.IsDefault))
