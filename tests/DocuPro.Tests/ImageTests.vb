@@ -31,11 +31,12 @@ Public Class ImageTests
         f.ScanPage()
         Assert.Equal(2, f.iTotalImages)
         Assert.False(f.ContainsInvalidImages())
-        f.LoadImage(2)
         ' The page shows on screen as soon as it is loaded.
+        f.Location = Drawing.Point.Empty
+        f.LoadImage(2)
         Application.DoEvents()
         Dim viewer = f.ImageControl.imgMain
-        Using shot As New Drawing.Bitmap(viewer.ClientSize.Width, viewer.ClientSize.Height), g = Drawing.Graphics.FromImage(shot)
+        Using shot As New Drawing.Bitmap(10, 10), g = Drawing.Graphics.FromImage(shot)
             g.CopyFromScreen(viewer.PointToScreen(Drawing.Point.Empty), Drawing.Point.Empty, shot.Size)
             Assert.Equal(Drawing.Color.White.ToArgb, shot.GetPixel(5, 5).ToArgb)
         End Using
