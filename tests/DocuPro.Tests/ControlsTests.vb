@@ -8,8 +8,8 @@ Public Class ControlsTests
     Private Shared ReadOnly answered As New List(Of Form)
 
     ''' <summary>Answers the modal windows the code opens while the test waits: the login window as the
-    ''' administrator, any other (a message box) is recorded and answered No.</summary>
-    Private Shared Function Answering(ByVal asked As List(Of String)) As Timer
+    ''' administrator, any other (a message box) is recorded and answered No, or as given.</summary>
+    Private Shared Function Answering(ByVal asked As List(Of String), Optional ByVal answer As DialogResult = DialogResult.No) As Timer
         Dim t As New Timer With {.Interval = 100}
         AddHandler t.Tick, Sub()
                                For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
@@ -20,7 +20,7 @@ Public Class ControlsTests
                                        CType(f, frmLogin).txtUserName.Text = "docupro"
                                        CType(f, frmLogin).btnOK.PerformClick()
                                    Else
-                                       f.DialogResult = DialogResult.No
+                                       f.DialogResult = answer
                                    End If
                                Next
                            End Sub
@@ -79,6 +79,8 @@ Public Class ControlsTests
             Assert.Contains("Preview", captions())
 
             ' Direct indexing opens a document window: its menu bar replaces the start page's until it closes.
+            ' The quick search box the merge takes off the bar is let go of then, not left to the finalizer.
+            Dim searchBox = BarButtons(main).OfType(Of ToolStripTextBox).Single()
             Using Answering(asked)
                 main.tbbBackIndex.PerformClick()
                 Application.DoEvents()
@@ -89,6 +91,7 @@ Public Class ControlsTests
                 Application.DoEvents()
                 Assert.Contains("Preview", captions())
                 Assert.DoesNotContain(doc.mnuDocument.Caption, captions())
+                Assert.True(searchBox.IsDisposed)
             End Using
         Finally
             CloseMain(main)
@@ -128,6 +131,13 @@ Public Class ControlsTests
             Assert.True(page.RemoveWorkflowTask(docs(1)))
             Assert.Equal(2, view.RowCount)
             Assert.Equal(docs(2), CInt(view.GetRowCellValue(view.FocusedRowHandle, "DocID")))
+
+            ' Check in with no row selected offers to check in every document of the list, not the focused one.
+            view.ClearSelection()
+            Using Answering(asked, DialogResult.Yes)
+                GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(page.linkCheckIn, {EventArgs.Empty})
+            End Using
+            Assert.Equal(0L, CLng(TestDatabase.Scalar("SELECT COUNT(*) FROM DocumentCheckout WHERE DocID = ?", docs(0))))
         Finally
             CloseMain(main)
         End Try
@@ -156,6 +166,38 @@ Public Class ControlsTests
         Assert.Equal("80", texts(pages.Last).SkipWhile(Function(t) t <> "Number of Titles:").ElementAt(1))
         Dim gray = pages.SelectMany(Function(p) p.Items.OfType(Of DataDynamics.ActiveReports.Document.RectItem)).Count(Function(r) r.Fill.ToArgb = Color.FromArgb(220, 220, 220).ToArgb)
         Assert.Equal(40, gray)
+    End Sub
+
+    <Fact>
+    Public Sub TheExtendedTabsYesNoFieldsShowCheckBoxesThatFollowTheirValues()
+        DocumentTests.Prepare()
+        TestDatabase.Scalar("INSERT INTO CustomFieldGroups (GroupName, TabName) VALUES ('Deed', 'Deed')")
+        TestDatabase.Scalar("UPDATE Instruments SET FieldGroupID = 1, ShowExtendedTab = 1")
+        TestDatabase.Scalar("INSERT INTO Documents (DocNumber, DepartmentID, RecordDateTime, CreatorID) VALUES ('2024-0001', 1, ?, 1)", #1/6/2024#)
+        TestDatabase.Scalar("INSERT INTO DocInstruments (DocID, InstrumentID, IsPrimary) VALUES (1, 1, 1)")
+        For Each field In {"Homestead|True", "Corner lot|False"}
+            TestDatabase.Scalar("INSERT INTO CustomFields (FieldGroupID, FieldName, FieldType) VALUES (1, ?, 'bool')", field.Split("|"c)(0))
+            TestDatabase.Scalar("INSERT INTO CustomFieldValues (FieldID, DocID, FieldValue) SELECT MAX(FieldID), 1, ? FROM CustomFields", field.Split("|"c)(1))
+        Next
+        Dim f As New frmDocument
+        f.OpenDoc(1)
+        f.Show()
+        Try
+            ' The Extended tab is licensed (XF): its fields are loaded and shown as OpenDoc does once the licence is there.
+            f.LoadCustomFields()
+            f.LoadCustomFieldValues()
+            f.tabExtended.PageVisible = True
+            f.tabSections.SelectedTabPage = f.tabExtended
+            Application.DoEvents()
+            Dim values = f.gcFields.Controls.OfType(Of DataGridView).Single.Rows.Cast(Of DataGridViewRow).Select(Function(r) r.Cells(1)).ToList()
+            Assert.Equal(New Object() {True, False}, values.Select(Function(c) c.FormattedValue).ToArray())
+            ' Ticking the box stores the editor's checked value.
+            values(1).Value = True
+            Assert.Equal("True", f.gvFields.GetRowCellValue(1, "FieldValue"))
+        Finally
+            f.bDirty = False
+            f.Close()
+        End Try
     End Sub
 
 End Class

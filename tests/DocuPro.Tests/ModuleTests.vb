@@ -126,6 +126,11 @@ Public Class TitleTests
         f = New TitleForm
         f.LoadTitle(id)
         f.Show()
+        ' Its liens show in their items when the Liens tab is shown.
+        f.TabControl1.SelectedIndex = 1
+        Application.DoEvents()
+        Dim items = f.LienRepeater.Controls.OfType(Of Microsoft.VisualBasic.PowerPacks.DataRepeaterItem).OrderBy(Function(i) i.ItemIndex)
+        Assert.Equal({"FIRST BANK", "SECOND BANK"}, items.Select(Function(i) i.Controls(f.LienHolderTextBox.Name).Text))
         Click(f.UnlockTool)
         For Each lien As TitleLien In f.LiensBinding.List
             lien.Released = True
@@ -147,6 +152,23 @@ Public Class TitleTests
         Click(f.PreviewTool)
         Dim preview = modMain.MainForm.MdiChildren.OfType(Of frmPreview).Single
         Assert.True(preview.arView.Document.Pages.Count > 0)
+    End Sub
+
+    <Fact>
+    Public Sub AMakeTypedInTheNewRowOfTheMakesListIsSaved()
+        TestDatabase.Connect()
+        ' Manage > Titles > Makes.
+        Using f As New TitleEditLookup With {.Lookup = LookupType.Make}
+            f.Show()
+            ToolsTests.TypeInNewRow(AllControls(f).OfType(Of DataGridView).Single, "FO", "FORD")
+            Dim save = AllControls(f).OfType(Of Button).First(Function(b) b.Text = "&Save")
+            Assert.True(f.ClientRectangle.Contains(f.RectangleToClient(save.RectangleToScreen(save.ClientRectangle))))
+            Using Answering(Sub(d) d.DialogResult = DialogResult.Cancel)
+                save.PerformClick()
+            End Using
+            Assert.Equal(DialogResult.OK, f.DialogResult)
+        End Using
+        Assert.Equal("FORD|1", TestDatabase.Scalar("SELECT Name || '|' || Active FROM TitleMakes WHERE Code = 'FO'"))
     End Sub
 
 End Class

@@ -66,6 +66,36 @@ Public Class ToolsTests
         Assert.True(New cUser().Login("docupro", "s3cret", False))
     End Sub
 
+    ''' <summary>Types an entry into a grid's new-row line, cell by cell, as a user does.</summary>
+    Friend Shared Sub TypeInNewRow(ByVal g As DataGridView, ParamArray values As String())
+        Dim r = g.Rows.Count - 1
+        For c = 0 To values.Length - 1
+            g.CurrentCell = g.Rows(r).Cells(c)
+            g.BeginEdit(False)
+            g.EditingControl.Text = values(c)
+            g.NotifyCurrentCellDirty(True)
+            g.EndEdit()
+        Next
+    End Sub
+
+    <Fact>
+    Public Sub AConnectionTypedInTheNewRowOfDatabaseServerIsSaved()
+        TestDatabase.Connect()
+        ' The saved connections live in the user's application data (XDG_DATA_HOME under Mono): a folder of the test's own.
+        Dim before = Environment.GetEnvironmentVariable("XDG_DATA_HOME")
+        Environment.SetEnvironmentVariable("XDG_DATA_HOME", Path.Combine(Path.GetTempPath(), "docupro-" & Guid.NewGuid.ToString("N")))
+        Try
+            Using f As New frmDatabaseInfo
+                f.Show()
+                TypeInNewRow(f.grdConnections, "Archive", "/tmp/archive", "old")
+                f.btnOK.PerformClick()
+            End Using
+            Assert.Equal({"Archive|/tmp/archive|old|True"}, New DatabaseConnections().Connections.Select(Function(c) c.Name & "|" & c.Server & "|" & c.Database & "|" & c.IsDefault))
+        Finally
+            Environment.SetEnvironmentVariable("XDG_DATA_HOME", before)
+        End Try
+    End Sub
+
     <Fact>
     Public Sub TheAdministratorChecksInADocumentThatAnotherUserHolds()
         TestDatabase.Connect()
