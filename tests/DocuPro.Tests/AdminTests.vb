@@ -113,11 +113,8 @@ Public Class AdminTests
                 Assert.Equal("", f.SaveCustomer())
             End Using
         Next
-        modMain.MainForm = New frmMain
-        modMain.MainForm.fStart = New frmStartPage
-        Using rec As New frmReceipt
-            rec.NewRec()
-            rec.Show()
+        NewMain()
+        Using rec = NewReceipt()
             Using pay As New frmReceiptPayment
                 pay.Owner = rec
                 pay.Show()
@@ -185,8 +182,7 @@ Public Class AdminTests
     Public Sub OnlyTheAdministratorRestoresADeletedDocument()
         Dim folder = TestDatabase.Connect()
         modMain.SetOption("resource_path", folder)
-        TestDatabase.Scalar("INSERT INTO Documents (DocNumber, DepartmentID) VALUES ('2024-0001', 1)")
-        Dim docID = CInt(TestDatabase.Scalar("SELECT DocID FROM Documents WHERE DocNumber = '2024-0001'"))
+        Dim docID = AddDocument("2024-0001", Now)
         NewMain()
         Using log As New frmNotificationLog
             log.Show()
@@ -213,37 +209,12 @@ Public Class AdminTests
         Assert.Equal(1L, CLng(TestDatabase.Scalar("SELECT COUNT(*) FROM Documents WHERE DocNumber = '2024-0001'")))
     End Sub
 
-    ''' <summary>The main window whose menus the lists read again on closing, with its start page (not shown).</summary>
-    Private Shared Function NewMain() As frmMain
-        Dim main As New frmMain
-        modMain.MainForm = main
-        main.fStart = New frmStartPage
-        Return main
-    End Function
-
     Private Shared Function DrawerMenu(ByVal main As frmMain) As List(Of String)
         Return main.cmCashDrawers.Items.Cast(Of ToolStripItem).Select(Function(i) i.Text).ToList
     End Function
 
     Private Shared Function Row(ByVal f As OptionSettingsForm, ByVal key As String) As Control
         Return f.Rows.First(Function(r) r.Key = key).Editor
-    End Function
-
-    ''' <summary>Runs the action, closing each message box it opens; returns their texts.</summary>
-    Private Shared Function Dismissing(ByVal action As Action) As String
-        Dim seen As New System.Text.StringBuilder
-        Using t As New System.Windows.Forms.Timer With {.Interval = 100}
-            AddHandler t.Tick, Sub()
-                                   For Each d In Application.OpenForms.Cast(Of Form).Where(Function(x) x.Modal).ToList
-                                       Dim field = d.GetType.GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
-                                       seen.Append(If(field IsNot Nothing, field.GetValue(d), d.Text)).Append(" ")
-                                       d.Close()
-                                   Next
-                               End Sub
-            t.Start()
-            action()
-        End Using
-        Return seen.ToString.Trim
     End Function
 
 End Class

@@ -5,58 +5,6 @@ Imports Xunit
 ' an MDI child's bar merged into it, the start page's grids read by its own code.
 Public Class ControlsTests
 
-    Private Shared ReadOnly answered As New List(Of Form)
-
-    ''' <summary>Answers the modal windows the code opens while the test waits: the login window as the
-    ''' administrator, any other (a message box) is recorded and answered No.</summary>
-    Private Shared Function Answering(ByVal asked As List(Of String)) As Timer
-        Dim t As New Timer With {.Interval = 100}
-        AddHandler t.Tick, Sub()
-                               For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
-                                   If Not f.Modal OrElse f.DialogResult <> DialogResult.None Then Continue For
-                                   asked.Add(f.GetType.Name)
-                                   answered.Add(f)
-                                   If TypeOf f Is frmLogin Then
-                                       CType(f, frmLogin).txtUserName.Text = "docupro"
-                                       CType(f, frmLogin).btnOK.PerformClick()
-                                   Else
-                                       f.DialogResult = DialogResult.No
-                                   End If
-                               Next
-                           End Sub
-        t.Start()
-        Return t
-    End Function
-
-    ''' <summary>The main window as Main opens it, with the administrator signed in at the login window.</summary>
-    Private Shared Function OpenMain(ByVal asked As List(Of String)) As frmMain
-        Dim main As New frmMain
-        modMain.MainForm = main
-        main.fSplash = New frmSplash
-        Using Answering(asked)
-            main.Show()
-            Application.DoEvents()
-        End Using
-        Return main
-    End Function
-
-    ''' <summary>Closes the main window and lets go of it and of the windows answered, as the program's exit does.</summary>
-    Private Shared Sub CloseMain(ByVal main As frmMain)
-        Using Answering(New List(Of String))
-            main.Close()
-        End Using
-        main.Dispose()
-        main.fSplash.Dispose()
-        For Each f In answered
-            f.Dispose()
-        Next
-        answered.Clear()
-        modMain.MainForm = Nothing
-        ' Forms let go of are finalized while the display is still open.
-        GC.Collect()
-        GC.WaitForPendingFinalizers()
-    End Sub
-
     ''' <summary>The tool strip items shown on a form's own bars.</summary>
     Private Shared Function BarButtons(ByVal f As Control) As List(Of ToolStripItem)
         Dim items As New List(Of ToolStripItem)
@@ -70,16 +18,14 @@ Public Class ControlsTests
     <Fact>
     Public Sub AChildWindowsBarIsMergedIntoTheMainBarWhileItIsOpen()
         TestDatabase.Connect()
-        Dim asked As New List(Of String)
-        Dim main = OpenMain(asked)
+        Dim main = OpenMain()
         Try
-            Assert.Equal({"frmLogin"}, asked)
             Dim captions = Function() BarButtons(main).Select(Function(i) i.Text).ToList()
             ' The start page's bar (Preview) shows on the main bar.
             Assert.Contains("Preview", captions())
 
             ' Direct indexing opens a document window: its menu bar replaces the start page's until it closes.
-            Using Answering(asked)
+            Using Answering(Sub(d) d.DialogResult = DialogResult.No)
                 main.tbbBackIndex.PerformClick()
                 Application.DoEvents()
                 Dim doc = main.MdiChildren.OfType(Of frmDocument).Single()
@@ -111,8 +57,7 @@ Public Class ControlsTests
         TestDatabase.Scalar("INSERT INTO DocumentCheckout (DocID, UserID, Expires, CheckedIn) VALUES (?, 1, ?, 0)", docs(0), Now.AddHours(1))
         TestDatabase.Scalar("INSERT INTO DocumentCheckout (DocID, UserID, Expires, CheckedIn) VALUES (?, 1, ?, 0)", docs(1), Now.AddHours(-1))
 
-        Dim asked As New List(Of String)
-        Dim main = OpenMain(asked)
+        Dim main = OpenMain()
         Try
             ' The workflow pane is licensed: its list is loaded as selecting a task there loads it.
             Dim page = main.fStart

@@ -6,22 +6,6 @@ Imports Xunit
 ' window's own preview path over ReportTests' seeded data.
 Public Class CustomerTitleReportTests
 
-    Private Shared Sub Seed()
-        GetType(ReportTests).GetMethod("Seed", BindingFlags.NonPublic Or BindingFlags.Static).Invoke(Nothing, Nothing)
-    End Sub
-
-    Private Shared Function Texts(ByVal preview As frmPreview) As List(Of String)
-        Return CType(GetType(ReportTests).GetMethod("Texts", BindingFlags.NonPublic Or BindingFlags.Static).Invoke(Nothing, {preview}), List(Of String))
-    End Function
-
-    Private Shared Function LastPreview() As frmPreview
-        Return Application.OpenForms.OfType(Of frmPreview).Last
-    End Function
-
-    Private Shared Function Field(ByVal target As Object, ByVal name As String) As Object
-        Return target.GetType.GetField(name, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(target)
-    End Function
-
     <Fact>
     Public Sub CancelledTitlesListTheTitlesCancelledInTheRange()
         TestDatabase.Connect()

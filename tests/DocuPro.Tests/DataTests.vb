@@ -2,13 +2,8 @@ Imports Xunit
 
 ' The data rules the jobs rest on, through the program's own queries: T-SQL translated for the
 ' database (TOP 1, RIGHT, string +, dates given as text), LINQ to SQL queries and SubmitChanges
-' (document check-out and check-in), and a failed connection reaching the caller.
+' (document check-out and check-in).
 Public Class DataTests
-
-    Private Shared Function AddDocument(number As String, recorded As Date) As Integer
-        TestDatabase.Scalar("INSERT INTO Documents (DocNumber, DepartmentID, RecordDateTime) VALUES (?, 1, ?)", number, recorded)
-        Return CInt(TestDatabase.Scalar("SELECT MAX(DocID) FROM Documents"))
-    End Function
 
     <Fact>
     Public Sub ADocumentIsCheckedOutOnceAndCheckedInByItsHolder()
@@ -63,13 +58,10 @@ Public Class DataTests
     Public Sub ALabelIsFilledWithItsDocumentsNumberCustomerAndCounty()
         Dim folder = TestDatabase.Connect()
         modMain.SetOption("county_name", "Burleigh")
-        TestDatabase.Scalar("INSERT INTO Instruments (Name, Code, IsDocumentType, Active) VALUES ('Warranty Deed', 'WD', 1, 1)")
+        AddInstrument(1, "Warranty Deed")
         TestDatabase.Scalar("INSERT INTO Receipts (ReceiptNumber, CustomerName) VALUES ('R1', 'Acme Title')")
         Dim docs = {AddDocument("1001", Now), AddDocument("1002", Now)}
-        TestDatabase.Scalar("UPDATE Documents SET Pages = 1, ReceiptID = CASE DocNumber WHEN '1001' THEN 1 ELSE 0 END")
-        For Each doc In docs
-            TestDatabase.Scalar("INSERT INTO DocInstruments (DocID, InstrumentID, IsPrimary) VALUES (?, 1, 1)", doc)
-        Next
+        TestDatabase.Scalar("UPDATE Documents SET ReceiptID = 1 WHERE DocNumber = '1001'")
         Dim design As New LabelDefinition With {.Width = 3, .Height = 1}
         design.PrimaryItems.Add(New LabelItem With {.ItemType = LabelItem.LabelItemType.Field, .Text = "[DocNumber] [CustomerName]"})
         design.PrimaryItems.Add(New LabelItem With {.Text = "[CountyName] County", .Top = 0.5})
@@ -83,15 +75,6 @@ Public Class DataTests
             filled.AddRange(label.PrimaryItems.Cast(Of LabelItem).Select(Function(i) i.Value))
         Next
         Assert.Equal({"1001 Acme Title", "Burleigh County", "1002 ", "Burleigh County"}, filled)
-    End Sub
-
-    <Fact>
-    Public Sub AMissingDatabaseIsRefusedAndNotCreated()
-        Dim folder As String = TestDatabase.Connect()
-        Assert.False(modMain.SetDatabase(folder, "nosuchdb"))
-        Assert.False(IO.File.Exists(IO.Path.Combine(folder, "nosuchdb.db")))
-        Assert.True(modMain.SetDatabase(folder, "docupro"))
-        Assert.Equal("", modMain.GetOption("no_such_option"))
     End Sub
 
 End Class

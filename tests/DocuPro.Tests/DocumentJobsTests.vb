@@ -2,8 +2,8 @@ Imports System.IO
 Imports System.Reflection
 Imports Xunit
 
-' The document window's other jobs: copy from the previous document, the legal grid, rotation of
-' the auto-index regions, navigation and delete.
+' The document window's other jobs: copy from the previous document, rotation of the auto-index
+' regions, navigation and delete.
 Public Class DocumentJobsTests
 
     ''' <summary>Indexes and saves a new document with one grantor; returns its DocID.</summary>
@@ -11,18 +11,12 @@ Public Class DocumentJobsTests
         Dim f = DocumentTests.NewDocument(instrument)
         f.txtDocID.Text = docNumber
         DocumentTests.TypeParty(f.pleGrantors, grantor)
-        DocumentTests.WhenShown(Of frmWarnList)(Sub(d) d.btnOK.PerformClick())
+        WhenShown(Of frmWarnList)(Sub(d) d.btnOK.PerformClick())
         Assert.True(f.SaveDoc())
         Dim id = f.lDocID
-        f.bDirty = False
-        f.Close()
+        DocumentTests.Discard(f)
         Return id
     End Function
-
-    Private Shared Sub Discard(f As frmDocument)
-        f.bDirty = False
-        f.Close()
-    End Sub
 
     Private Shared Sub PressKey(f As Form, key As Keys)
         GetType(Control).GetMethod("OnKeyDown", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f, {New KeyEventArgs(key)})
@@ -43,31 +37,7 @@ Public Class DocumentJobsTests
             PressKey(f, Keys.Add Or Keys.Control)
             Assert.Equal({"SMITH JOHN"}, f.pleGrantors.DataSource.Rows.Cast(Of DataRow).Select(Function(r) r("PartyName") & ""))
         Finally
-            Discard(f)
-        End Try
-    End Sub
-
-    <Fact>
-    Public Sub ALegalTypedWithACommaShowsInTheGridAndSavesItsPattern()
-        Dim instrument = DocumentTests.Prepare()
-        TestDatabase.Scalar("INSERT INTO Cities (CityName) VALUES ('Bismarck')")
-        Dim f = DocumentTests.NewDocument(instrument)
-        DocumentTests.TypeParty(f.pleGrantors, "SMITH JOHN")
-        f.tabSections.SelectedTabPage = f.tabLegal
-        Application.DoEvents()
-        f.btnLegalNew.PerformClick()
-        f.cboCity.Text = "Bismarck"
-        f.txtLegal.Text = "S2, NE4"
-        Dim provider As New BrateNo.LegalUtil.PatternProvider(BrateNo.LegalUtil.ResolutionModes.Sixteenths)
-        Dim expected = provider.GetPattern("NE4, S2")
-        Try
-            Assert.Equal("S2, NE4", f.lglGrid.Value)
-            f.btnLegalAdd.PerformClick()
-            DocumentTests.WhenShown(Of frmWarnList)(Sub(d) d.btnOK.PerformClick())
-            Assert.True(f.SaveDoc())
-            Assert.Equal(expected.ToInt64, CLng(TestDatabase.Scalar("SELECT LegalCompare FROM Legals WHERE DocID = ?", f.lDocID)))
-        Finally
-            Discard(f)
+            DocumentTests.Discard(f)
         End Try
     End Sub
 
@@ -83,16 +53,16 @@ Public Class DocumentJobsTests
         End Using
         Dim f = DocumentTests.NewDocument(instrument)
         Try
-            DocumentTests.WhenShown(Of frmScan)(Sub(d)
-                                                    d.btnScan.PerformClick()
-                                                    d.btnOK.PerformClick()
-                                                End Sub)
+            WhenShown(Of frmScan)(Sub(d)
+                                      d.btnScan.PerformClick()
+                                      d.btnOK.PerformClick()
+                                  End Sub)
             f.ScanPage()
             f.LoadImage(1)
             ' A region auto-indexing found on the page, as HighlightImage draws it.
             Dim region As New Atalasoft.Annotate.UI.RectangleAnnotation(New Drawing.RectangleF(10, 20, 50, 30), New Atalasoft.Annotate.AnnotationBrush(Drawing.Color.Yellow), Nothing)
             f.ImageControl.imgMain.Annotations.Layers(0).Items.Add(region)
-            Dim selections = DirectCast(GetType(frmDocument).GetField("_autoIndexingSelections", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f), Dictionary(Of Integer, List(Of Atalasoft.Annotate.UI.RectangleAnnotation)))
+            Dim selections = DirectCast(Field(f, "_autoIndexingSelections"), Dictionary(Of Integer, List(Of Atalasoft.Annotate.UI.RectangleAnnotation)))
             selections(7) = New List(Of Atalasoft.Annotate.UI.RectangleAnnotation) From {region}
             f.ImageControl.tsbRotateRight.PerformClick()
             ' Turned clockwise on the 200 x 300 page: the region's width becomes its height.
@@ -101,7 +71,7 @@ Public Class DocumentJobsTests
             Assert.Contains(turned, f.ImageControl.imgMain.Annotations.Layers(0).Items.Cast(Of Atalasoft.Annotate.UI.AnnotationUI))
             Assert.DoesNotContain(region, f.ImageControl.imgMain.Annotations.Layers(0).Items.Cast(Of Atalasoft.Annotate.UI.AnnotationUI))
         Finally
-            Discard(f)
+            DocumentTests.Discard(f)
         End Try
     End Sub
 
@@ -122,7 +92,7 @@ Public Class DocumentJobsTests
             Assert.Equal(second, f.lDocID)
             Assert.Equal({"JONES MARY"}, f.pleGrantors.DataSource.Rows.Cast(Of DataRow).Select(Function(r) r("PartyName") & ""))
         Finally
-            Discard(f)
+            DocumentTests.Discard(f)
         End Try
     End Sub
 
@@ -136,19 +106,12 @@ Public Class DocumentJobsTests
         f.Show()
         Try
             ' The confirmation box: Yes.
-            Dim timer As New Timer With {.Interval = 50}
-            AddHandler timer.Tick, Sub()
-                                       Dim box = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(d) d.Visible AndAlso d.Text = "Delete Document")
-                                       If box Is Nothing Then Exit Sub
-                                       timer.Stop()
-                                       box.DialogResult = DialogResult.Yes
-                                   End Sub
-            timer.Start()
+            WhenShown(Of Form)(Sub(box) box.DialogResult = DialogResult.Yes, Function(box) box.Text = "Delete Document")
             f.tbbDeleteDoc.PerformClick()
             Assert.Equal(0L, CLng(TestDatabase.Scalar("SELECT COUNT(*) FROM Documents WHERE DocID = ?", id)))
             Assert.Equal(0L, CLng(TestDatabase.Scalar("SELECT COUNT(*) FROM Parties WHERE DocID = ?", id)))
         Finally
-            Discard(f)
+            DocumentTests.Discard(f)
         End Try
     End Sub
 

@@ -7,9 +7,8 @@ Public Class DocumentTests
     Friend Shared Function Prepare() As Integer
         TestDatabase.Connect()
         modMain.MainForm = New frmMain
-        TestDatabase.Scalar("INSERT INTO Instruments (Name, Code, IsDocumentType, Active, MortgageRegistration, Restricted, CanRelease, eRecord, PT55, Party1, Party2, BookTypeID, FieldGroupID, FileNumberGroupID, WorkflowSchemaID, ShowMainTab, ShowRelatingTab, ShowLegalsTab, ShowFeeTab, ShowExtendedTab, ShowCollateralTab, ShowAssessorTab) VALUES ('Warranty Deed', 'WD', 1, 1, 0, 0, 0, 0, 0, 'Grantor', 'Grantee', 0, 0, 0, 0, 1, 1, 1, 1, 0, 0, 0)")
         TestDatabase.Scalar("INSERT INTO DeptInstruments (DeptID, InstrumentID, FeeStructureID) VALUES (1, 1, 0)")
-        Return 1
+        Return AddInstrument(1, "Warranty Deed")
     End Function
 
     ''' <summary>A new document as Tools > Direct Indexing opens it, with instrument and record date.</summary>
@@ -40,19 +39,8 @@ Public Class DocumentTests
         g.CurrentCell = g.Rows(0).Cells(0)
     End Sub
 
-    ''' <summary>Does what a user does in the next window of type T that opens (modal dialogs included).</summary>
-    Friend Shared Sub WhenShown(Of T As Form)(action As Action(Of T))
-        Dim timer As New Timer With {.Interval = 50}
-        AddHandler timer.Tick, Sub()
-                                   Dim dlg = Application.OpenForms.OfType(Of T).FirstOrDefault(Function(d) d.Visible)
-                                   If dlg Is Nothing Then Exit Sub
-                                   timer.Stop()
-                                   action(dlg)
-                               End Sub
-        timer.Start()
-    End Sub
-
-    Private Shared Sub Discard(f As frmDocument)
+    ''' <summary>Closes the document window, its changes dropped.</summary>
+    Friend Shared Sub Discard(f As frmDocument)
         f.bDirty = False
         f.Close()
     End Sub
@@ -71,7 +59,9 @@ Public Class DocumentTests
         f.cboCity.Text = "Bismarck"
         f.txtLot.Text = "4"
         f.txtBlock.Text = "2"
-        f.txtLegal.Text = "N2 NE4"
+        ' A legal typed with a comma shows in the section grid.
+        f.txtLegal.Text = "S2, NE4"
+        Assert.Equal("S2, NE4", f.lglGrid.Value)
         f.btnLegalAdd.PerformClick()
         WhenShown(Of frmRelatedDoc)(Sub(d)
                                         d.txtDocNumber.Text = "2023-0007"
@@ -84,6 +74,8 @@ Public Class DocumentTests
         Dim id = f.lDocID
         Discard(f)
         Assert.Equal(1L, CLng(TestDatabase.Scalar("SELECT COUNT(*) FROM Documents WHERE DocNumber = '2024-0100'")))
+        Dim pattern = New BrateNo.LegalUtil.PatternProvider(BrateNo.LegalUtil.ResolutionModes.Sixteenths).GetPattern("NE4, S2")
+        Assert.Equal(pattern.ToInt64, CLng(TestDatabase.Scalar("SELECT LegalCompare FROM Legals WHERE DocID = ?", id)))
 
         Dim again As New frmDocument
         again.OpenDoc(id)
@@ -94,7 +86,7 @@ Public Class DocumentTests
             Assert.Equal({"SMITH JOHN|1 MAIN ST"}, again.pleGrantors.DataSource.Rows.Cast(Of DataRow).Select(Function(r) r("PartyName") & "|" & r("Address1")))
             Assert.Equal({"JONES MARY"}, again.pleGrantees.DataSource.Rows.Cast(Of DataRow).Select(Function(r) r("PartyName") & ""))
             Dim legal = DirectCast(again.lvwLegals.Items.Cast(Of ListViewItem).Single.Tag, modMain.LegalInfo)
-            Assert.Equal({"Bismarck", "4", "2", "N2 NE4"}, {legal.City, legal.Lot, legal.Block, legal.Legal})
+            Assert.Equal({"Bismarck", "4", "2", "S2, NE4"}, {legal.City, legal.Lot, legal.Block, legal.Legal})
             Assert.Equal("2023-0007", again.lvwRelateTo.Items.Cast(Of ListViewItem).Single.Text)
         Finally
             Discard(again)

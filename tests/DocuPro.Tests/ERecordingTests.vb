@@ -10,11 +10,6 @@ Public Class ERecordingTests
 
     Private Const ReviewQueue As Integer = 20, AcceptQueue As Integer = 21
 
-    Private Shared Function Insert(ByVal sql As String, ParamArray values() As Object) As Integer
-        TestDatabase.Scalar(sql, values)
-        Return CInt(TestDatabase.Scalar("SELECT last_insert_rowid()"))
-    End Function
-
     Private Shared Function OnePageTiff() As Byte()
         Using bmp As New Bitmap(85, 110), ms As New IO.MemoryStream
             bmp.SetResolution(100, 100)
@@ -46,15 +41,6 @@ Public Class ERecordingTests
         ERecordingModule.Manager.DocuProUser = New Domain.DocuProUser(modMain.CurrentUser.UserName, modMain.CurrentUser.UserID, modMain.CurrentUser.FullName, "Recording", 1, 1)
     End Sub
 
-    Private Shared Sub WaitFor(ByVal done As Func(Of Boolean))
-        Dim until = Now.AddSeconds(30)
-        While Not done() AndAlso Now < until
-            Application.DoEvents()
-            Threading.Thread.Sleep(10)
-        End While
-        Assert.True(done())
-    End Sub
-
     ''' <summary>Opens the package as the start page's double click does, once the window has loaded it.</summary>
     Private Shared Function OpenReview(ByVal id As Integer) As frmeRecordingPackageReview
         Dim package = Repository.Packages.GetSinglePackageForViewing(id, New PRIA_Conversion.ConversionController)
@@ -73,7 +59,7 @@ Public Class ERecordingTests
 
     ' The test project has no WPF references, so the review view and its prompts are reached late-bound.
     Private Shared Function Review(ByVal form As frmeRecordingPackageReview) As Object
-        Return GetType(frmeRecordingPackageReview).GetField("ERecPackageReview1", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).GetValue(form)
+        Return Field(form, "ERecPackageReview1")
     End Function
 
     Private Shared Function Binding(ByVal form As frmeRecordingPackageReview) As DocuPro.eRecording.UI.PackageBinding

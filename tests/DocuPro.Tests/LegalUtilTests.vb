@@ -15,13 +15,8 @@ Public Class LegalUtilTests
         reloaded.SetValue(stored)
         Assert.Equal("S2, NE4", provider.GetMatchingPatternString(reloaded))
         Assert.Equal("ALL", provider.GetMatchingPatternString(provider.GetPattern("N2, S2")))
-    End Sub
-
-    <Fact>
-    Public Sub SixteenthsAndHalvesOfAQuarterAreNamedByTheLargestPieceFirst()
-        Dim provider As New PatternProvider()
-        Dim pattern As Pattern = provider.GetPattern("NE4NW4, NW4NW4, SE4")
-        Assert.Equal("SE4, N2NW4", provider.GetMatchingPatternString(pattern))
+        ' Sixteenths and halves of a quarter are named by the largest piece first.
+        Assert.Equal("SE4, N2NW4", provider.GetMatchingPatternString(provider.GetPattern("NE4NW4, NW4NW4, SE4")))
     End Sub
 
     <Fact>

@@ -23,9 +23,7 @@ Public Class ManageTests
 
     ''' <summary>The instruments a new receipt offers, opened as NewReceipt opens it.</summary>
     Private Shared Function ReceiptInstruments() As List(Of String)
-        Using r As New frmReceipt
-            r.NewRec()
-            r.Show()
+        Using r = NewReceipt()
             Return r.cboInstrumentType.Items.Cast(Of Object).Select(Function(i) r.cboInstrumentType.GetItemText(i)).ToList
         End Using
     End Function

@@ -7,24 +7,6 @@ Imports Xunit
 
 Public MustInherit Class ModuleTestBase
 
-    ''' <summary>Answers the modal windows the code opens: each one open is passed to answer while the test waits.</summary>
-    Protected Shared Function Answering(ByVal answer As Action(Of Form)) As Timer
-        Dim t As New Timer With {.Interval = 100}
-        AddHandler t.Tick, Sub()
-                               For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
-                                   If f.Modal Then answer(f)
-                               Next
-                           End Sub
-        t.Start()
-        Return t
-    End Function
-
-    ''' <summary>A document instrument as Manage > Instruments stores it, every flag written.</summary>
-    Protected Shared Sub AddInstrument(ByVal id As Integer, ByVal name As String)
-        TestDatabase.Scalar("INSERT INTO Instruments (InstrumentID, Name, Code, IsDocumentType, Active, MortgageRegistration, Restricted, CanRelease, eRecord, PT55, " &
-                            "ShowMainTab, ShowRelatingTab, ShowLegalsTab, ShowFeeTab, ShowExtendedTab, ShowCollateralTab, ShowAssessorTab) VALUES (?, ?, ?, 1, 1, 0, 0, 0, 0, 0, 1, 1, 1, 1, 0, 0, 0)", id, name, name.Substring(0, 3))
-    End Sub
-
     ''' <summary>Clicks a link of a start-page pane as the user does.</summary>
     Protected Shared Sub ClickLink(ByVal parent As Control, ByVal text As String)
         Dim link = AllControls(parent).OfType(Of LinkLabel).First(Function(l) l.Text = text)
@@ -32,13 +14,21 @@ Public MustInherit Class ModuleTestBase
         Application.DoEvents()
     End Sub
 
-    Protected Shared Function AllControls(ByVal parent As Control) As IEnumerable(Of Control)
-        Return parent.Controls.Cast(Of Control).SelectMany(Function(c) {c}.Concat(AllControls(c)))
-    End Function
-
     Protected Shared Sub Click(ByVal item As DevExpress.XtraBars.BarButtonItem)
         item.PerformClick()
         Application.DoEvents()
+    End Sub
+
+    ''' <summary>A report layout as the report designer saves it, with a text box in its detail for each field.</summary>
+    Protected Shared Sub SaveReport(ByVal name As String, ByVal type As ReportDesigner.ReportTypeEnum, ParamArray fields() As String)
+        Dim design As New ReportDesigner.ReportDefinition With {.Name = name, .ReportType = type}
+        Dim layout = XDocument.Parse(design.LayoutData)
+        For Each f In fields
+            layout.Descendants("Section").First(Function(x) x.@Type = "Detail").Add(<Control Type="TextBox" Name=<%= "txt" & f %> DataField=<%= f %> Width="3" Height="0.25"/>)
+        Next
+        design.LayoutData = layout.ToString
+        design.Report = design.ToReport()
+        Assert.True(design.Save())
     End Sub
 
 End Class
@@ -107,10 +97,7 @@ Public Class TitleTests
         AddHandler bar.FoundTitles, Sub(titles, criteria) If titles.Count > 0 Then found = titles
         bar.OwnerTextBox.Text = "ROE"
         bar.StartSearch()
-        Dim until = Now.AddSeconds(10)
-        While found Is Nothing AndAlso Now < until
-            Application.DoEvents()
-        End While
+        WaitFor(Function() found IsNot Nothing)
         Assert.Equal(id, found.Single.ID)
     End Sub
 
@@ -141,12 +128,10 @@ Public Class TitleTests
         Assert.NotEqual(id, newId)
         Assert.Equal("TITLE TRANSFERRED", TestDatabase.Scalar("SELECT CancelledDescription FROM Titles WHERE ID = ?", id))
 
-        ' The title report the county designed, previewed from the Preview tool.
-        Dim design As New ReportDesigner.ReportDefinition With {.Name = "Title", .ReportType = ReportDesigner.ReportTypeEnum.Title}
-        Assert.True(design.Save())
+        ' The title report the county designed, previewed from the Preview tool as it prints.
+        SaveReport("Title", ReportDesigner.ReportTypeEnum.Title, "OwnerName")
         Click(f.PreviewTool)
-        Dim preview = modMain.MainForm.MdiChildren.OfType(Of frmPreview).Single
-        Assert.True(preview.arView.Document.Pages.Count > 0)
+        Assert.Contains("JOHN DOE", Texts(modMain.MainForm.MdiChildren.OfType(Of frmPreview).Single))
     End Sub
 
 End Class
@@ -172,7 +157,7 @@ Public Class TorrensTests
         TestDatabase.Connect()
         modMain.MainForm = New frmMain
         ' Manage > Torrens: a certificate type printed by a designed report, and the instrument recording creates.
-        Assert.True(New ReportDesigner.ReportDefinition With {.Name = "Certificate", .ReportType = ReportDesigner.ReportTypeEnum.Torrens}.Save())
+        SaveReport("Certificate", ReportDesigner.ReportTypeEnum.Torrens, "Number", "Owner")
         TestDatabase.Scalar("INSERT INTO TorrensLookups (LookupType, Name, ReportDefinitionID) SELECT 1, 'OWNER', MAX(ReportDefinitionID) FROM ReportDefinitions")
         AddInstrument(81, "TORRENS CERTIFICATE")
         AutoTorrensModule.Util.SetSetting(AutoTorrensModule.Util.RecordingInstrumentKey, "81")
@@ -216,9 +201,11 @@ Public Class TorrensTests
             details.Close()
             Assert.Equal(1L, CLng(TestDatabase.Scalar("SELECT COUNT(*) FROM EventLog WHERE ItemType = 6 AND ItemID = ? AND Title = 'Certificate Recorded'", first.Id)))
 
-            asked.Clear()
-            Click(f.btnPrint)
-            Assert.Contains(asked, Function(a) a.EndsWith(":Print"))
+            ' The certificate's report as it prints, previewed (Print needs a printer).
+            Click(f.btnPreview)
+            Dim printed = Texts(modMain.MainForm.MdiChildren.OfType(Of frmPreview).Single)
+            Assert.Contains(c.TorrensCertificate.Number, printed)
+            Assert.Contains("JANE ROE", printed)
         End Using
     End Sub
 
@@ -308,6 +295,26 @@ Public Class MarriageTests
         Return AllControls(f).OfType(Of ToolStrip).Single.Items.Cast(Of ToolStripItem).Single(Function(i) i.Text = text)
     End Function
 
+    ''' <summary>Print Preview on the license window: the lines of the layout that draws the previewed page.</summary>
+    Private Shared Function PreviewedLines(ByVal f As frmMarriageLicense) As String()
+        Dim lines As String() = Nothing
+        Using Answering(Sub(d)
+                            Dim preview = TryCast(d, PrintPreviewDialog)
+                            If preview Is Nothing Then
+                                ' Where no printer is installed, the previewer's error message.
+                                d.DialogResult = DialogResult.OK
+                                Return
+                            End If
+                            Dim page = GetType(Drawing.Printing.PrintDocument).GetFields(Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Single(Function(x) x.FieldType Is GetType(Drawing.Printing.PrintPageEventHandler))
+                            Dim layout = DirectCast(DirectCast(page.GetValue(preview.Document), [Delegate]).Target, CustomLayouts.MarriageLayout)
+                            lines = layout.GetLines().Select(Function(l) l.Key & "=" & l.Value).ToArray
+                            d.Close()
+                        End Sub)
+            Tool(f, "Print Preview").PerformClick()
+        End Using
+        Return lines
+    End Function
+
     ''' <summary>Issues the license, saving it past the warnings.</summary>
     Private Shared Sub Issue(ByVal f As frmMarriageLicense)
         Using Answering(Sub(d) d.DialogResult = DialogResult.Yes)
@@ -319,19 +326,14 @@ Public Class MarriageTests
     Public Sub ALicenseIsAddedFoundPrintedAndExported()
         TestDatabase.Connect()
         Dim f = NewLicense()
-        Dim tool = Function(text As String) MarriageTests.Tool(f, text)
-        Dim asked As New List(Of String)
-        Using Answering(Sub(d)
-                            asked.Add(d.GetType.Name & ":" & d.Text)
-                            ' "No proof of age is chosen: save anyway?" Yes; the preview is closed.
-                            If TypeOf d Is PrintPreviewDialog Then d.Close() Else d.DialogResult = DialogResult.Yes
-                        End Sub)
-            tool("Issue License").PerformClick()
-            Dim number = CStr(TestDatabase.Scalar("SELECT LicenseNumber FROM MarriageLicenses"))
-            Assert.False(String.IsNullOrEmpty(number), String.Join(",", asked))
-            tool("Print Preview").PerformClick()
-            Assert.Contains(asked, Function(a) a.StartsWith("PrintPreviewDialog"))
-        End Using
+        Issue(f)
+        Dim number = CStr(TestDatabase.Scalar("SELECT LicenseNumber FROM MarriageLicenses"))
+        Assert.False(String.IsNullOrEmpty(number))
+        ' Print Preview shows the plain page with the license's values.
+        Dim printed = PreviewedLines(f)
+        Assert.Contains("License Number=" & number, printed)
+        Assert.Contains("Name=JOHN SMITH", printed)
+        Assert.Contains("Name=MARY JONES", printed)
         f.Close()
 
         ' This week's list on the start page, then the search bar by an applicant's name.
@@ -364,15 +366,7 @@ Public Class MarriageTests
     <Fact>
     Public Sub MarriagesViewDetailsShowsTheActiveLicensesEvents()
         TestDatabase.Connect()
-        ' The main window as Main opens it, the administrator signed in.
-        Dim main As New frmMain With {.fSplash = New frmSplash}
-        modMain.MainForm = main
-        Using Answering(Sub(d)
-                            CType(d, frmLogin).txtUserName.Text = "docupro"
-                            CType(d, frmLogin).btnOK.PerformClick()
-                        End Sub)
-            main.Show()
-        End Using
+        Dim main = OpenMain()
         Dim f = NewLicense(main)
         Issue(f)
         Dim events As New List(Of String)
@@ -383,11 +377,7 @@ Public Class MarriageTests
             Click(main.tbbViewMarriageDetails)
         End Using
         Assert.Equal("Created Marriage license 1 was created (Issued).", events.Single)
-        Using Answering(Sub(d) d.DialogResult = DialogResult.No)
-            main.Close()
-        End Using
-        main.Dispose()
-        main.fSplash.Dispose()
+        CloseMain(main)
     End Sub
 
     <Fact>
@@ -404,13 +394,10 @@ Public Class MarriageTests
         modMain.SetOption("county_name", "Burleigh")
         modMain.SetOption(DocuPro.MarriageLicense.MarriageOptions.LicenseLayout, "County")
 
-        ' The license prints as its window loads the layout the marriage options name.
+        ' The license prints the layout the marriage options name.
         Dim f = NewLicense()
         Issue(f)
-        Dim layout As New CustomLayouts.MarriageLayout
-        layout.Load(MarriageLicenseModule.Data.MarriageDataFactory.GetSetting(DocuPro.MarriageLicense.MarriageOptions.LicenseLayout))
-        layout.CreateDocument(f.License).Dispose()
-        Assert.Equal({"#Parties=", "=JOHN SMITH and MARY JONES, Burleigh County"}, layout.GetLines().Select(Function(l) l.Key & "=" & l.Value))
+        Assert.Equal({"#Parties=", "=JOHN SMITH and MARY JONES, Burleigh County"}, PreviewedLines(f))
         f.Close()
     End Sub
 
@@ -451,10 +438,7 @@ Public Class BirthDeathTests
         bar.StartSearch()
         ' The empty lists raised while the search starts only clear the grid.
         result = Nothing
-        Dim until = Now.AddSeconds(10)
-        While result Is Nothing AndAlso Now < until
-            Application.DoEvents()
-        End While
+        WaitFor(Function() result IsNot Nothing)
         RemoveHandler bar.FoundBirthDeath, handler
         Return result
     End Function

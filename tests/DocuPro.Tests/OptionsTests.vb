@@ -14,8 +14,7 @@ Public Class OptionsTests
             label.Save(IO.Path.Combine(folder, "Labels", name & ".xml"))
         Next
         ' The options window is opened from the main window, which takes the new column labels.
-        modMain.MainForm = New frmMain
-        modMain.MainForm.fStart = New frmStartPage
+        NewMain()
         Using f As New frmOptions
             f.Show()
             f.txtResourcePath.Text = folder
@@ -46,7 +45,6 @@ Public Class OptionsTests
             Assert.Equal("Document", f.cboDefaultDocLabel.Text)
             Assert.Equal("Return", f.cboDefaultReturnLabel.Text)
         End Using
-        modMain.MainForm = Nothing
     End Sub
 
 End Class

@@ -18,10 +18,8 @@ Public Class ReceiptTests
             "INSERT INTO DeptInstruments (DeptID, InstrumentID, FeeStructureID) VALUES (1, 1, 1)"}
             TestDatabase.Scalar(statement)
         Next
-        modMain.MainForm = New frmMain
         ' The start page lists the receipts and documents a save or void refreshes.
-        modMain.MainForm.fStart = New frmStartPage
-        modMain.MainForm.fStart.Show()
+        NewMain().fStart.Show()
     End Sub
 
     ' Answers the modal dialogs as they come, one reply each, in order (a reply presses the dialog's
@@ -41,22 +39,7 @@ Public Class ReceiptTests
     End Sub
 
     Private Shared Function Press(ByVal text As String) As Action(Of Form)
-        Return Sub(f) Buttons(f).First(Function(b) b.Text.Replace("&", "") = text).PerformClick()
-    End Function
-
-    Private Shared Function Buttons(ByVal parent As Control) As IEnumerable(Of Button)
-        Return parent.Controls.OfType(Of Button).Concat(parent.Controls.Cast(Of Control).SelectMany(Function(c) Buttons(c)))
-    End Function
-
-    ' A new receipt as modMain.NewReceipt opens it, with the date and time typed in.
-    Private Shared Function NewReceipt() As frmReceipt
-        Dim rec As New frmReceipt
-        rec.iCashDrawerID = 1
-        rec.NewRec()
-        rec.Show()
-        rec.ReceiptDatePicker.Text = Today.ToShortDateString
-        rec.txtReceiptTime.Text = "10:30 AM"
-        Return rec
+        Return Sub(f) AllControls(f).OfType(Of Button).First(Function(b) b.Text.Replace("&", "") = text).PerformClick()
     End Function
 
     ' Picks the instrument and presses Add; the item dialog gets the pages and OK.

@@ -6,54 +6,6 @@ Imports Xunit
 ' recorded documents and their receipts, and the customer statement mail to a local SMTP listener.
 Public Class ReportTests
 
-    Private Shared Function Id(ByVal sql As String, ParamArray values() As Object) As Long
-        TestDatabase.Scalar(sql, values)
-        Return CLng(TestDatabase.Scalar("SELECT last_insert_rowid()"))
-    End Function
-
-    ''' <summary>Two recorded documents with parties, legals, a relation, one receipt that paid for them.</summary>
-    Private Shared Sub Seed()
-        Dim deed = Id("INSERT INTO Instruments (Name, Code, IsDocumentType, Active, PT55, MortgageRegistration, Party1, Party2) VALUES ('Warranty Deed', 'WD', 1, 1, 1, 0, 'Grantor', 'Grantee')")
-        Dim mtg = Id("INSERT INTO Instruments (Name, Code, IsDocumentType, Active, PT55, MortgageRegistration, Party1, Party2) VALUES ('Mortgage', 'MTG', 1, 1, 0, 1, 'Mortgagor', 'Mortgagee')")
-        Dim cust = Id("INSERT INTO Customers (Name, CodeName, Address1, City, State, Zip, EMail, Active, Debit, Limit) VALUES ('Acme Title', 'ACME', '1 Main St', 'Bismarck', 'ND', '58501', 'acme@example.com', 1, 0, 0)")
-        Id("INSERT INTO CashDrawers (Name, Active, DeptID) VALUES ('Drawer 1', 1, 1)")
-        Dim city = Id("INSERT INTO Cities (CityName) VALUES ('Bismarck')")
-        Dim subd = Id("INSERT INTO Subdivisions (SubdivisionName, CityID) VALUES ('Northridge Addition', ?)", city)
-        Dim rec = Id("INSERT INTO Receipts (ReceiptNumber, ReceiptDateTime, CustomerID, CustomerName, UserID, CashDrawerID, Type, Memo, Void) VALUES ('R100', ?, ?, 'Acme Title', 1, 1, 'Receipt', '', 0)", Now, cust)
-        Dim stamp As Date = Now
-        Dim d1 = Id("INSERT INTO Documents (DocNumber, DocumentDate, DepartmentID, RecordDateTime, CustomerID, ReceiptID, ReceivedFrom, ReturnTo, Pages, Consideration, CreateDateTime, CreatorID, Notes) VALUES ('1001', ?, 1, ?, ?, ?, 'Acme Title', 'Acme Title', 2, 150000, ?, 1, 'first')", Today, stamp, cust, rec, stamp)
-        Dim d2 = Id("INSERT INTO Documents (DocNumber, DocumentDate, DepartmentID, RecordDateTime, CustomerID, ReceiptID, ReceivedFrom, ReturnTo, Pages, Consideration, CreateDateTime, CreatorID) VALUES ('1002', ?, 1, ?, ?, ?, 'Acme Title', 'Acme Title', 3, 0, ?, 1)", Today, stamp.AddMinutes(1), cust, rec, stamp)
-        Id("INSERT INTO DocInstruments (DocID, InstrumentID, IsPrimary, Book, Page) VALUES (?, ?, 1, '12', '34')", d1, deed)
-        Id("INSERT INTO DocInstruments (DocID, InstrumentID, IsPrimary, Book, Page) VALUES (?, ?, 1, '12', '35')", d2, mtg)
-        Id("INSERT INTO Parties (DocID, PartyName, PartyType, SortOrder) VALUES (?, 'SMITH JOHN', 1, 1)", d1)
-        Id("INSERT INTO Parties (DocID, PartyName, PartyType, SortOrder) VALUES (?, 'JONES MARY', 2, 1)", d1)
-        Id("INSERT INTO Parties (DocID, PartyName, PartyType, SortOrder) VALUES (?, 'JONES MARY', 1, 1)", d2)
-        Id("INSERT INTO Parties (DocID, PartyName, PartyType, SortOrder) VALUES (?, 'FIRST BANK', 2, 1)", d2)
-        Id("INSERT INTO Legals (DocID, CityID, SubdivisionID, Lot, Block, Twp, Rge, Sec, Legal, Sort) VALUES (?, ?, ?, '7', '3', '139', '80', '12', 'LOT 7 BLOCK 3', 1)", d1, city, subd)
-        Id("INSERT INTO Legals (DocID, CityID, SubdivisionID, Lot, Block, Legal, Sort) VALUES (?, ?, ?, '7', '3', 'LOT 7 BLOCK 3', 1)", d2, city, subd)
-        Id("INSERT INTO RelatedDocs (DocID, RelatedDocID, RelatedDocNumber, RelatedBook, RelatedPage, SortOrder) VALUES (?, ?, '1001', '12', '34', 1)", d2, d1)
-        ' Receipt R100 charged the deed to Acme's account; R101 paid the mortgage by check. Charges
-        ' are negative, payments positive, as the receipt window writes them.
-        Dim rec2 = Id("INSERT INTO Receipts (ReceiptNumber, ReceiptDateTime, CustomerID, CustomerName, UserID, CashDrawerID, Type, Memo, Void) VALUES ('R101', ?, 0, 'Walk In', 1, 1, 'Receipt', '', 0)", stamp.AddMinutes(1))
-        Dim i1 = Id("INSERT INTO ReceiptItems (ReceiptID, Description, DocID, InstrumentID, SortOrder, ChargeTotal, DepartmentID) VALUES (?, 'Warranty Deed', ?, ?, 1, 20, 1)", rec, d1, deed)
-        Dim i2 = Id("INSERT INTO ReceiptItems (ReceiptID, Description, DocID, InstrumentID, SortOrder, ChargeTotal, DepartmentID) VALUES (?, 'Mortgage', ?, ?, 1, 25, 1)", rec2, d2, mtg)
-        Id("INSERT INTO Transactions (ReceiptID, ReceiptItemID, AccountID, FeeItemID, Amount, DocumentID, TransactionType, PaymentType, PaymentReference, RefTransID, POAReceiptID, ReceiptVoid, Void, CreatedDateStamp) VALUES (?, ?, 0, 0, -20, ?, 'Receipt', 'Charge', '', 0, 0, 0, 0, ?)", rec, i1, d1, stamp)
-        Id("INSERT INTO Transactions (ReceiptID, ReceiptItemID, AccountID, FeeItemID, Amount, DocumentID, TransactionType, PaymentType, PaymentReference, RefTransID, POAReceiptID, ReceiptVoid, Void, CreatedDateStamp) VALUES (?, ?, 0, 0, -25, ?, 'Receipt', 'Charge', '', 0, 0, 0, 0, ?)", rec2, i2, d2, stamp)
-        Id("INSERT INTO Transactions (ReceiptID, ReceiptItemID, AccountID, Amount, DocumentID, TransactionType, PaymentType, PaymentReference, RefTransID, POAReceiptID, ReceiptVoid, Void, CreatedDateStamp) VALUES (?, ?, 0, 25, ?, 'Receipt', 'Check', '5512', 0, 0, 0, 0, ?)", rec2, i2, d2, stamp)
-        Id("INSERT INTO PT55 (DocID, SeqNumber, ParcelNo) VALUES (?, '1', '31-139-80-00-012')", d1)
-        Id("INSERT INTO DocClasses (DocID, ClassID) VALUES (?, 1)", d1)
-        modMain.SetOption("deed_class_bx", "1")
-        Id("INSERT INTO EventLog (Title, UserID, EventDateTime, Details, ItemType, ItemID, Workstation) VALUES ('Receipt Voided', 1, ?, 'R099 voided', 0, 0, 'WS1')", stamp)
-        Id("INSERT INTO UserPrints (UserID, DocID, DocNumber, Page, Workstation, DateStamp) VALUES (1, ?, '1001', 1, 'WS1', ?)", d1, stamp)
-        Id("INSERT INTO Titles (Number, IssueDate, OwnerName, Year, Make1, Body, VIN, Cancelled, CancelledDateTime, CancelledDescription) VALUES ('T100', ?, 'DAKOTA MOTORS', 2020, 'FORD', '4D', '1FAHP3F2XCL123456', 1, ?, 'Junked')", stamp, stamp)
-    End Sub
-
-    ''' <summary>The text on the pages of a preview.</summary>
-    Private Shared Function Texts(ByVal preview As frmPreview) As List(Of String)
-        Return preview.arView.Document.Pages.Cast(Of DataDynamics.ActiveReports.Document.Page).
-            SelectMany(Function(p) p.Items.OfType(Of DataDynamics.ActiveReports.Document.TextItem)).Select(Function(t) t.Text).ToList
-    End Function
-
     <Fact>
     Public Sub TheCheckSummaryTotalsTheChecksAndSavesAsPdf()
         TestDatabase.Connect()
@@ -89,12 +41,20 @@ Public Class ReportTests
         End Function
     End Class
 
+    ''' <summary>A test that needs an installed printer: Mono prints nothing, not even to a page
+    ''' recorder, where none is. It is reported skipped there.</summary>
+    Private Class PrinterFactAttribute
+        Inherits FactAttribute
+        Public Sub New()
+            If Drawing.Printing.PrinterSettings.InstalledPrinters.Count = 0 Then Skip = "No printer is installed."
+        End Sub
+    End Class
+
     ' The Fee & Reception report of the preview, printed to a named printer (no dialog): the job asks
-    ' for the report's landscape letter paper, and the title lands at its place on the page. Mono
-    ' prints only where a printer is installed (none is sent anything here).
-    <Fact>
+    ' for the report's landscape letter paper, and the title lands at its place on the page (none is
+    ' sent to the printer).
+    <PrinterFact>
     Public Sub ALandscapeReportPrintsOnLandscapePaperWithItsTextInPlace()
-        If Drawing.Printing.PrinterSettings.InstalledPrinters.Count = 0 Then Return
         TestDatabase.Connect()
         Seed()
         Dim preview = New frmFeeAndReceptionReport_II With {.ReportKind = 0}.ShowReport()
@@ -138,7 +98,7 @@ Public Class ReportTests
     Public Sub TheInstrumentListShowsTheInstrumentsWithTheirBookTypes()
         TestDatabase.Connect()
         Seed()
-        Dim book = Id("INSERT INTO BookTypes (TypeName) VALUES ('Deeds')")
+        Dim book = Insert("INSERT INTO BookTypes (TypeName) VALUES ('Deeds')")
         TestDatabase.Scalar("UPDATE Instruments SET BookTypeID = ? WHERE Code = 'WD'", book)
         Dim preview = New frmInstrumentList().ShowReport()
         Dim text = Texts(preview)
@@ -152,7 +112,7 @@ Public Class ReportTests
         TestDatabase.Connect()
         ' Tasks 1 Created and 4 Validated, done today, as the workflow logs them.
         For Each task In {1, 4, 4}
-            Id("INSERT INTO EventLog (Title, UserID, EventDateTime, ItemType, ItemID, WorkflowTaskID) VALUES ('Workflow', 1, ?, 2, 1, ?)", Now, task)
+            Insert("INSERT INTO EventLog (Title, UserID, EventDateTime, ItemType, ItemID, WorkflowTaskID) VALUES ('Workflow', 1, ?, 2, 1, ?)", Now, task)
         Next
         Dim preview = New frmWorkFlowReport().ShowReport()
         Dim text = Texts(preview)
@@ -165,14 +125,11 @@ Public Class ReportTests
     Public Sub TheReceiptReportShowsADayOfPaymentsOnAccountOnly()
         TestDatabase.Connect()
         ' A pay on account of $50 in cash, as the pay on account window writes it.
-        Dim poa = Id("INSERT INTO Receipts (ReceiptNumber, ReceiptDateTime, CustomerID, CustomerName, UserID, CashDrawerID, Type, Memo, Void) VALUES ('P7', ?, 1, 'Abstract Co', 1, 1, 'POA', '', 0)", Now)
-        Id("INSERT INTO Transactions (ReceiptID, ReceiptItemID, AccountID, Amount, DocumentID, TransactionType, PaymentType, PaymentReference, RefTransID, POAReceiptID, ReceiptVoid, Void, CreatedDateStamp) VALUES (?, 0, 0, 50, 0, 'POA', 'Cash', '', 0, 0, 0, 0, ?)", poa, Now)
+        Dim poa = Insert("INSERT INTO Receipts (ReceiptNumber, ReceiptDateTime, CustomerID, CustomerName, UserID, CashDrawerID, Type, Memo, Void) VALUES ('P7', ?, 1, 'Abstract Co', 1, 1, 'POA', '', 0)", Now)
+        Insert("INSERT INTO Transactions (ReceiptID, ReceiptItemID, AccountID, Amount, DocumentID, TransactionType, PaymentType, PaymentReference, RefTransID, POAReceiptID, ReceiptVoid, Void, CreatedDateStamp) VALUES (?, 0, 0, 50, 0, 'POA', 'Cash', '', 0, 0, 0, 0, ?)", poa, Now)
         ' A "No records were found" message would be closed, leaving no preview.
-        Dim closer As New Timer With {.Interval = 200, .Enabled = True}
-        AddHandler closer.Tick, Sub() Application.OpenForms.Cast(Of Form).Where(Function(w) w.GetType.Name = "MessageBoxForm").ToList.ForEach(Sub(w) w.Close())
-        Dim criteria As New frmReceiptReports With {.DetailChoice = 2}
-        Dim preview = criteria.ShowReport()
-        closer.Dispose()
+        Dim preview As frmPreview = Nothing
+        Dismissing(Sub() preview = New frmReceiptReports With {.DetailChoice = 2}.ShowReport())
         Assert.NotNull(preview)
         Dim text = Texts(preview)
         For Each s In {"Pay on Account", "P7", "Abstract Co", "Cash "}
@@ -204,22 +161,14 @@ Public Class ReportTests
         f.SubjectTextBox.Text = "Your statement"
         ' The message box that tells the sending is done is closed as a clerk would close it.
         Dim answered As Boolean = False
-        Dim answer As New Timer With {.Interval = 100}
-        AddHandler answer.Tick, Sub()
-                                    For Each box In Application.OpenForms.Cast(Of Form).Where(Function(x) x.GetType.Name = "MessageBoxForm").ToList
-                                        box.Close()
-                                        answered = True
-                                    Next
-                                End Sub
-        answer.Start()
-        f.SendButton.PerformClick()
-        Dim until = Now.AddSeconds(30)
-        While (mails.Count < 2 OrElse Not answered) AndAlso Now < until
-            Application.DoEvents()
-            Threading.Thread.Sleep(20)
-        End While
+        Using Answering(Sub(box)
+                            box.Close()
+                            answered = True
+                        End Sub)
+            f.SendButton.PerformClick()
+            WaitFor(Function() mails.Count >= 2 AndAlso answered)
+        End Using
         listener.Stop()
-        answer.Stop()
         Dim all = mails.ToArray
         Assert.Equal(2, all.Length)
         Assert.Contains("To: acme@example.com", all(0))

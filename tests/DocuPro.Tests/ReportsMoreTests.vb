@@ -5,19 +5,6 @@ Imports Xunit
 ' designed title layout, each through its window's own preview path over ReportTests' seeded data.
 Public Class ReportsMoreTests
 
-    Private Shared Sub Seed()
-        GetType(ReportTests).GetMethod("Seed", BindingFlags.NonPublic Or BindingFlags.Static).Invoke(Nothing, Nothing)
-    End Sub
-
-    Private Shared Function Texts(ByVal preview As frmPreview) As List(Of String)
-        Return CType(GetType(ReportTests).GetMethod("Texts", BindingFlags.NonPublic Or BindingFlags.Static).Invoke(Nothing, {preview}), List(Of String))
-    End Function
-
-    ''' <summary>The preview the window last opened.</summary>
-    Private Shared Function LastPreview() As frmPreview
-        Return Application.OpenForms.OfType(Of frmPreview).Last
-    End Function
-
     <Fact>
     Public Sub TheLienSearchListsTheDocumentsOfTheNamesEntered()
         TestDatabase.Connect()
@@ -37,8 +24,7 @@ Public Class ReportsMoreTests
     Public Sub PayOrdersListTheChargesOfThePayOrderInstrument()
         TestDatabase.Connect()
         Seed()
-        TestDatabase.Scalar("INSERT INTO Accounts (Name, AccountNumber) VALUES ('Recording', '100-200')")
-        Dim account = TestDatabase.Scalar("SELECT last_insert_rowid()")
+        Dim account = Insert("INSERT INTO Accounts (Name, AccountNumber) VALUES ('Recording', '100-200')")
         TestDatabase.Scalar("UPDATE Transactions SET AccountID = ?", account)
         modMain.SetOption("pay_order_inst", CStr(TestDatabase.Scalar("SELECT InstrumentID FROM Instruments WHERE Code = 'MTG'")))
         Dim f As New frmPayOrderReport
@@ -100,11 +86,8 @@ Public Class ReportsMoreTests
         layout.Descendants("Section").First(Function(x) x.@Type = "Detail").Add(
             <Control Type="TextBox" Name="txtOwner" DataField="OwnerName" Width="3" Height="0.25"/>)
         designer.txtLayout.Text = layout.ToString
-        Dim field = Function(name As String) GetType(ReportDesigner.frmReportDesigner).GetField(name, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(designer)
-        CType(field("txtName"), TextBox).Text = "County Title"
-        Using New MessageAnswerer
-            CType(field("_btnSave"), Button).PerformClick()
-        End Using
+        CType(Field(designer, "txtName"), TextBox).Text = "County Title"
+        Dismissing(Sub() CType(Field(designer, "_btnSave"), Button).PerformClick())
         designer.Close()
         Assert.Equal(1L, CLng(TestDatabase.Scalar("SELECT COUNT(*) FROM ReportDefinitions WHERE ReportType = 3 AND Name = 'County Title'")))
 
@@ -117,22 +100,5 @@ Public Class ReportsMoreTests
         LastPreview().Close()
         title.Close()
     End Sub
-
-    ''' <summary>Closes the message boxes shown while it lives, as a clerk would.</summary>
-    Private Class MessageAnswerer
-        Implements IDisposable
-        Private ReadOnly _timer As New Timer With {.Interval = 100}
-        Public Sub New()
-            AddHandler _timer.Tick, Sub()
-                                        For Each box In Application.OpenForms.Cast(Of Form).Where(Function(x) x.GetType.Name = "MessageBoxForm").ToList
-                                            box.Close()
-                                        Next
-                                    End Sub
-            _timer.Start()
-        End Sub
-        Public Sub Dispose() Implements IDisposable.Dispose
-            _timer.Stop()
-        End Sub
-    End Class
 
 End Class

@@ -10,11 +10,6 @@ Public Class SearchTests
     ' Torrens department, which the user is not in: SMITH JOHN to SMITHSON ANN.
     Private Shared deed, mortgage, torrens, oakPark, bismarck, noteField, deedDoc1, mortgageDoc, torrensDoc As Integer
 
-    Private Shared Function Insert(ByVal sql As String, ParamArray values() As Object) As Integer
-        TestDatabase.Scalar(sql, values)
-        Return CInt(TestDatabase.Scalar("SELECT last_insert_rowid()"))
-    End Function
-
     Private Shared Function AddDoc(ByVal number As String, ByVal recorded As Date, ByVal dept As Integer, ByVal instrument As Integer, ByVal grantor As String, ByVal grantee As String) As Integer
         Dim id = Insert("INSERT INTO Documents (DocNumber, RecordDateTime, DepartmentID, Pages) VALUES (?, ?, ?, 1)", number, recorded, dept)
         Insert("INSERT INTO DocInstruments (DocID, InstrumentID, IsPrimary, Book, Page) VALUES (?, ?, 1, '10', ?)", id, instrument, number.Substring(5))
@@ -23,15 +18,10 @@ Public Class SearchTests
         Return id
     End Function
 
-    Private Shared Function AddInstrument(ByVal name As String, ByVal code As String) As Integer
-        Return Insert("INSERT INTO Instruments (Name, Code, IsDocumentType, Active, MortgageRegistration, Restricted, CanRelease, eRecord, PT55, ShowMainTab, ShowRelatingTab, ShowLegalsTab, ShowFeeTab, ShowExtendedTab, ShowCollateralTab, ShowAssessorTab) " &
-                      "VALUES (?, ?, 1, 1, 0, 0, 0, 1, 0, 1, 1, 1, 1, 1, 0, 1)", name, code)
-    End Function
-
     Private Shared Sub Prepare()
         TestDatabase.Connect()
-        deed = AddInstrument("Warranty Deed", "WD")
-        mortgage = AddInstrument("Mortgage", "MTG")
+        deed = AddInstrument(1, "Warranty Deed")
+        mortgage = AddInstrument(2, "Mortgage")
         ' Every flag set, as the instruments and departments windows save them.
         torrens = Insert("INSERT INTO Departments (DeptName, Active, ExportToNDRIN) VALUES ('Torrens', 1, 0)")
         TestDatabase.Scalar("UPDATE Departments SET ExportToNDRIN = 0")

@@ -1,18 +1,9 @@
-Imports System.Reflection
 Imports Xunit
 
 ' The index, search-result and state reports ReportTests and ReportsMoreTests leave: tract and reception
 ' indexes, the report of a real document search, Deed Schedule Bmh, Mortgage Registration and the
 ' document window's PT-55, each through its window's own preview path over ReportTests' seeded data.
 Public Class StateReportTests
-
-    Private Shared Sub Seed()
-        GetType(ReportTests).GetMethod("Seed", BindingFlags.NonPublic Or BindingFlags.Static).Invoke(Nothing, Nothing)
-    End Sub
-
-    Private Shared Function Texts(ByVal preview As frmPreview) As List(Of String)
-        Return CType(GetType(ReportTests).GetMethod("Texts", BindingFlags.NonPublic Or BindingFlags.Static).Invoke(Nothing, {preview}), List(Of String))
-    End Function
 
     Private Shared Function DocId(ByVal number As String) As Integer
         Return CInt(TestDatabase.Scalar("SELECT DocID FROM Documents WHERE DocNumber = ?", number))
@@ -114,8 +105,7 @@ Public Class StateReportTests
         TestDatabase.Connect()
         Seed()
         ' The mortgage's receipt item took an indebtedness of 120,000 and a registration fee.
-        TestDatabase.Scalar("INSERT INTO FeeItems (LabelCode) VALUES ('MREG')")
-        Dim fee = TestDatabase.Scalar("SELECT last_insert_rowid()")
+        Dim fee = Insert("INSERT INTO FeeItems (LabelCode) VALUES ('MREG')")
         Dim item = TestDatabase.Scalar("SELECT ReceiptItemID FROM ReceiptItems WHERE DocID = ?", DocId("1002"))
         TestDatabase.Scalar("INSERT INTO ReceiptInputs (ReceiptItemID, FeeInputID, Value) VALUES (?, 5, '120000')", item)
         TestDatabase.Scalar("UPDATE Transactions SET FeeItemID = ? WHERE ReceiptItemID = ? AND Amount < 0", fee, item)
@@ -139,8 +129,8 @@ Public Class StateReportTests
         Dim f As New frmPT55Report With {.DocID = DocId("1001")}
         f.Show()
         Assert.Equal("31-139-80-00-012", f.txtParcel.Text)
-        CType(GetType(frmPT55Report).GetField("_btnPrint", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f), Button).PerformClick()
-        Dim preview = Application.OpenForms.OfType(Of frmPreview).Last
+        CType(Field(f, "_btnPrint"), Button).PerformClick()
+        Dim preview = LastPreview()
         Dim text = Texts(preview)
         Assert.Contains("31-139-80-00-012", text)
         Assert.True(text.Any(Function(t) t.Contains("SMITH")))

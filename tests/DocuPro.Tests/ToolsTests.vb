@@ -70,8 +70,7 @@ Public Class ToolsTests
     Public Sub TheAdministratorChecksInADocumentThatAnotherUserHolds()
         TestDatabase.Connect()
         TestDatabase.Scalar("INSERT INTO Users (UserName, FullName, Password, Active) VALUES ('clerk', 'Carol Clerk', '', 1)")
-        TestDatabase.Scalar("INSERT INTO Documents (DocNumber, DepartmentID) VALUES ('2024-0001', 1)")
-        Dim docID = CInt(TestDatabase.Scalar("SELECT DocID FROM Documents WHERE DocNumber = '2024-0001'"))
+        Dim docID = AddDocument("2024-0001", Now)
         modMain.CurrentUser.Login("clerk", "", False)
         Assert.True(modMain.CheckoutDoc(docID))
         modMain.CurrentUser.Login("docupro", "", False)
@@ -161,10 +160,6 @@ Public Class ToolsTests
         Throw New ArgumentException(text & " is not in the list")
     End Sub
 
-    ''' <summary>
-    ''' Runs the action, closing every modal dialog it opens (message boxes, warning lists); returns
-    ''' the texts of the dialogs closed.
-    ''' </summary>
     ' Tools > Print Document Labels: the record date and time range is passed as the text typed. The
     ' override label names no file (no printer here), so each document found is counted, not printed.
     <Fact>
@@ -215,21 +210,5 @@ Public Class ToolsTests
         Assert.Equal(0L, CLng(TestDatabase.Scalar("SELECT COUNT(*) FROM TitleOdometerFlags")))
         Assert.Null(TestDatabase.Scalar("SELECT AutoIndexed FROM Documents"))
     End Sub
-
-    Private Shared Function Dismissing(ByVal action As Action) As String
-        Dim seen As New System.Text.StringBuilder
-        Using t As New System.Windows.Forms.Timer With {.Interval = 100}
-            AddHandler t.Tick, Sub()
-                                   For Each d In Application.OpenForms.Cast(Of Form).Where(Function(x) x.Modal).ToList
-                                       Dim field = d.GetType.GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
-                                       seen.Append(If(field IsNot Nothing, field.GetValue(d), d.Text)).Append(" ")
-                                       d.Close()
-                                   Next
-                               End Sub
-            t.Start()
-            action()
-        End Using
-        Return seen.ToString.Trim
-    End Function
 
 End Class
