@@ -76,7 +76,6 @@ Namespace DataDynamics.ActiveReports
 
         Public Event ReportStart As EventHandler
         Public Event ReportEnd As EventHandler
-        Public Event DataInitialize As EventHandler
         Public Event FetchData As FetchEventHandler
         Public Event NoData As EventHandler
         Public Event PageStart As EventHandler
@@ -122,10 +121,6 @@ Namespace DataDynamics.ActiveReports
 
         ''' <summary>Runs the report into Document.Pages.</summary>
         Public Sub Run()
-            Run(False)
-        End Sub
-
-        Public Sub Run(ByVal syncDocument As Boolean)
             _embedded = False
             Document.Pages.Clear()
             Document.Bookmarks.Clear()
@@ -165,12 +160,8 @@ Namespace DataDynamics.ActiveReports
             _current = Nothing
             _records = Nothing
 
-            CompileScript()
             RaiseEvent ReportStart(Me, EventArgs.Empty)
-            RunScript("ActiveReport_ReportStart")
             LoadRecords()
-            RaiseEvent DataInitialize(Me, EventArgs.Empty)
-            RunScript("ActiveReport_DataInitialize")
 
             If Not _embedded Then StartPage()
             PrintSection(rh)
@@ -217,7 +208,6 @@ Namespace DataDynamics.ActiveReports
                 FinishPages()
             End If
             RaiseEvent ReportEnd(Me, EventArgs.Empty)
-            RunScript("ActiveReport_ReportEnd")
         End Sub
 
         Private Sub OpenGroups(ByVal level As Integer)
@@ -267,7 +257,6 @@ Namespace DataDynamics.ActiveReports
                 If t.SummaryType = SummaryType.PageTotal AndAlso t.SummaryRunning <> SummaryRunning.All Then t.ResetSummary()
             Next
             RaiseEvent PageStart(Me, EventArgs.Empty)
-            RunScript("ActiveReport_PageStart")
             _y = PageSettings.Margins.Top
             _bodyBottom = size.Height - PageSettings.Margins.Bottom - If(_pageFooter IsNot Nothing, _pageFooter.Height, 0)
             If _pageHeader IsNot Nothing Then
@@ -293,7 +282,6 @@ Namespace DataDynamics.ActiveReports
                 _pageSections.Add(New Object() {_page, _pageFooter, _pageFooter.SaveState(), _page.Height - PageSettings.Margins.Bottom - _pageFooter.Height, _x0})
             End If
             RaiseEvent PageEnd(Me, EventArgs.Empty)
-            RunScript("ActiveReport_PageEnd")
         End Sub
 
         Private Sub BreakPage()

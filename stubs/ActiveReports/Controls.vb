@@ -31,7 +31,6 @@ Namespace DataDynamics.ActiveReports
 
     Public Enum SizeModes
         Clip = 0
-        Stretch = 1
         Zoom = 2
     End Enum
 

@@ -224,10 +224,6 @@ Namespace DataDynamics.ActiveReports.Document
             End Using
             Return True
         End Function
-
-        Public Function Print() As Boolean
-            Return Print(True, True)
-        End Function
     End Class
 
 End Namespace

@@ -1,6 +1,6 @@
 ' Stand-in for DataDynamics ActiveReports: the PDF export (each page drawn as an image into a PDF
 ' written by PDFsharp) and the TIFF export (System.Drawing's TIFF encoder), written from the calls
-' in DocuPro. The namespaces without "DataDynamics." that the code imports are at the end.
+' in DocuPro.
 Imports System.Drawing
 Imports System.Drawing.Imaging
 Imports System.IO
@@ -21,12 +21,6 @@ Namespace DataDynamics.ActiveReports.Export.Pdf
 
         Public Sub Export(ByVal document As Document.Document, ByVal stream As Stream)
             Export(document, stream, "")
-        End Sub
-
-        Public Sub Export(ByVal document As Document.Document, ByVal filePath As String)
-            Using fs As New FileStream(filePath, FileMode.Create, FileAccess.Write)
-                Export(document, fs, "")
-            End Using
         End Sub
 
         ''' <summary>Writes the pages in pageRange ("1,3-5"; empty: all) as a PDF to stream, which stays open.</summary>
@@ -59,7 +53,6 @@ End Namespace
 Namespace DataDynamics.ActiveReports.Export.Tiff
 
     Public Enum CompressionScheme
-        None = 0
         Rle = 1
         Ccitt3 = 2
         Ccitt4 = 3
@@ -75,10 +68,6 @@ Namespace DataDynamics.ActiveReports.Export.Tiff
             Using fs As New FileStream(filePath, FileMode.Create, FileAccess.Write)
                 Export(document, fs, pageRange)
             End Using
-        End Sub
-
-        Public Sub Export(ByVal document As Document.Document, ByVal filePath As String)
-            Export(document, filePath, "")
         End Sub
 
         Public Sub Export(ByVal document As Document.Document, ByVal stream As Stream, ByVal pageRange As String)
@@ -155,21 +144,3 @@ Namespace DataDynamics.ActiveReports.Export.Tiff
 
 End Namespace
 
-' The code also imports these namespaces of the product without "DataDynamics.".
-Namespace ActiveReports.Export.Pdf
-    Public Class PdfExport
-        Inherits Global.DataDynamics.ActiveReports.Export.Pdf.PdfExport
-    End Class
-End Namespace
-
-Namespace ActiveReports.Export.Tiff
-    Public Class TiffExport
-        Inherits Global.DataDynamics.ActiveReports.Export.Tiff.TiffExport
-    End Class
-End Namespace
-
-Namespace ActiveReports.Document.SectionDocument
-    Public Class SectionDocument
-        Inherits Global.DataDynamics.ActiveReports.Document.Document
-    End Class
-End Namespace

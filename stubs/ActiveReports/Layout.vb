@@ -1,8 +1,7 @@
-' Stand-in for DataDynamics ActiveReports: the report's script (VB code run at the report and
-' section events) and its layout saved to and loaded from XML, written from the calls in DocuPro
+' Stand-in for DataDynamics ActiveReports: the report's script (kept with the layout, not run) and
+' its layout saved to and loaded from XML, written from the calls in DocuPro
 ' (ReportDesigner.ReportDefinition).
 Imports System.ComponentModel
-Imports System.Reflection
 Imports System.Xml
 
 Namespace DataDynamics.ActiveReports
@@ -11,71 +10,13 @@ Namespace DataDynamics.ActiveReports
 
         Public Property Script As String = ""
         Public Property ScriptLanguage As String = "VB.NET"
-        Private ReadOnly _namedItems As New Dictionary(Of String, Object)
-        Private _scriptObject As Object
 
-        ''' <summary>Makes an object visible to the script under a name.</summary>
+        ''' <summary>Makes an object visible to the script; scripts are not run here.</summary>
         Public Sub AddNamedItem(ByVal name As String, ByVal item As Object)
-            _namedItems(name) = item
-            _scriptObject = Nothing
         End Sub
 
-        ''' <summary>Drops the compiled script and the named items; the next Run compiles Script again.</summary>
+        ''' <summary>Drops the named items of the script; scripts are not run here.</summary>
         Public Sub ResetScripts()
-            _scriptObject = Nothing
-            _namedItems.Clear()
-        End Sub
-
-        ''' <summary>
-        ''' Compiles Script as the body of a class with a field rpt (this report) and one field per
-        ''' named item; its Subs named ActiveReport_ReportStart, Detail_Format, … run at those events.
-        ''' </summary>
-        Private Sub CompileScript()
-            If _scriptObject IsNot Nothing OrElse String.IsNullOrWhiteSpace(Script) Then Return
-            Dim sb As New System.Text.StringBuilder
-            sb.AppendLine("Option Strict Off")
-            For Each ns In {"System", "System.Collections", "System.Collections.Generic", "System.Data", "System.Drawing", "Microsoft.VisualBasic", "DataDynamics.ActiveReports", "DataDynamics.ActiveReports.Document"}
-                sb.AppendLine("Imports " & ns)
-            Next
-            sb.AppendLine("Public Class ReportScript")
-            sb.AppendLine("Public rpt As DataDynamics.ActiveReports.ActiveReport")
-            For Each n In _namedItems.Keys
-                sb.AppendLine("Public " & n & " As Object")
-            Next
-            sb.AppendLine(Script)
-            sb.AppendLine("End Class")
-            Try
-                Using provider = System.CodeDom.Compiler.CodeDomProvider.CreateProvider("VisualBasic")
-                    Dim cp As New System.CodeDom.Compiler.CompilerParameters With {.GenerateInMemory = True}
-                    cp.ReferencedAssemblies.AddRange({"System.dll", "System.Core.dll", "System.Data.dll", "System.Drawing.dll", "System.Xml.dll", GetType(ActiveReport).Assembly.Location})
-                    Dim res = provider.CompileAssemblyFromSource(cp, sb.ToString())
-                    If res.Errors.HasErrors Then
-                        Throw New InvalidOperationException("Report script: " & String.Join("; ", res.Errors.Cast(Of System.CodeDom.Compiler.CompilerError)().Select(Function(e) e.ErrorText)))
-                    End If
-                    Dim t = res.CompiledAssembly.GetType("ReportScript")
-                    _scriptObject = Activator.CreateInstance(t)
-                End Using
-            Catch ex As Exception When Not TypeOf ex Is InvalidOperationException
-                ' No Visual Basic compiler on this machine (Mono without vbnc): the report runs without its script.
-                System.Diagnostics.Trace.WriteLine("Report script not run: " & ex.Message)
-                Return
-            End Try
-            Dim tp = _scriptObject.GetType()
-            tp.GetField("rpt").SetValue(_scriptObject, Me)
-            For Each kv In _namedItems
-                tp.GetField(kv.Key).SetValue(_scriptObject, kv.Value)
-            Next
-        End Sub
-
-        Friend Sub RunScript(ByVal name As String)
-            If _scriptObject Is Nothing Then Return
-            Dim m = _scriptObject.GetType().GetMethod(name, BindingFlags.Instance Or BindingFlags.Public Or BindingFlags.NonPublic Or BindingFlags.IgnoreCase)
-            If m Is Nothing Then Return
-            If m.GetParameters().Length = 2 Then
-                m.Invoke(_scriptObject, New Object() {Me, EventArgs.Empty})
-            Else
-                m.Invoke(_scriptObject, Nothing)
-            End If
         End Sub
 
         ' ---- layout ----

@@ -26,15 +26,11 @@ Namespace DataDynamics.ActiveReports
     Public Enum RepeatStyle
         None = 0
         OnPage = 1
-        OnColumn = 2
-        All = 3
-        OnPageIncludeNoDetail = 4
     End Enum
 
     Public Enum GroupKeepTogether
         None = 0
         FirstDetail = 1
-        All = 2
     End Enum
 
     Public Class ControlCollection
@@ -50,12 +46,6 @@ Namespace DataDynamics.ActiveReports
                 Add(c)
             Next
         End Sub
-
-        Default Public Overloads ReadOnly Property Item(ByVal name As String) As ARControl
-            Get
-                Return Me.FirstOrDefault(Function(c) String.Equals(c.Name, name, StringComparison.OrdinalIgnoreCase))
-            End Get
-        End Property
 
         Protected Overrides Sub InsertItem(ByVal index As Integer, ByVal item As ARControl)
             item.Section = _owner
@@ -91,15 +81,12 @@ Namespace DataDynamics.ActiveReports
 
         Friend Sub RaiseFormat()
             RaiseEvent Format(Me, EventArgs.Empty)
-            Report?.RunScript(Name & "_Format")
         End Sub
         Friend Sub RaiseBeforePrint()
             RaiseEvent BeforePrint(Me, EventArgs.Empty)
-            Report?.RunScript(Name & "_BeforePrint")
         End Sub
         Friend Sub RaiseAfterPrint()
             RaiseEvent AfterPrint(Me, EventArgs.Empty)
-            Report?.RunScript(Name & "_AfterPrint")
         End Sub
 
         ''' <summary>The state of the section and its controls, to draw a page header or footer later.</summary>
@@ -146,7 +133,6 @@ Namespace DataDynamics.ActiveReports
     Public Class Detail
         Inherits Section
         Public Property ColumnSpacing As Single
-        Public Property ColumnCount As Integer = 1
         Public Sub New()
             MyBase.New(SectionType.Detail)
         End Sub

@@ -7,7 +7,6 @@ Imports System.Windows.Forms
 Namespace DataDynamics.ActiveReports.Toolbar
     Public Enum ColorTheme
         [Default] = 0
-        Office2003 = 1
         Office2007 = 2
     End Enum
 End Namespace
@@ -16,8 +15,6 @@ Namespace DataDynamics.ActiveReports.Viewer
 
     Public Enum ViewType
         Normal = 0
-        Multipage = 1
-        Continuous = 2
     End Enum
 
     ''' <summary>How the pages are shown: the current page (0-based) and the zoom (-1 fits the width).</summary>
