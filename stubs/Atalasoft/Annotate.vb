@@ -64,8 +64,6 @@ Namespace Atalasoft.Annotate
 
     Public Class PolygonData
         Public ReadOnly Property Points As New List(Of PointF)
-        Public Property Fill As AnnotationBrush
-        Public Property Outline As AnnotationPen = New AnnotationPen(Color.Black)
     End Class
 
     ''' <summary>Clockwise turns of a page with its annotations.</summary>
@@ -77,7 +75,6 @@ Namespace Atalasoft.Annotate
 
     Public Enum AnnotationDataFormat
         Xmp
-        Xml
     End Enum
 
     Public Class AnnotationEventArgs

@@ -307,8 +307,6 @@ Namespace Atalasoft.Imaging.Codec.Pdf
         Auto = 0
         CcittGroup4 = 1
         CcittG4 = 1
-        Deflate = 2
-        Jpeg = 3
     End Enum
 
     ''' <summary>The pages of one image source to be written into a PDF.</summary>
@@ -327,11 +325,6 @@ Namespace Atalasoft.Imaging.Codec.Pdf
             Else
                 Pages.Add(RegisteredDecoders.Decode(ms, frame))
             End If
-        End Sub
-
-        Public Sub New(image As AtalaImage, compression As PdfCompressionType)
-            Me.Compression = compression
-            Pages.Add(AtalaImage.CopyBitmap(image.Bitmap))
         End Sub
     End Class
 

@@ -32,11 +32,6 @@ Namespace Atalasoft.Imaging
         Friend Sub New(owner As AtalaImage)
             _owner = owner
         End Sub
-        Public ReadOnly Property Colors As Integer
-            Get
-                Return _owner.Bitmap.Palette.Entries.Length
-            End Get
-        End Property
         Public Function GetEntry(index As Integer) As Color
             Return _owner.Bitmap.Palette.Entries(index)
         End Function
@@ -119,11 +114,6 @@ Namespace Atalasoft.Imaging
             End Get
         End Property
 
-        Public ReadOnly Property Size As Size
-            Get
-                Return Bitmap.Size
-            End Get
-        End Property
 
         Public ReadOnly Property PixelFormat As PixelFormat
             Get
@@ -150,10 +140,6 @@ Namespace Atalasoft.Imaging
         ''' <summary>A separate Bitmap copy of this image.</summary>
         Public Function ToBitmap() As Bitmap
             Return CopyBitmap(Bitmap)
-        End Function
-
-        Public Function Clone() As AtalaImage
-            Return New AtalaImage(CopyBitmap(Bitmap))
         End Function
 
         ''' <summary>

@@ -9,7 +9,6 @@ Namespace Atalasoft.Imaging.WinControls
 
     Public Enum ThumbLoadMethod
         Page
-        Thumbnail
     End Enum
 
     Public Class Margin
@@ -122,11 +121,6 @@ Namespace Atalasoft.Imaging.WinControls
                 Return _view.SelectedSet.Count
             End Get
         End Property
-        Default Public ReadOnly Property Item(index As Integer) As Thumbnail
-            Get
-                Return Ordered()(index)
-            End Get
-        End Property
         Public Sub Clear()
             _view.SelectedSet.Clear()
             _view.Invalidate()
@@ -163,7 +157,6 @@ Namespace Atalasoft.Imaging.WinControls
         Public Property ThumbnailOffset As Point
 
         Public Event ThumbnailClicked As EventHandler(Of ThumbnailEventArgs)
-        Public Event ThumbnailDoubleClicked As EventHandler(Of ThumbnailEventArgs)
         Public Event SelectedIndexChanged As EventHandler
 
         Public Sub New()
@@ -307,12 +300,6 @@ Namespace Atalasoft.Imaging.WinControls
                 SetSelected(t, True)
             End If
             If e.Button = MouseButtons.Left Then RaiseEvent ThumbnailClicked(Me, New ThumbnailEventArgs(t))
-        End Sub
-
-        Protected Overrides Sub OnMouseDoubleClick(e As MouseEventArgs)
-            MyBase.OnMouseDoubleClick(e)
-            Dim t = HitItem(e.Location)
-            If t IsNot Nothing Then RaiseEvent ThumbnailDoubleClicked(Me, New ThumbnailEventArgs(t))
         End Sub
     End Class
 

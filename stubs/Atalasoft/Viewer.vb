@@ -1,5 +1,5 @@
 ' Stand-in for Atalasoft dotImage WinControls: the scrolling image viewer (zoom, auto zoom, pan,
-' rubber-band selection, annotations drawn and moved by the mouse, rotation with undo), the
+' rubber-band selection, annotations drawn and moved by the mouse, rotation), the
 ' annotation viewer that opens, burns and saves pages, and image printing, written from the calls
 ' in DocuPro.
 Imports System.Drawing
@@ -31,32 +31,13 @@ Namespace Atalasoft.Imaging.WinControls
 
     Public Enum AntialiasDisplayMode
         None
-        ReductionOnly
         Full
     End Enum
 
-    ''' <summary>Earlier images of the viewer, newest last.</summary>
+    ''' <summary>Earlier images of the viewer: none are kept, as nothing undoes a command.</summary>
     Public Class UndoCollection
-        Private ReadOnly _items As New List(Of AtalaImage)
-        Public Property Levels As Integer = 10
-        Public ReadOnly Property Count As Integer
-            Get
-                Return _items.Count
-            End Get
-        End Property
         Public Sub Clear()
-            _items.Clear()
         End Sub
-        Friend Sub Push(image As AtalaImage)
-            _items.Add(image)
-            If _items.Count > Levels Then _items.RemoveAt(0)
-        End Sub
-        Friend Function Pop() As AtalaImage
-            If _items.Count = 0 Then Return Nothing
-            Dim last = _items(_items.Count - 1)
-            _items.RemoveAt(_items.Count - 1)
-            Return last
-        End Function
     End Class
 
     ''' <summary>Shows an image with its annotations, scrolled and zoomed.</summary>
@@ -84,8 +65,6 @@ Namespace Atalasoft.Imaging.WinControls
         Public Property AntialiasDisplay As AntialiasDisplayMode = AntialiasDisplayMode.Full
         Public Property MouseTool As MouseToolType = MouseToolType.None
 
-        Public Event ImageChanged As EventHandler
-        Public Event SelectionChanged As EventHandler
         Public Event AnnotationCreated As EventHandler(Of AnnotationEventArgs)
         Public Event AnnotationMoved As EventHandler(Of AnnotationEventArgs)
         Public Event AnnotationDeleted As EventHandler(Of AnnotationEventArgs)
@@ -117,21 +96,10 @@ Namespace Atalasoft.Imaging.WinControls
             End Set
         End Property
 
-        Public Property ActiveIndex As Integer
-            Get
-                Return _activeIndex
-            End Get
-            Set(value As Integer)
-                _activeIndex = value
-                ImageUpdated()
-            End Set
-        End Property
-
         Private Sub ImageUpdated()
             If _display IsNot Nothing Then _display.Dispose() : _display = Nothing
             _selection = Rectangle.Empty
             UpdateLayout()
-            RaiseEvent ImageChanged(Me, EventArgs.Empty)
         End Sub
 
         ''' <summary>Display scale; setting it turns auto zoom off.</summary>
@@ -196,7 +164,6 @@ Namespace Atalasoft.Imaging.WinControls
             Set(value As Rectangle)
                 _selection = value
                 Invalidate()
-                RaiseEvent SelectionChanged(Me, EventArgs.Empty)
             End Set
         End Property
 
@@ -381,21 +348,14 @@ Namespace Atalasoft.Imaging.WinControls
             Invalidate()
         End Sub
 
-        ''' <summary>Runs a command on the shown image, keeping the old image for Undo.</summary>
+        ''' <summary>Runs a command on the shown image.</summary>
         Public Function ApplyCommand(command As ImageCommand) As ImageResults
             Dim img = Image
             If img Is Nothing Then Return Nothing
-            Dim before = img.Clone()
             Dim result = command.Apply(img)
-            Undos.Push(before)
             If result.IsImageSourceImage Then ImageUpdated() Else Image = result.Image
             Return result
         End Function
-
-        Public Sub Undo()
-            Dim previous = Undos.Pop()
-            If previous IsNot Nothing Then Image = previous
-        End Sub
 
         ''' <summary>Turns the page and its annotations clockwise.</summary>
         Public Sub RotateDocument(rotation As DocumentRotation)
@@ -508,10 +468,6 @@ Namespace Atalasoft.Annotate.UI
 
         Public Sub Save(stream As Stream, encoder As Imaging.Codec.ImageEncoder)
             Image.Save(stream, encoder, Nothing)
-        End Sub
-
-        Public Sub Save(fileName As String, encoder As Imaging.Codec.ImageEncoder)
-            Image.Save(fileName, encoder, Nothing)
         End Sub
     End Class
 
