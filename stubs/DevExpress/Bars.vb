@@ -9,7 +9,6 @@ Namespace DevExpress.XtraBars
     Public Enum BarItemVisibility
         Always
         Never
-        OnlyInCustomizing
         OnlyInRuntime
     End Enum
 
@@ -24,12 +23,7 @@ Namespace DevExpress.XtraBars
 
     <Flags> Public Enum BarCanDockStyle
         None = 0
-        Floating = 1
-        Left = 2
-        Top = 4
-        Right = 8
         Bottom = 16
-        Standalone = 32
         All = 63
     End Enum
 
@@ -43,7 +37,6 @@ Namespace DevExpress.XtraBars
     <Flags> Public Enum BarLinkUserDefines
         None = 0
         Caption = 1
-        Glyph = 2
         PaintStyle = 4
         Width = 8
     End Enum
@@ -901,11 +894,6 @@ Namespace DevExpress.XtraBars
 
     Public Class Bars
         Inherits NotifyingCollection(Of Bar)
-        Default Public Overloads ReadOnly Property Item(ByVal name As String) As Bar
-            Get
-                Return Me.FirstOrDefault(Function(b) b.BarName = name)
-            End Get
-        End Property
     End Class
 
     ''' <summary>An edge of the form on which the manager docks its bars' tool strips, one row per bar, as tall (or wide) as they need.</summary>
@@ -974,11 +962,6 @@ Namespace DevExpress.XtraBars
         Inherits Component
         Implements ISupportInitialize
 
-        Public Sub New()
-        End Sub
-        Public Sub New(ByVal container As IContainer)
-            If container IsNot Nothing Then container.Add(Me)
-        End Sub
         Public Property Manager As BarManager
         Public Property Name As String = ""
         Public ReadOnly Property LinksPersistInfo As New LinksInfo
@@ -1019,11 +1002,6 @@ Namespace DevExpress.XtraBars
                     Application.AddMessageFilter(New ShortcutFilter)
                 End If
             End SyncLock
-        End Sub
-
-        Public Sub New(ByVal container As IContainer)
-            Me.New()
-            If container IsNot Nothing Then container.Add(Me)
         End Sub
 
         Public ReadOnly Property Bars As New Bars

@@ -12,7 +12,6 @@ Namespace DevExpress.XtraEditors.Mask
         RegEx
         Numeric
         DateTime
-        Simple
         Regular
     End Enum
 
@@ -54,11 +53,8 @@ Namespace DevExpress.XtraEditors.Controls
     Public Enum BorderStyles
         [Default]
         NoBorder
-        Simple
-        Flat
         HotFlat
         UltraFlat
-        Style3D
         Office2003
     End Enum
 
@@ -75,8 +71,6 @@ Namespace DevExpress.XtraEditors.Controls
         OK
         Plus
         Minus
-        Redo
-        Undo
         SpinUp
         SpinDown
         SpinLeft
@@ -303,8 +297,6 @@ Namespace DevExpress.XtraEditors.Repository
 
     Public Enum StyleIndeterminate
         Unchecked
-        Inactive
-        Grayed
     End Enum
 
     Public Class RepositoryItemCheckEdit
@@ -459,16 +451,10 @@ Namespace DevExpress.XtraEditors
                 btn.Width = If(b.Width > 0, b.Width, 20)
                 If b.Image IsNot Nothing Then btn.Image = b.Image
                 If b.Appearance.Options.UseBackColor Then btn.BackColor = b.Appearance.BackColor
-                AddHandler btn.Click, Sub(s, e) PerformButtonClick(b)
+                AddHandler btn.Click, Sub(s, e) If b.Enabled AndAlso Enabled Then RaiseEvent ButtonClick(Me, New ButtonPressedEventArgs(b))
                 mPanel.Controls.Add(btn)
             Next
             mPanel.ResumeLayout()
-        End Sub
-
-        ''' <summary>Raises ButtonClick for the button, as a click on it does.</summary>
-        Public Sub PerformButtonClick(ByVal button As EditorButton)
-            If button Is Nothing OrElse Not button.Enabled OrElse Not Enabled Then Return
-            RaiseEvent ButtonClick(Me, New ButtonPressedEventArgs(button))
         End Sub
     End Class
 
@@ -540,15 +526,6 @@ Namespace DevExpress.XtraEditors
             Return New RepositoryItemDateEdit
         End Function
 
-        Public Property DateTime As Date
-            Get
-                Return If(TypeOf EditValue Is Date, CDate(EditValue), Date.MinValue)
-            End Get
-            Set(ByVal value As Date)
-                EditValue = value
-            End Set
-        End Property
-
         Protected Overrides Function FormatValue(ByVal value As Object) As String
             If TypeOf value Is Date Then Return DirectCast(value, Date).ToShortDateString()
             Return MyBase.FormatValue(value)
@@ -560,16 +537,6 @@ Namespace DevExpress.XtraEditors
             Return Nothing
         End Function
     End Class
-
-    Public Enum ButtonStyle
-        [Default]
-        Simple
-        Flat
-        HotFlat
-        UltraFlat
-        Style3D
-        Office2003
-    End Enum
 
     ''' <summary>A push button with a tool tip.</summary>
     Public Class SimpleButton

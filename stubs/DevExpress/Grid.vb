@@ -41,7 +41,6 @@ Namespace DevExpress.XtraGrid
         Greater
         GreaterOrEqual
         LessOrEqual
-        Expression
     End Enum
 
     ''' <summary>An appearance applied to the cells (or whole rows) whose Column value meets Condition against Value1 (and Value2).</summary>
@@ -224,11 +223,6 @@ Namespace DevExpress.XtraGrid
             If mMainView IsNot Nothing Then mMainView.RaiseDoubleClick(e)
         End Sub
 
-        Protected Overrides Sub OnClick(ByVal e As EventArgs)
-            MyBase.OnClick(e)
-            If mMainView IsNot Nothing Then mMainView.RaiseClick(e)
-        End Sub
-
         Protected Overrides Sub OnContextMenuStripChanged(ByVal e As EventArgs)
             MyBase.OnContextMenuStripChanged(e)
             Grid.ContextMenuStrip = ContextMenuStrip
@@ -266,7 +260,6 @@ Namespace DevExpress.XtraGrid.Columns
     Public Enum FixedStyle
         None
         Left
-        Right
     End Enum
 
     Public Class OptionsColumn
@@ -393,10 +386,6 @@ Namespace DevExpress.XtraGrid.Columns
             Return c
         End Function
 
-        Public Function ColumnByFieldName(ByVal fieldName As String) As GridColumn
-            Return Item(fieldName)
-        End Function
-
         Protected Overrides Sub InsertItem(ByVal index As Integer, ByVal item As GridColumn)
             MyBase.InsertItem(index, item)
             item.View = View
@@ -426,7 +415,6 @@ Namespace DevExpress.XtraGrid.Views.Base
 
         Private mGrid As GridControl
         Public Event DoubleClick(ByVal sender As Object, ByVal e As EventArgs)
-        Public Event Click(ByVal sender As Object, ByVal e As EventArgs)
         Public Event DataSourceChanged(ByVal sender As Object, ByVal e As EventArgs)
 
         Public Property Name As String = ""
@@ -444,9 +432,6 @@ Namespace DevExpress.XtraGrid.Views.Base
 
         Friend Sub RaiseDoubleClick(ByVal e As EventArgs)
             RaiseEvent DoubleClick(Me, e)
-        End Sub
-        Friend Sub RaiseClick(ByVal e As EventArgs)
-            RaiseEvent Click(Me, e)
         End Sub
         Protected Sub RaiseDataSourceChanged()
             RaiseEvent DataSourceChanged(Me, EventArgs.Empty)
@@ -677,10 +662,6 @@ Namespace DevExpress.XtraGrid.Views.Base
             RowChanged(rowHandle)
         End Sub
 
-        Public Sub SetRowCellValue(ByVal rowHandle As Integer, ByVal column As GridColumn, ByVal value As Object)
-            If column IsNot Nothing Then SetRowCellValue(rowHandle, column.FieldName, value)
-        End Sub
-
         Protected Overridable Sub RowChanged(ByVal rowHandle As Integer)
         End Sub
 
@@ -796,21 +777,16 @@ Namespace DevExpress.XtraGrid.Views.Grid
         None
         CellFocus
         RowFocus
-        RowFullFocus
     End Enum
 
     Public Enum GroupFooterShowMode
         Hidden
-        VisibleIfExpanded
-        VisibleAlways
     End Enum
 
     Public Enum GridMenuType
         User
         Column
-        Group
         Row
-        Summary
     End Enum
 
     Public Class GridOptionsBehavior
@@ -855,7 +831,6 @@ Namespace DevExpress.XtraGrid.Views.Grid
     Public Class GridViewAppearances
         Public ReadOnly Property Row As New AppearanceObject
         Public ReadOnly Property FocusedCell As New AppearanceObject
-        Public ReadOnly Property FocusedRow As New AppearanceObject
     End Class
 
     Public Class ColumnHeaderCustomDrawEventArgs
@@ -868,11 +843,6 @@ Namespace DevExpress.XtraGrid.Views.Grid
         Public ReadOnly Property Graphics As Graphics
         Public ReadOnly Property Column As GridColumn
         Public ReadOnly Property Info As Drawing.GridColumnInfoArgs
-        Public ReadOnly Property Bounds As Rectangle
-            Get
-                Return Info.Bounds
-            End Get
-        End Property
         Public Property Handled As Boolean
     End Class
 
@@ -911,30 +881,18 @@ Namespace DevExpress.XtraGrid.Views.Grid
         Public ReadOnly Property MenuType As GridMenuType
         Public ReadOnly Property Point As Point
         Public ReadOnly Property HitInfo As GridHitInfo
-        Public Property Allow As Boolean = True
-    End Class
-
-    Public Class FocusedRowChangedEventArgs
-        Inherits EventArgs
-        Public Sub New(ByVal prevFocusedRowHandle As Integer, ByVal focusedRowHandle As Integer)
-            Me.PrevFocusedRowHandle = prevFocusedRowHandle
-            Me.FocusedRowHandle = focusedRowHandle
-        End Sub
-        Public ReadOnly Property PrevFocusedRowHandle As Integer
-        Public ReadOnly Property FocusedRowHandle As Integer
     End Class
 
     ''' <summary>
     ''' The grid view: binds its grid's DataGridView to the data source's rows (re-sorted by SortInfo), builds a column per visible
     ''' GridColumn, formats cells (DisplayFormat, CustomColumnDisplayText, format conditions), tracks the focused and selected rows,
-    ''' sorts on a header click, raises its custom-draw, cell-editor and menu events, and keeps master rows' expanded state.
+    ''' sorts on a header click, and raises its custom-draw, cell-editor and menu events.
     ''' </summary>
     Public Class GridView
         Inherits ColumnView
 
         Private mFocused As Integer = GridControl.InvalidRowHandle
         Private mBinding As Boolean
-        Private ReadOnly mExpanded As New HashSet(Of Object)
         Private mHooked As DataGridView
 
         Public Event CustomColumnDisplayText(ByVal sender As Object, ByVal e As CustomColumnDisplayTextEventArgs)
@@ -942,7 +900,6 @@ Namespace DevExpress.XtraGrid.Views.Grid
         Public Event CustomDrawRowIndicator(ByVal sender As Object, ByVal e As RowIndicatorCustomDrawEventArgs)
         Public Event CustomRowCellEdit(ByVal sender As Object, ByVal e As CustomRowCellEditEventArgs)
         Public Event ShowGridMenu(ByVal sender As Object, ByVal e As GridMenuEventArgs)
-        Public Event FocusedRowChanged(ByVal sender As Object, ByVal e As FocusedRowChangedEventArgs)
         Public Event SelectionChanged(ByVal sender As Object, ByVal e As SelectionChangedEventArgs)
 
         Public Sub New()
@@ -976,7 +933,6 @@ Namespace DevExpress.XtraGrid.Views.Grid
 
         Friend Overrides Sub OnDataSourceChanged()
             ResolveSource()
-            mExpanded.Clear()
             If Columns.Count = 0 AndAlso mRows IsNot Nothing Then PopulateColumns() Else Bind()
             RaiseDataSourceChanged()
         End Sub
@@ -1149,10 +1105,7 @@ Namespace DevExpress.XtraGrid.Views.Grid
         Private Sub UpdateFocused()
             Dim g = Grid
             Dim now = If(g IsNot Nothing AndAlso g.CurrentCell IsNot Nothing, g.CurrentCell.RowIndex, If(RowCount > 0 AndAlso IsValidRowHandle(mFocused), mFocused, GridControl.InvalidRowHandle))
-            If now = mFocused Then Return
-            Dim prev = mFocused
             mFocused = now
-            RaiseEvent FocusedRowChanged(Me, New FocusedRowChangedEventArgs(prev, now))
         End Sub
 
         Private Sub SetCurrentRow(ByVal g As DataGridView, ByVal rowHandle As Integer)
@@ -1317,20 +1270,11 @@ Namespace DevExpress.XtraGrid.Views.Grid
             SetMasterRowExpanded(rowHandle, "", expand)
         End Sub
 
-        ''' <summary>Records the expanded state of a master row's detail (the details themselves are not drawn here).</summary>
+        ''' <summary>Expands a master row's detail: the details are not drawn here, so nothing changes.</summary>
         Public Sub SetMasterRowExpanded(ByVal rowHandle As Integer, ByVal relationName As String, ByVal expand As Boolean)
-            Dim row = GetRow(rowHandle)
-            If row Is Nothing Then Return
-            If expand Then mExpanded.Add(row) Else mExpanded.Remove(row)
         End Sub
 
-        Public Function GetMasterRowExpanded(ByVal rowHandle As Integer) As Boolean
-            Dim row = GetRow(rowHandle)
-            Return row IsNot Nothing AndAlso mExpanded.Contains(row)
-        End Function
-
         Public Sub CollapseAllDetails()
-            mExpanded.Clear()
         End Sub
 
         ''' <summary>What is at a point of the grid: a row (and column), a column header, or nothing.</summary>

@@ -165,7 +165,6 @@ Namespace DevExpress.XtraTabbedMdi
     ''' <summary>The tab of one MDI child.</summary>
     Public Class XtraMdiTabPage
         Private mImage As Image
-        Private mText As String = ""
         Friend Manager As XtraTabbedMdiManager
         Friend Bounds As Rectangle
 

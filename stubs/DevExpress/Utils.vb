@@ -20,7 +20,6 @@ Namespace DevExpress.Utils
         [Default]
         Near
         Center
-        Far
     End Enum
 
     ''' <summary>A key combination shown next to an editor button (stored only).</summary>
