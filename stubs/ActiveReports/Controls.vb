@@ -61,7 +61,6 @@ Namespace DataDynamics.ActiveReports
         Public Property Width As Single
         Public Property Height As Single
         Public Property Visible As Boolean = True
-        Public Property Tag As Object
         Public Property DataField As String = ""
         Friend Section As Section
 

@@ -20,7 +20,7 @@ Namespace DataDynamics.ActiveReports
         End Sub
 
         ' ---- layout ----
-        Private Shared ReadOnly _skip As String() = {"Site", "Container", "Report", "ImageData", "Image", "Controls", "Type", "Font", "Tag", "Size"}
+        Private Shared ReadOnly _skip As String() = {"Site", "Container", "Report", "ImageData", "Image", "Controls", "Type", "Font", "Size"}
 
         Private Shared Function SimpleProperties(ByVal o As Object) As IEnumerable(Of PropertyDescriptor)
             Return TypeDescriptor.GetProperties(o).Cast(Of PropertyDescriptor)().

@@ -68,7 +68,6 @@ Namespace DataDynamics.ActiveReports
         Public Property CanShrink As Boolean
         Public Property KeepTogether As Boolean
         Public Property NewPage As NewPage = NewPage.None
-        Public Property Tag As Object
         Public ReadOnly Property Controls As ControlCollection
         Friend Report As ActiveReport
 

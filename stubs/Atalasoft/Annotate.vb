@@ -164,7 +164,6 @@ Namespace Atalasoft.Annotate.UI
         ''' <summary>Clockwise turn of the contents in degrees, about the centre.</summary>
         Public Property Rotation As Single
         Public Property Name As String
-        Public Property Tag As Object
         Friend Parent As LayerAnnotation
 
         Public Property Bounds As RectangleF

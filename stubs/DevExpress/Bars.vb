@@ -239,7 +239,6 @@ Namespace DevExpress.XtraBars
         Public Property Name As String = ""
         Public Property MergeOrder As Integer
         Public Property MergeType As BarMenuMerge = BarMenuMerge.Add
-        Public Property Tag As Object
         Public Property ItemShortcut As BarShortcut
         Public Property Manager As BarManager
 

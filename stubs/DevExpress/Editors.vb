@@ -409,10 +409,6 @@ Namespace DevExpress.XtraEditors
         Public Function DoValidate() As Boolean
             Return mProps.Mask.IsMatch(Text)
         End Function
-
-        Protected Overrides Sub OnValidating(ByVal e As CancelEventArgs)
-            MyBase.OnValidating(e)
-        End Sub
     End Class
 
     ''' <summary>A text editor with buttons at its right edge; a click raises ButtonClick with the button.</summary>
