@@ -7,27 +7,13 @@ Namespace Infragistics.Win.UltraWinToolbars
     Public Class ToolBase
         Public Property Key As String = ""
         Public Property IsActiveTool As Boolean
-
-        Public Sub New(key As String)
-            Me.Key = key
-        End Sub
     End Class
 
     ''' <summary>Arguments of a tool click: the tool clicked.</summary>
     Public Class ToolClickEventArgs
         Inherits EventArgs
 
-        Private ReadOnly _tool As ToolBase
-
-        Public Sub New(tool As ToolBase)
-            _tool = tool
-        End Sub
-
         Public ReadOnly Property Tool As ToolBase
-            Get
-                Return _tool
-            End Get
-        End Property
     End Class
 
 End Namespace

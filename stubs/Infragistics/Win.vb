@@ -29,14 +29,6 @@ Namespace Infragistics.Win
         Public Property DataValue As Object
         Public Property Tag As Object
 
-        Public Sub New()
-        End Sub
-
-        Public Sub New(dataValue As Object, displayText As String)
-            Me.DataValue = dataValue
-            Me.DisplayText = displayText
-        End Sub
-
         Public Overrides Function ToString() As String
             If Not String.IsNullOrEmpty(DisplayText) Then Return DisplayText
             If DataValue Is Nothing Then Return ""
