@@ -1,10 +1,9 @@
 ' Stand-in for Microsoft.VisualBasic.PowerPacks' DataRepeater: the title window's liens list, written
 ' from the calls in DocuPro. For each item of its DataSource it shows a copy of its ItemTemplate: the
 ' template's controls are cloned with their designer properties, their data bindings (bound to that
-' item instead of the list) and the event handlers the form attached to them. It raises ItemCloned
-' and DrawItem per item (DrawItem again when the item's data changes or on Refresh), DeletingItems
-' before the Delete key removes the current item, adds items with AddNew, and follows the data
-' source's changes and current position.
+' item instead of the list) and the event handlers the form attached to them. It raises DrawItem
+' per item (again when the item's data changes or on Refresh) and DeletingItems before the Delete
+' key removes the current item, and follows the data source's changes and current position.
 Imports System.Collections
 Imports System.Collections.Specialized
 Imports System.Reflection
@@ -68,7 +67,7 @@ Namespace Microsoft.VisualBasic.PowerPacks
         End Sub
     End Class
 
-    ''' <summary>Arguments naming one item: ItemCloned and DrawItem.</summary>
+    ''' <summary>Arguments naming one item: DrawItem.</summary>
     Public Class DataRepeaterItemEventArgs
         Inherits EventArgs
 
@@ -85,29 +84,9 @@ Namespace Microsoft.VisualBasic.PowerPacks
         End Property
     End Class
 
-    ''' <summary>Arguments of DeletingItems: the first index and count of the items; Cancel keeps them.</summary>
+    ''' <summary>Arguments of DeletingItems: Cancel keeps the items.</summary>
     Public Class DataRepeaterAddRemoveItemsCancelEventArgs
         Inherits CancelEventArgs
-
-        Private ReadOnly _index As Integer
-        Private ReadOnly _count As Integer
-
-        Public Sub New(index As Integer, count As Integer)
-            _index = index
-            _count = count
-        End Sub
-
-        Public ReadOnly Property ItemIndex As Integer
-            Get
-                Return _index
-            End Get
-        End Property
-
-        Public ReadOnly Property ItemCount As Integer
-            Get
-                Return _count
-            End Get
-        End Property
     End Class
 
     ''' <summary>
@@ -127,8 +106,6 @@ Namespace Microsoft.VisualBasic.PowerPacks
         Private _building As Boolean
         Private _refreshing As Boolean
 
-        ''' <summary>Raised when an item's copy of the template has been made and bound.</summary>
-        Public Event ItemCloned As EventHandler(Of DataRepeaterItemEventArgs)
         ''' <summary>Raised when an item is shown and whenever its data changes.</summary>
         Public Event DrawItem As EventHandler(Of DataRepeaterItemEventArgs)
         ''' <summary>Raised before items are removed by the user; Cancel keeps them.</summary>
@@ -203,18 +180,6 @@ Namespace Microsoft.VisualBasic.PowerPacks
             End Get
         End Property
 
-        ''' <summary>Adds a new item to the data source and makes it current.</summary>
-        Public Sub AddNew()
-            If _source Is Nothing Then Throw New InvalidOperationException("The DataRepeater has no DataSource.")
-            _source.AddNew()
-            If _items.Count <> _source.Count Then Rebuild()
-            If _items.Count > 0 Then
-                CurrentItemIndex = _items.Count - 1
-                ScrollControlIntoView(CurrentItem)
-                CurrentItem.SelectNextControl(CurrentItem, True, True, True, False)
-            End If
-        End Sub
-
         ' ---- items ----
 
         Private Function DataItems() As IList
@@ -245,9 +210,6 @@ Namespace Microsoft.VisualBasic.PowerPacks
             End Try
             ' Every item exists before any is drawn, so CurrentItem is there for the handlers.
             For Each item As DataRepeaterItem In _items
-                Cloned(item)
-            Next
-            For Each item As DataRepeaterItem In _items
                 OnDrawItem(New DataRepeaterItemEventArgs(item))
             Next
         End Sub
@@ -266,7 +228,6 @@ Namespace Microsoft.VisualBasic.PowerPacks
             Finally
                 _building = False
             End Try
-            Cloned(item)
             OnDrawItem(New DataRepeaterItemEventArgs(item))
         End Sub
 
@@ -317,10 +278,6 @@ Namespace Microsoft.VisualBasic.PowerPacks
             Watch(item)
             Return item
         End Function
-
-        Private Sub Cloned(item As DataRepeaterItem)
-            OnItemCloned(New DataRepeaterItemEventArgs(item))
-        End Sub
 
         Private Function CloneControl(original As Control, dataItem As Object, pairs As List(Of KeyValuePair(Of Control, Control))) As Control
             Dim copy As Control = DirectCast(Activator.CreateInstance(original.GetType()), Control)
@@ -565,7 +522,7 @@ Namespace Microsoft.VisualBasic.PowerPacks
         Private Sub DeleteItem(index As Integer)
             If _source Is Nothing OrElse index < 0 OrElse index >= _items.Count Then Return
             CurrentItemIndex = index
-            Dim args As New DataRepeaterAddRemoveItemsCancelEventArgs(index, 1)
+            Dim args As New DataRepeaterAddRemoveItemsCancelEventArgs
             OnDeletingItems(args)
             If args.Cancel Then Return
             _source.RemoveAt(index)
@@ -599,10 +556,6 @@ Namespace Microsoft.VisualBasic.PowerPacks
                 OnDrawItem(New DataRepeaterItemEventArgs(item))
             Next
             MyBase.Refresh()
-        End Sub
-
-        Protected Overridable Sub OnItemCloned(e As DataRepeaterItemEventArgs)
-            RaiseEvent ItemCloned(Me, e)
         End Sub
 
         Protected Overridable Sub OnDrawItem(e As DataRepeaterItemEventArgs)
