@@ -11,13 +11,6 @@ Namespace Telerik.Windows
     ''' <summary>Routed event data of the Telerik controls (RadMaskedTextBox.ValueChanged).</summary>
     Public Class RadRoutedEventArgs
         Inherits RoutedEventArgs
-
-        Public Sub New()
-        End Sub
-
-        Public Sub New(routedEvent As RoutedEvent, source As Object)
-            MyBase.New(routedEvent, source)
-        End Sub
     End Class
 
 End Namespace
@@ -61,9 +54,6 @@ Namespace Telerik.Windows.Controls
                                         New FrameworkPropertyMetadata(Nothing, FrameworkPropertyMetadataOptions.BindsTwoWayByDefault, AddressOf OnValueChanged))
 
         Public Event ValueChanged As EventHandler(Of RadRoutedEventArgs)
-
-        Public Property Mask As String
-        Public Property MaskType As String
 
         Public Property Value As Object
             Get

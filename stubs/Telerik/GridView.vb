@@ -165,10 +165,6 @@ Namespace Telerik.Windows.Controls
     Public Class GridViewAutoGeneratingColumnEventArgs
         Inherits RadRoutedEventArgs
 
-        Public Sub New(column As GridViewColumn)
-            Me.Column = column
-        End Sub
-
         Public Property Column As GridViewColumn
         Public Property Cancel As Boolean
     End Class
@@ -277,10 +273,6 @@ Namespace Telerik.Windows.Controls.GridView
 
     Public Class RowLoadedEventArgs
         Inherits EventArgs
-
-        Public Sub New(row As GridViewRowItem)
-            Me.Row = row
-        End Sub
 
         Public ReadOnly Property Row As GridViewRowItem
     End Class
