@@ -14,22 +14,13 @@ Namespace System.Windows.Media
     End Class
 
     ''' <summary>
-    ''' The alert sound player. Inert: Open remembers the file, Play plays nothing.
+    ''' The alert sound player. Inert: Open rewinds, Play plays nothing.
     ''' </summary>
     Public Class MediaPlayer
 
-        Private _source As Uri
-
         Public Sub Open(source As Uri)
-            _source = source
             Position = TimeSpan.Zero
         End Sub
-
-        Public ReadOnly Property Source As Uri
-            Get
-                Return _source
-            End Get
-        End Property
 
         Public Property Position As TimeSpan
 
@@ -69,15 +60,12 @@ Namespace System.Windows
     End Class
 
     Public Enum TextWrapping
-        WrapWithOverflow
-        NoWrap
-        Wrap
+        NoWrap = 1
     End Enum
 
     Public Enum TextTrimming
         None
         CharacterEllipsis
-        WordEllipsis
     End Enum
 
     ''' <summary>Names a routed event; nothing is routed here.</summary>
@@ -94,13 +82,7 @@ Namespace System.Windows
             Me.RoutedEvent = routedEvent
         End Sub
 
-        Public Sub New(routedEvent As RoutedEvent, source As Object)
-            Me.RoutedEvent = routedEvent
-            Me.Source = source
-        End Sub
-
         Public Property RoutedEvent As RoutedEvent
-        Public Property Source As Object
         Public Property Handled As Boolean
     End Class
 

@@ -129,9 +129,6 @@ Namespace System.Windows.Controls
 
     Public Class Control
         Inherits FrameworkElement
-
-        Public Property Foreground As System.Windows.Media.Brush
-        Public Property Background As System.Windows.Media.Brush
     End Class
 
     ''' <summary>The children of a panel; kept in order, shown nowhere.</summary>
@@ -145,25 +142,9 @@ Namespace System.Windows.Controls
             Return _items.Count - 1
         End Function
 
-        Public Sub Remove(element As UIElement)
-            _items.Remove(element)
-        End Sub
-
         Public Sub Clear()
             _items.Clear()
         End Sub
-
-        Public ReadOnly Property Count As Integer
-            Get
-                Return _items.Count
-            End Get
-        End Property
-
-        Default Public ReadOnly Property Item(index As Integer) As UIElement
-            Get
-                Return _items(index)
-            End Get
-        End Property
 
         Public Function GetEnumerator() As Collections.IEnumerator Implements Collections.IEnumerable.GetEnumerator
             Return _items.GetEnumerator()
@@ -186,8 +167,6 @@ Namespace System.Windows.Controls
 
     Public Class Decorator
         Inherits FrameworkElement
-
-        Public Property Child As UIElement
     End Class
 
     Public Class Border
@@ -218,8 +197,6 @@ Namespace System.Windows.Controls
 
     Public Class HeaderedContentControl
         Inherits ContentControl
-
-        Public Property Header As Object
     End Class
 
     Public Class ToolTip
@@ -274,12 +251,6 @@ Namespace System.Windows.Controls
         Public ReadOnly Property RemovedItems As Collections.IList
     End Class
 
-    Public Enum SelectionMode
-        [Single]
-        Multiple
-        Extended
-    End Enum
-
     Public Delegate Sub SelectionChangedEventHandler(sender As Object, e As SelectionChangedEventArgs)
 
     Public Class ContentControl
@@ -320,7 +291,6 @@ Namespace System.Windows.Controls.Primitives
 
         Public Property IsChecked As Boolean? = False
         Public Event Checked As RoutedEventHandler
-        Public Event Unchecked As RoutedEventHandler
     End Class
 
     Public MustInherit Class TextBoxBase
@@ -420,8 +390,6 @@ Namespace System.Windows.Shapes
 
     Public MustInherit Class Shape
         Inherits FrameworkElement
-
-        Public Property Fill As System.Windows.Media.Brush
     End Class
 
     Public Class Rectangle
