@@ -52,13 +52,7 @@ Namespace Atalasoft.Annotate
     End Class
 
     Public Class LineData
-        Public Property Outline As AnnotationPen
-        Public Property StartPoint As PointF
-        Public Property EndPoint As PointF
         Public Sub New(outline As AnnotationPen, startPoint As PointF, endPoint As PointF)
-            Me.Outline = outline
-            Me.StartPoint = startPoint
-            Me.EndPoint = endPoint
         End Sub
     End Class
 

@@ -69,8 +69,6 @@ Namespace Atalasoft.Imaging.Codec
         Public Property Width As Integer
         Public Property Height As Integer
         Public Property PixelFormat As PixelFormat
-        Public Property FrameCount As Integer
-        Public Property Resolution As Dpi
     End Class
 
     ''' <summary>Reads images: TIFF through the TIFF codec, BMP/PNG/JPEG/GIF through GDI+.</summary>
@@ -86,9 +84,7 @@ Namespace Atalasoft.Imaging.Codec
             Dim ms = AsMemory(stream)
             Using bmp = Decode(ms, 0)
                 Return New ImageInfo With {.Width = bmp.Width, .Height = bmp.Height,
-                    .PixelFormat = AtalaImage.FromGdi(bmp.PixelFormat),
-                    .Resolution = New Dpi(bmp.HorizontalResolution, bmp.VerticalResolution),
-                    .FrameCount = Frames(ms)}
+                    .PixelFormat = AtalaImage.FromGdi(bmp.PixelFormat)}
             End Using
         End Function
 
@@ -312,11 +308,9 @@ Namespace Atalasoft.Imaging.Codec.Pdf
     ''' <summary>The pages of one image source to be written into a PDF.</summary>
     Public Class PdfImage
         Friend ReadOnly Pages As New List(Of Bitmap)
-        Public Property Compression As PdfCompressionType
 
         ''' <summary>Reads the given frame of the stream, or every frame when frame is -1.</summary>
         Public Sub New(stream As Stream, frame As Integer, compression As PdfCompressionType)
-            Me.Compression = compression
             Dim ms = RegisteredDecoders.AsMemory(stream)
             If frame < 0 Then
                 For i As Integer = 0 To RegisteredDecoders.Frames(ms) - 1

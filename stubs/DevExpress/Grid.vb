@@ -783,12 +783,6 @@ Namespace DevExpress.XtraGrid.Views.Grid
         Hidden
     End Enum
 
-    Public Enum GridMenuType
-        User
-        Column
-        Row
-    End Enum
-
     Public Class GridOptionsBehavior
         Public Property Editable As Boolean = True
         Public Property KeepFocusedRowOnUpdate As Boolean = True
@@ -873,14 +867,10 @@ Namespace DevExpress.XtraGrid.Views.Grid
 
     Public Class GridMenuEventArgs
         Inherits EventArgs
-        Public Sub New(ByVal menuType As GridMenuType, ByVal point As Point, ByVal hitInfo As GridHitInfo)
-            Me.MenuType = menuType
+        Public Sub New(ByVal point As Point)
             Me.Point = point
-            Me.HitInfo = hitInfo
         End Sub
-        Public ReadOnly Property MenuType As GridMenuType
         Public ReadOnly Property Point As Point
-        Public ReadOnly Property HitInfo As GridHitInfo
     End Class
 
     ''' <summary>
@@ -1277,9 +1267,9 @@ Namespace DevExpress.XtraGrid.Views.Grid
         Public Sub CollapseAllDetails()
         End Sub
 
-        ''' <summary>What is at a point of the grid: a row (and column), a column header, or nothing.</summary>
+        ''' <summary>What is at a point of the grid: a row, or nothing.</summary>
         Public Function CalcHitInfo(ByVal pt As Point) As GridHitInfo
-            Dim info As New GridHitInfo With {.HitPoint = pt}
+            Dim info As New GridHitInfo
             Dim g = Grid
             If g Is Nothing Then Return info
             Dim h = g.HitTest(pt.X, pt.Y)
@@ -1287,18 +1277,12 @@ Namespace DevExpress.XtraGrid.Views.Grid
                 info.RowHandle = h.RowIndex
                 info.InRow = True
             End If
-            If h.ColumnIndex >= 0 Then
-                info.Column = TryCast(g.Columns(h.ColumnIndex).Tag, GridColumn)
-                info.InColumn = (h.Type = DataGridViewHitTestType.ColumnHeader)
-            End If
             Return info
         End Function
 
         Private Sub Grid_MouseDown(ByVal sender As Object, ByVal e As MouseEventArgs)
             If e.Button <> MouseButtons.Right Then Return
-            Dim info = CalcHitInfo(e.Location)
-            Dim kind = If(info.InRow, GridMenuType.Row, If(info.InColumn, GridMenuType.Column, GridMenuType.User))
-            RaiseEvent ShowGridMenu(Me, New GridMenuEventArgs(kind, e.Location, info))
+            RaiseEvent ShowGridMenu(Me, New GridMenuEventArgs(e.Location))
         End Sub
 
         Private Sub Grid_ColumnHeaderMouseClick(ByVal sender As Object, ByVal e As DataGridViewCellMouseEventArgs)
@@ -1396,10 +1380,7 @@ End Namespace
 Namespace DevExpress.XtraGrid.Views.Grid.ViewInfo
     ''' <summary>What lies at a point of a grid view.</summary>
     Public Class GridHitInfo
-        Public Property HitPoint As Point
         Public Property InRow As Boolean
-        Public Property InColumn As Boolean
         Public Property RowHandle As Integer = GridControl.InvalidRowHandle
-        Public Property Column As GridColumn
     End Class
 End Namespace
