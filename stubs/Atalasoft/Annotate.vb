@@ -52,20 +52,12 @@ Namespace Atalasoft.Annotate
     End Class
 
     Public Class LineData
-        Public Property Outline As AnnotationPen
-        Public Property StartPoint As PointF
-        Public Property EndPoint As PointF
         Public Sub New(outline As AnnotationPen, startPoint As PointF, endPoint As PointF)
-            Me.Outline = outline
-            Me.StartPoint = startPoint
-            Me.EndPoint = endPoint
         End Sub
     End Class
 
     Public Class PolygonData
         Public ReadOnly Property Points As New List(Of PointF)
-        Public Property Fill As AnnotationBrush
-        Public Property Outline As AnnotationPen = New AnnotationPen(Color.Black)
     End Class
 
     ''' <summary>Clockwise turns of a page with its annotations.</summary>
@@ -77,7 +69,6 @@ Namespace Atalasoft.Annotate
 
     Public Enum AnnotationDataFormat
         Xmp
-        Xml
     End Enum
 
     Public Class AnnotationEventArgs
@@ -167,7 +158,6 @@ Namespace Atalasoft.Annotate.UI
         ''' <summary>Clockwise turn of the contents in degrees, about the centre.</summary>
         Public Property Rotation As Single
         Public Property Name As String
-        Public Property Tag As Object
         Friend Parent As LayerAnnotation
 
         Public Property Bounds As RectangleF
