@@ -95,7 +95,7 @@ Public Class NotificationConnection
     ''' </summary>
     Friend Shared Function IsConnectionFailure(ByVal ex As Exception) As Boolean
         Return TypeOf ex Is System.ServiceModel.CommunicationException OrElse TypeOf ex Is TimeoutException OrElse
-            TypeOf ex Is System.Net.Sockets.SocketException OrElse TypeOf ex Is ObjectDisposedException
+            TypeOf ex Is System.Net.Sockets.SocketException OrElse TypeOf ex Is System.IO.IOException OrElse TypeOf ex Is ObjectDisposedException
     End Function
 
     ''' <summary>

@@ -11,6 +11,10 @@ Imports Mono.Data.Sqlite
 Friend Module TestDatabase
 
     Friend Function Connect() As String
+        ' What the test before let go of is finalized now, on a quiet display: libgdiplus frees fonts
+        ' unsafely when the finalizer thread does it while the program draws text.
+        GC.Collect()
+        GC.WaitForPendingFinalizers()
         Dim folder As String = Path.Combine(Path.GetTempPath(), "docupro-test-" & Guid.NewGuid.ToString("N"))
         Directory.CreateDirectory(folder)
         Using c As New SqliteConnection("Data Source=" & Path.Combine(folder, "docupro.db"))
