@@ -2,8 +2,8 @@
 ''' Document check-out administration (Tools, right checkin_admin): lists the documents checked out
 ''' now (not checked in and not expired: document number, the holder's name, when it expires) and
 ''' checks in the selected ones, whoever holds them, by removing their DocumentCheckout rows as
-''' modMain.CheckInDoc does for the holder's own. The designer half also inherits Form; partial
-''' parts must name the same base.
+''' modMain.CheckInDoc does for the holder's own.
+''' The designer half also inherits Form; partial parts must name the same base.
 ''' </summary>
 Friend Class CheckOutAdminForm
     Inherits Form

@@ -2235,6 +2235,9 @@ Partial Public Class eVendor
 	End Sub
 End Class
 
+' Department stands in modMain, where frmOptions names it (modMain.Department), and VB also finds it
+' as Department; public like the other entities, so this part makes the module public.
+Partial Public Module modMain
 <Global.System.Data.Linq.Mapping.TableAttribute(Name:="dbo.Departments")>  _
 Partial Public Class Department
 	Implements System.ComponentModel.INotifyPropertyChanging, System.ComponentModel.INotifyPropertyChanged
@@ -2487,6 +2490,7 @@ Partial Public Class Department
 		End If
 	End Sub
 End Class
+End Module
 
 <Global.System.Data.Linq.Mapping.TableAttribute(Name:="dbo.Users")>  _
 Partial Public Class User

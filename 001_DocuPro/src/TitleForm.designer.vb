@@ -1401,7 +1401,7 @@ Partial Class TitleForm
         'VinInspectionCheckBox
         '
         Me.VinInspectionCheckBox.AutoSize = True
-        Me.VinInspectionCheckBox.DataBindings.Add(New System.Windows.Forms.Binding("Checked", Me.TitleBinding, "VinInspect", True, System.Windows.Forms.DataSourceUpdateMode.OnPropertyChanged, False))
+        Me.VinInspectionCheckBox.DataBindings.Add(New System.Windows.Forms.Binding("Checked", Me.TitleBinding, "VinInspect", True, System.Windows.Forms.DataSourceUpdateMode.OnPropertyChanged, "0"))
         Me.LockStateManager.SetFormStateOptions(Me.VinInspectionCheckBox, True)
         Me.VinInspectionCheckBox.Location = New System.Drawing.Point(557, 226)
         Me.VinInspectionCheckBox.Name = "VinInspectionCheckBox"

@@ -366,7 +366,7 @@ Partial Public Class frmOptions
             SetCapsLockOn = SetCapsOnCheckBox.Checked
         End If
 
-        Dim d As Department
+        Dim d As modMain.Department
 
         ' An empty selection gives Nothing and leaves the stored drawer unchanged. A selected
         ' value that is not a CashDrawer makes DirectCast throw InvalidCastException.
@@ -374,7 +374,7 @@ Partial Public Class frmOptions
 
         If c IsNot Nothing Then SetOption("erecording_cash_drawer", c.CashDrawerID.ToString)
 
-        d = DirectCast(cboDepartments.SelectedValue, Department)
+        d = DirectCast(cboDepartments.SelectedValue, modMain.Department)
         If d IsNot Nothing Then SetOption("erecording_department", d.DeptID.ToString)
 
         ' If neither radio button is checked, the stored casing option is left as it was.

@@ -786,6 +786,14 @@ Partial Public Class frmReceipt
 			End If
 
 
+			If Not bSuspending And (Not bEditMode Or bSuspended) Then
+				' dbox holds the number read at the start. The condition matches the branch that
+				' read it, so dbox is never 0 here.
+				SetOption("next_receipt_number", CStr(CInt(dbox) + 1))
+			ElseIf bSuspending And Not bEditMode And (Not bEditMode Or bSuspended) Then
+				SetOption("next_receipt_tracking_number", CStr(CInt(iTrackingNum) + 1))
+			End If
+
 			If bEditMode And Not bSuspended Then
 				'#Log the added documents
 				For Each AddItem As EntryDetails In colAddedItems
@@ -834,15 +842,6 @@ Partial Public Class frmReceipt
 			' Nothing. After an exception, they still hold the open connection and the uncommitted
 			' transaction.
 			_transactionReference = Nothing
-			' The counters are written through the shared connection, so only once the save's own
-			' transaction has committed (SQLite lets one connection write at a time).
-			If Not bSuspending And (Not bEditMode Or bSuspended) Then
-				' dbox holds the number read at the start. The condition matches the branch that
-				' read it, so dbox is never 0 here.
-				SetOption("next_receipt_number", CStr(CInt(dbox) + 1))
-			ElseIf bSuspending And Not bEditMode And (Not bEditMode Or bSuspended) Then
-				SetOption("next_receipt_tracking_number", CStr(CInt(iTrackingNum) + 1))
-			End If
 			' The saved number is shown, which may be a tracking number or the "<-auto->"
 			' placeholder.
 			txtReceiptNumber.Text = sReceiptNumber

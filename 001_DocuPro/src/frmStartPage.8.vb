@@ -212,7 +212,7 @@ Partial Public Class frmStartPage
     End Sub
 
     Public Sub RefreshReceipts()
-        LoadReceipts(DocuPro.ReceiptSearchControl.ReceiptSearch.GetResults(ReceiptCriteria))
+        LoadReceipts(ReceiptSearch.GetResults(ReceiptCriteria))
     End Sub
 
     '---Get department list by user

@@ -269,7 +269,7 @@ Partial Module modMain
                     If details = "" Then
                         details = "Images processed through batch scanning."
                     End If
-                    LogEvent("Modified", details, EventItemType.Document, docID, con, trans)
+                    LogEvent("Modified", details, EventItemType.Document, docID)
                 Case 3 'DI Indexing
                 Case 4 'DI Validating
                     LogEvent("Validated", details, EventItemType.Document, docID, con, trans)

@@ -123,7 +123,7 @@ Namespace Global.System.Data.OleDb
             End If
 
             TSqlFunctions.ClearError()
-            Dim cmd As SqliteCommand = _connection.Inner.CreateCommand()
+            Dim cmd As SqliteCommand = _connection.Target.CreateCommand()
             cmd.CommandText = sql
             cmd.CommandTimeout = CommandTimeout
             If positional > 0 Then

@@ -2,6 +2,7 @@
 ' database, written from the calls in DocuPro. "Data Source" is the folder that holds the databases
 ' on this machine and "Initial Catalog" (or "Database") the database: <Data Source>/<Initial Catalog>.db.
 ' Provider, security and pooling keys are ignored.
+Imports System.Collections.Generic
 Imports System.Data.Common
 Imports System.IO
 Imports Mono.Data.Sqlite
@@ -88,6 +89,30 @@ Namespace Global.System.Data.OleDb
 
         Friend Property CurrentTransaction As OleDbTransaction
 
+        ' SQL Server locks rows where SQLite locks the file: a connection that writes while another
+        ' one holds a transaction on the same thread would wait for ever. Its commands and
+        ' transactions run inside that transaction instead, on the holder's SQLite connection.
+        Private Shared ReadOnly Holders As New List(Of OleDbConnection)
+        Private _holderThread As Integer
+
+        Friend ReadOnly Property Target As SqliteConnection
+            Get
+                If CurrentTransaction IsNot Nothing Then Return CurrentTransaction.Inner.Connection
+                SyncLock Holders
+                    For Each c As OleDbConnection In Holders
+                        If c IsNot Me AndAlso c._holderThread = Threading.Thread.CurrentThread.ManagedThreadId AndAlso c.FilePath = FilePath Then Return c.CurrentTransaction.Inner.Connection
+                    Next
+                End SyncLock
+                Return Inner
+            End Get
+        End Property
+
+        Friend Sub Release()
+            SyncLock Holders
+                Holders.Remove(Me)
+            End SyncLock
+        End Sub
+
         Public Overrides Sub Open()
             If _inner IsNot Nothing Then Throw New InvalidOperationException("The connection was not closed. The connection's current state is open.")
             Dim file As String = FilePath
@@ -140,7 +165,11 @@ Namespace Global.System.Data.OleDb
         Protected Overrides Function BeginDbTransaction(isolationLevel As IsolationLevel) As DbTransaction
             If CurrentTransaction IsNot Nothing Then Throw New InvalidOperationException("OleDbConnection does not support parallel transactions.")
             Try
-                CurrentTransaction = New OleDbTransaction(Me, Inner.BeginTransaction(), isolationLevel)
+                CurrentTransaction = New OleDbTransaction(Me, Target.BeginTransaction(), isolationLevel)
+                _holderThread = Threading.Thread.CurrentThread.ManagedThreadId
+                SyncLock Holders
+                    Holders.Add(Me)
+                End SyncLock
             Catch ex As SqliteException
                 Throw New OleDbException(ex.Message, ex)
             End Try
@@ -167,6 +196,12 @@ Namespace Global.System.Data.OleDb
         Private ReadOnly _connection As OleDbConnection
         Private _inner As SqliteTransaction
         Private ReadOnly _level As IsolationLevel
+
+        Friend ReadOnly Property Inner As SqliteTransaction
+            Get
+                Return _inner
+            End Get
+        End Property
 
         Friend Sub New(connection As OleDbConnection, inner As SqliteTransaction, level As IsolationLevel)
             _connection = connection
@@ -216,6 +251,7 @@ Namespace Global.System.Data.OleDb
             _inner.Dispose()
             _inner = Nothing
             If _connection.CurrentTransaction Is Me Then _connection.CurrentTransaction = Nothing
+            _connection.Release()
         End Sub
 
         Protected Overrides Sub Dispose(disposing As Boolean)

@@ -497,12 +497,13 @@ Namespace Global.CSA.Titles.Domain
             End Set
         End Property
 
-        Private _vinInspect As Boolean?
-        Public Property VinInspect As Boolean?
+        ' Not nullable: a title stored without the flag reads as not inspected.
+        Private _vinInspect As Boolean
+        Public Property VinInspect As Boolean
             Get
                 Return _vinInspect
             End Get
-            Set(value As Boolean?)
+            Set(value As Boolean)
                 _vinInspect = value
                 OnPropertyChanged("VinInspect")
             End Set
