@@ -8,8 +8,6 @@
 ' "<no label>" for none) and the options' default document label ("default_doc_label") and
 ' default return label ("default_return_label", for documents marked PrintReturnLabel).
 
-Imports System.Data.OleDb
-
 Public Class LabelController
 
     Private Const NoLabel As String = "<no label>"
@@ -48,7 +46,7 @@ Public Class LabelController
 
     ''' <summary>The department's name, or "" for an unknown id.</summary>
     Public Shared Function GetDepartmentNameByDeptId(ByVal deptID As Integer) As String
-        Dim dt = Query("SELECT DeptName FROM Departments WHERE DeptID = ?", deptID)
+        Dim dt = AdminDb.Table("SELECT DeptName FROM Departments WHERE DeptID = ?", deptID)
         If dt.Rows.Count = 0 Then Return ""
         Return dt.Rows(0)("DeptName") & ""
     End Function
@@ -60,7 +58,7 @@ Public Class LabelController
     Public Shared Function GetUserDefinedLabelDefinitions() As List(Of LabelContract)
         Dim defaultName As String = GetFileNameFromPath(GetOption("default_doc_label"), True)
         Dim list As New List(Of LabelContract)
-        For Each r As DataRow In Query("SELECT DefinitionID, DisplayName, FileName FROM LabelDefinitions ORDER BY DisplayName").Rows
+        For Each r As DataRow In AdminDb.Table("SELECT DefinitionID, DisplayName, FileName FROM LabelDefinitions ORDER BY DisplayName").Rows
             Dim c = NewContract(r)
             c.DefinitionIsDefault = defaultName <> "" AndAlso String.Equals(GetFileNameFromPath(c.FileName, True), defaultName, StringComparison.OrdinalIgnoreCase)
             list.Add(c)
@@ -75,7 +73,7 @@ Public Class LabelController
     ''' PrintReturnLabel as well.
     ''' </summary>
     Public Shared Function GetForCurrentReceipt(ByVal docID As Integer) As List(Of LabelContract)
-        Dim doc = Query("SELECT Documents.DepartmentID, Documents.PrintReturnLabel, Documents.eRecorded, DocInstruments.InstrumentID FROM Documents LEFT JOIN DocInstruments ON DocInstruments.DocID = Documents.DocID AND DocInstruments.IsPrimary = 1 WHERE Documents.DocID = ?", docID)
+        Dim doc = AdminDb.Table("SELECT Documents.DepartmentID, Documents.PrintReturnLabel, Documents.eRecorded, DocInstruments.InstrumentID FROM Documents LEFT JOIN DocInstruments ON DocInstruments.DocID = Documents.DocID AND DocInstruments.IsPrimary = 1 WHERE Documents.DocID = ?", docID)
         If doc.Rows.Count = 0 Then Return New List(Of LabelContract)
         Dim instrumentID As Integer = Val(doc.Rows(0)("InstrumentID") & "")
         Dim deptID As Integer = Val(doc.Rows(0)("DepartmentID") & "")
@@ -85,11 +83,11 @@ Public Class LabelController
         ' naming an input this receipt lacks still evaluates.
         Dim inputs As New Dictionary(Of String, String)(StringComparer.OrdinalIgnoreCase)
         Dim types As New Dictionary(Of String, String)(StringComparer.OrdinalIgnoreCase)
-        For Each r As DataRow In Query("SELECT Code, Type FROM FeeInputs").Rows
+        For Each r As DataRow In AdminDb.Table("SELECT Code, Type FROM FeeInputs").Rows
             Dim code As String = r("Code") & ""
             If code <> "" Then types(code) = r("Type") & "" : inputs(code) = FormatInput(r("Type") & "", "")
         Next
-        For Each r As DataRow In Query("SELECT FeeInputs.Code, ReceiptInputs.Value FROM ReceiptInputs INNER JOIN ReceiptItems ON ReceiptInputs.ReceiptItemID = ReceiptItems.ReceiptItemID INNER JOIN FeeInputs ON ReceiptInputs.FeeInputID = FeeInputs.FeeInputID WHERE ReceiptItems.DocID = ?", docID).Rows
+        For Each r As DataRow In AdminDb.Table("SELECT FeeInputs.Code, ReceiptInputs.Value FROM ReceiptInputs INNER JOIN ReceiptItems ON ReceiptInputs.ReceiptItemID = ReceiptItems.ReceiptItemID INNER JOIN FeeInputs ON ReceiptInputs.FeeInputID = FeeInputs.FeeInputID WHERE ReceiptItems.DocID = ?", docID).Rows
             Dim code As String = r("Code") & ""
             If code <> "" Then inputs(code) = FormatInput(types(code), r("Value") & "")
         Next
@@ -119,7 +117,7 @@ Public Class LabelController
         End If
         Dim deptID As Integer = 0
         If values.ContainsKey("[dept]") Then
-            Dim dt = Query("SELECT DeptID FROM Departments WHERE DeptName = ?", values("[dept]").Trim(""""c, "'"c))
+            Dim dt = AdminDb.Table("SELECT DeptID FROM Departments WHERE DeptName = ?", values("[dept]").Trim(""""c, "'"c))
             If dt.Rows.Count > 0 Then deptID = Val(dt.Rows(0)("DeptID") & "")
         End If
         Dim list = If(GetContracts(instrumentID, deptID, values), GetInstrumentDefaults(instrumentID, False))
@@ -143,7 +141,7 @@ Public Class LabelController
     ''' their conditions; Nothing when no contract names the instrument or any instrument.
     ''' </summary>
     Private Shared Function GetContracts(ByVal instrumentID As Integer, ByVal deptID As Integer, ByVal inputs As Dictionary(Of String, String)) As List(Of LabelContract)
-        Dim dt = Query("SELECT LabelContracts.ContractID, LabelContracts.DefinitionID, LabelContracts.InstrumentID, LabelContracts.DeptID, LabelContracts.PrinterType, LabelContracts.[Condition], LabelDefinitions.DisplayName, LabelDefinitions.FileName " &
+        Dim dt = AdminDb.Table("SELECT LabelContracts.ContractID, LabelContracts.DefinitionID, LabelContracts.InstrumentID, LabelContracts.DeptID, LabelContracts.PrinterType, LabelContracts.[Condition], LabelDefinitions.DisplayName, LabelDefinitions.FileName " &
                        "FROM LabelContracts INNER JOIN LabelDefinitions ON LabelContracts.DefinitionID = LabelDefinitions.DefinitionID " &
                        "WHERE LabelContracts.Active = 1 AND ISNULL(LabelContracts.InstrumentID, 0) IN (0, ?) ORDER BY LabelContracts.PrinterType, LabelContracts.ContractID", instrumentID)
         If dt.Rows.Count = 0 Then Return Nothing
@@ -160,7 +158,7 @@ Public Class LabelController
     ''' <summary>The older per-instrument settings: DocLabel (else the default document label), DocLabel2, and the default return label.</summary>
     Private Shared Function GetInstrumentDefaults(ByVal instrumentID As Integer, ByVal returnLabel As Boolean) As List(Of LabelContract)
         Dim list As New List(Of LabelContract)
-        Dim dt = Query("SELECT DocLabel, DocLabel2 FROM Instruments WHERE InstrumentID = ?", instrumentID)
+        Dim dt = AdminDb.Table("SELECT DocLabel, DocLabel2 FROM Instruments WHERE InstrumentID = ?", instrumentID)
         Dim first As String = If(dt.Rows.Count > 0, dt.Rows(0)("DocLabel") & "", "").Trim
         Dim second As String = If(dt.Rows.Count > 0, dt.Rows(0)("DocLabel2") & "", "").Trim
         If first = "" Then first = GetOption("default_doc_label") & ""
@@ -233,20 +231,6 @@ Public Class LabelController
     Private Shared Function IsTrue(ByVal value As Object) As Boolean
         If value Is Nothing OrElse IsDBNull(value) Then Return False
         Return ReceiptItemBinding.IsTrue(value.ToString)
-    End Function
-
-    Private Shared Function Query(ByVal sql As String, ByVal ParamArray values() As Object) As DataTable
-        Dim dt As New DataTable
-        Using cn As New OleDbConnection(DBConStr), cmd As New OleDbCommand(sql, cn)
-            For Each v In values
-                cmd.Parameters.AddWithValue("?", v)
-            Next
-            cn.Open()
-            Using r = cmd.ExecuteReader()
-                dt.Load(r)
-            End Using
-        End Using
-        Return dt
     End Function
 End Class
 

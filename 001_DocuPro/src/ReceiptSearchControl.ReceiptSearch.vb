@@ -28,15 +28,14 @@ Partial Class ReceiptSearchControl
                 con.Open()
 
                 Dim byId As New Dictionary(Of Integer, ReceiptSearchResults)
-                Using cmd As New OleDbCommand("SELECT Receipts.ReceiptID, Receipts.ReceiptNumber, Receipts.ReceiptDateTime, Receipts.Type," &
-                                              " Receipts.CustomerName, Receipts.Memo, Receipts.Void, Receipts.eRecorded," &
-                                              " CashDrawers.Name AS CashDrawerName, Users.UserName," &
-                                              " (SELECT SUM(ReceiptItems.ChargeTotal) FROM ReceiptItems WHERE ReceiptItems.ReceiptID = Receipts.ReceiptID) AS Fees," &
-                                              " (SELECT SUM(Transactions.Amount) FROM Transactions WHERE Transactions.ReceiptID = Receipts.ReceiptID" &
-                                              " AND ISNULL(Transactions.PaymentType, '') <> 'Charge' AND ISNULL(Transactions.TransactionType, '') <> 'Change'" &
-                                              " AND ISNULL(Transactions.Void, 0) = 0) AS Payment" &
-                                              ReceiptFrom & where.ToString & " ORDER BY Receipts.ReceiptDateTime DESC, Receipts.ReceiptID DESC", con)
-                    AddValues(cmd, values)
+                Using cmd = AdminDb.Command(con, Nothing, "SELECT Receipts.ReceiptID, Receipts.ReceiptNumber, Receipts.ReceiptDateTime, Receipts.Type," &
+                                                          " Receipts.CustomerName, Receipts.Memo, Receipts.Void, Receipts.eRecorded," &
+                                                          " CashDrawers.Name AS CashDrawerName, Users.UserName," &
+                                                          " (SELECT SUM(ReceiptItems.ChargeTotal) FROM ReceiptItems WHERE ReceiptItems.ReceiptID = Receipts.ReceiptID) AS Fees," &
+                                                          " (SELECT SUM(Transactions.Amount) FROM Transactions WHERE Transactions.ReceiptID = Receipts.ReceiptID" &
+                                                          " AND ISNULL(Transactions.PaymentType, '') <> 'Charge' AND ISNULL(Transactions.TransactionType, '') <> 'Change'" &
+                                                          " AND ISNULL(Transactions.Void, 0) = 0) AS Payment" &
+                                                          ReceiptFrom & where.ToString & " ORDER BY Receipts.ReceiptDateTime DESC, Receipts.ReceiptID DESC", values.ToArray)
                     Using dr As OleDbDataReader = cmd.ExecuteReader()
                         While dr.Read()
                             Dim r As New ReceiptSearchResults With {
@@ -61,17 +60,16 @@ Partial Class ReceiptSearchControl
                 If results.Count = 0 Then Return results
 
                 ' The lines of the same receipts, with each line's document, first grantor and grantee.
-                Using cmd As New OleDbCommand("SELECT ReceiptItems.ReceiptID, ReceiptItems.DocID, ReceiptItems.Description," &
-                                              " Documents.DocNumber, Instruments.Name AS InstrumentName, DocInstruments.Book, DocInstruments.Page," &
-                                              " Grantors.PartyName AS Grantor, Grantees.PartyName AS Grantee" &
-                                              " FROM ReceiptItems LEFT JOIN Documents ON ReceiptItems.DocID = Documents.DocID" &
-                                              " LEFT JOIN Instruments ON ReceiptItems.InstrumentID = Instruments.InstrumentID" &
-                                              " LEFT JOIN DocInstruments ON DocInstruments.DocID = ReceiptItems.DocID AND DocInstruments.IsPrimary = 1" &
-                                              " LEFT JOIN Parties AS Grantors ON Grantors.DocID = ReceiptItems.DocID AND Grantors.PartyType = 1 AND Grantors.SortOrder = 1" &
-                                              " LEFT JOIN Parties AS Grantees ON Grantees.DocID = ReceiptItems.DocID AND Grantees.PartyType = 2 AND Grantees.SortOrder = 1" &
-                                              " WHERE ReceiptItems.ReceiptID IN (SELECT Receipts.ReceiptID" & ReceiptFrom & where.ToString & ")" &
-                                              " ORDER BY ReceiptItems.ReceiptID, ReceiptItems.SortOrder, ReceiptItems.ReceiptItemID", con)
-                    AddValues(cmd, values)
+                Using cmd = AdminDb.Command(con, Nothing, "SELECT ReceiptItems.ReceiptID, ReceiptItems.DocID, ReceiptItems.Description," &
+                                                          " Documents.DocNumber, Instruments.Name AS InstrumentName, DocInstruments.Book, DocInstruments.Page," &
+                                                          " Grantors.PartyName AS Grantor, Grantees.PartyName AS Grantee" &
+                                                          " FROM ReceiptItems LEFT JOIN Documents ON ReceiptItems.DocID = Documents.DocID" &
+                                                          " LEFT JOIN Instruments ON ReceiptItems.InstrumentID = Instruments.InstrumentID" &
+                                                          " LEFT JOIN DocInstruments ON DocInstruments.DocID = ReceiptItems.DocID AND DocInstruments.IsPrimary = 1" &
+                                                          " LEFT JOIN Parties AS Grantors ON Grantors.DocID = ReceiptItems.DocID AND Grantors.PartyType = 1 AND Grantors.SortOrder = 1" &
+                                                          " LEFT JOIN Parties AS Grantees ON Grantees.DocID = ReceiptItems.DocID AND Grantees.PartyType = 2 AND Grantees.SortOrder = 1" &
+                                                          " WHERE ReceiptItems.ReceiptID IN (SELECT Receipts.ReceiptID" & ReceiptFrom & where.ToString & ")" &
+                                                          " ORDER BY ReceiptItems.ReceiptID, ReceiptItems.SortOrder, ReceiptItems.ReceiptItemID", values.ToArray)
                     Using dr As OleDbDataReader = cmd.ExecuteReader()
                         While dr.Read()
                             Dim receipt As ReceiptSearchResults = Nothing
@@ -196,12 +194,6 @@ Partial Class ReceiptSearchControl
                     Return "%" & text & "%"
             End Select
         End Function
-
-        Private Shared Sub AddValues(ByVal cmd As OleDbCommand, ByVal values As List(Of Object))
-            For i As Integer = 0 To values.Count - 1
-                cmd.Parameters.AddWithValue("@p" & i, values(i))
-            Next
-        End Sub
 
         Private Shared Function AsDate(ByVal value As Object) As Date?
             If value Is Nothing OrElse IsDBNull(value) Then Return Nothing

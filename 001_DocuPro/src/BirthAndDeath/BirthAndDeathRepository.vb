@@ -2,8 +2,8 @@
 ' BirthAndDeath table joined to the document each is recorded as. Search serves the start page's
 ' search bar and date views, GetBirthAndDeathByDocument the document window. Written from the calls
 ' in BirthDeathSearchControl and frmDocument. The rows are written by frmDocument.SaveBirthDeath.
-Imports System.Data.OleDb
 Imports System.Globalization
+Imports AdminDb = DocuPro.AdminDb
 Imports Tyler.BirthAndDeath.Enums
 
 Namespace Global.Tyler.BirthAndDeath.Data
@@ -98,15 +98,9 @@ Namespace Global.Tyler.BirthAndDeath.Data
 
         ''' <summary>An instrument by its ID, or Nothing.</summary>
         Friend Shared Function GetInstrument(instrumentID As Integer) As Domain.Instrument
-            Using con As OleDbConnection = DataManager.OpenConnection()
-                Using cmd As New OleDbCommand("SELECT InstrumentID, Name FROM Instruments WHERE InstrumentID = ?", con)
-                    cmd.Parameters.AddWithValue("@InstrumentID", instrumentID)
-                    Using rdr As OleDbDataReader = cmd.ExecuteReader()
-                        If Not rdr.Read() Then Return Nothing
-                        Return New Domain.Instrument With {.InstrumentID = CInt(rdr("InstrumentID")), .Name = rdr("Name") & ""}
-                    End Using
-                End Using
-            End Using
+            Dim dt = AdminDb.Table(DataManager.Connection(), Nothing, "SELECT InstrumentID, Name FROM Instruments WHERE InstrumentID = ?", instrumentID)
+            If dt.Rows.Count = 0 Then Return Nothing
+            Return New Domain.Instrument With {.InstrumentID = CInt(dt.Rows(0)("InstrumentID")), .Name = dt.Rows(0)("Name") & ""}
         End Function
 
         Private Shared Sub AddText(where As List(Of String), values As List(Of Object), column As String, text As String, how As StringSearchTypes)
@@ -142,45 +136,32 @@ Namespace Global.Tyler.BirthAndDeath.Data
         End Function
 
         Private Shared Function Read(sql As String, values As List(Of Object)) As List(Of Domain.BirthAndDeath)
-            Dim list As New List(Of Domain.BirthAndDeath)
-            Using con As OleDbConnection = DataManager.OpenConnection()
-                Using cmd As New OleDbCommand(sql, con)
-                    For i As Integer = 0 To values.Count - 1
-                        cmd.Parameters.AddWithValue("@p" & i, values(i))
-                    Next
-                    Using rdr As OleDbDataReader = cmd.ExecuteReader()
-                        While rdr.Read()
-                            list.Add(FromRow(rdr))
-                        End While
-                    End Using
-                End Using
-            End Using
-            Return list
+            Return AdminDb.Table(DataManager.Connection(), Nothing, sql, values.ToArray).Rows.Cast(Of DataRow).Select(AddressOf FromRow).ToList
         End Function
 
-        Private Shared Function FromRow(rdr As OleDbDataReader) As Domain.BirthAndDeath
+        Private Shared Function FromRow(row As DataRow) As Domain.BirthAndDeath
             Dim r As New Domain.BirthAndDeath()
-            r.BirthDeathID = CInt(rdr("BirthDeathID"))
-            r.Type = If(String.Equals(rdr("RecordType") & "", "Death", StringComparison.OrdinalIgnoreCase), Types.Death, Types.Birth)
-            r.Name = rdr("Name") & ""
-            r.Mother = rdr("Mother") & ""
-            r.Father = rdr("Father") & ""
-            r.Gender = rdr("Gender") & ""
-            r.SSN = rdr("Ssn") & ""
-            r.BirthDate = ToDate(rdr("BirthDate"))
-            r.DeathDate = ToDate(rdr("DeathDate"))
-            r.CityBirth = rdr("CityBirth") & ""
-            r.CountyBirth = rdr("CountyBirth") & ""
+            r.BirthDeathID = CInt(row("BirthDeathID"))
+            r.Type = If(String.Equals(row("RecordType") & "", "Death", StringComparison.OrdinalIgnoreCase), Types.Death, Types.Birth)
+            r.Name = row("Name") & ""
+            r.Mother = row("Mother") & ""
+            r.Father = row("Father") & ""
+            r.Gender = row("Gender") & ""
+            r.SSN = row("Ssn") & ""
+            r.BirthDate = ToDate(row("BirthDate"))
+            r.DeathDate = ToDate(row("DeathDate"))
+            r.CityBirth = row("CityBirth") & ""
+            r.CountyBirth = row("CountyBirth") & ""
             With r.Document
-                .DocID = CInt(rdr("DocID"))
-                .DocNumber = rdr("DocNumber") & ""
-                .RecordDateTime = ToDate(rdr("RecordDateTime"))
-                .DocumentDate = ToDate(rdr("DocumentDate"))
-                .DepartmentID = CInt(Val(rdr("DepartmentID") & ""))
-                If IsDBNull(rdr("InstrumentID")) Then
+                .DocID = CInt(row("DocID"))
+                .DocNumber = row("DocNumber") & ""
+                .RecordDateTime = ToDate(row("RecordDateTime"))
+                .DocumentDate = ToDate(row("DocumentDate"))
+                .DepartmentID = CInt(Val(row("DepartmentID") & ""))
+                If IsDBNull(row("InstrumentID")) Then
                     .Instrument = Nothing
                 Else
-                    .Instrument = New Domain.Instrument With {.InstrumentID = CInt(rdr("InstrumentID")), .Name = rdr("InstrumentName") & ""}
+                    .Instrument = New Domain.Instrument With {.InstrumentID = CInt(row("InstrumentID")), .Name = row("InstrumentName") & ""}
                 End If
             End With
             r.ObjectState = DomainObjectStates.Loaded

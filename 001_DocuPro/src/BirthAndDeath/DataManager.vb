@@ -25,24 +25,17 @@ Namespace Global.Tyler.BirthAndDeath
                                 "Data Source=" & server & ";Initial Catalog=" & database & ";"
         End Sub
 
-        ''' <summary>An open connection of the module's own; the caller disposes it.</summary>
-        Friend Shared Function OpenConnection() As OleDbConnection
+        ''' <summary>A new connection of the module's own, which AdminDb opens and closes.</summary>
+        Friend Shared Function Connection() As OleDbConnection
             If Not ConnectionInitialized Then
                 Throw New InvalidOperationException("The birth and death module has no database: call DataManager.InitializeConnection first.")
             End If
-            Dim con As New OleDbConnection(_connectionString)
-            con.Open()
-            Return con
+            Return New OleDbConnection(_connectionString)
         End Function
 
         ''' <summary>An option's value as DocuPro's GetOption reads it; "" when the key has no row.</summary>
         Friend Shared Function GetOption(key As String) As String
-            Using con As OleDbConnection = OpenConnection()
-                Using cmd As New OleDbCommand("SELECT OptionValue FROM Options WHERE OptionKey = ?", con)
-                    cmd.Parameters.AddWithValue("@OptionKey", key)
-                    Return cmd.ExecuteScalar() & ""
-                End Using
-            End Using
+            Return DocuPro.AdminDb.Scalar(Connection(), Nothing, "SELECT OptionValue FROM Options WHERE OptionKey = ?", key) & ""
         End Function
 
     End Class

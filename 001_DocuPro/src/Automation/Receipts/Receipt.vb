@@ -76,21 +76,19 @@ Namespace Automation.Receipts
                 Document.Save(db, True)
                 docID = Document.DocID
             End If
-            Using cn As New OleDbConnection(DBConStr), cmd As New OleDbCommand("INSERT INTO ReceiptItems (ReceiptID, Description, DocID, InstrumentID, SortOrder, ChargeTotal, DepartmentID) VALUES (0, ?, ?, ?, ?, ?, ?); SELECT @@IDENTITY", cn)
+            Using cn As New OleDbConnection(DBConStr)
                 cn.Open()
-                For Each v As Object In {If(Document IsNot Nothing, "Document", Description), docID, InstrumentID, sortOrder, Amount, DepartmentID}
-                    cmd.Parameters.AddWithValue("?", v)
-                Next
-                ReceiptItemID = CInt(cmd.ExecuteScalar())
-                For Each inp In Fees.FeeInputs
-                    cmd.Parameters.Clear()
-                    cmd.CommandText = "INSERT INTO ReceiptInputs (ReceiptItemID, FeeInputID, Value) VALUES (?, ?, ?)"
-                    cmd.Parameters.AddWithValue("?", ReceiptItemID)
-                    cmd.Parameters.AddWithValue("?", inp.ID)
-                    cmd.Parameters.AddWithValue("?", inp.Value & "")
-                    cmd.ExecuteNonQuery()
-                Next
+                Insert(cn, 0, docID, sortOrder)
             End Using
+        End Sub
+
+        ''' <summary>Writes the item (on the receipt, at sortOrder, with its document) and its fee inputs.</summary>
+        Friend Sub Insert(ByVal cn As OleDbConnection, ByVal receiptID As Integer, ByVal docID As Integer, ByVal sortOrder As Integer)
+            ReceiptItemID = AdminDb.Insert(cn, Nothing, "INSERT INTO ReceiptItems (ReceiptID, Description, DocID, InstrumentID, SortOrder, ChargeTotal, DepartmentID) VALUES (?, ?, ?, ?, ?, ?, ?)",
+                                           receiptID, If(Document IsNot Nothing, "Document", Description), docID, InstrumentID, sortOrder, Amount, DepartmentID)
+            For Each inp In Fees.FeeInputs
+                AdminDb.Execute(cn, Nothing, "INSERT INTO ReceiptInputs (ReceiptItemID, FeeInputID, Value) VALUES (?, ?, ?)", ReceiptItemID, inp.ID, inp.Value & "")
+            Next
         End Sub
 
         Friend Sub PrepareDocument(ByVal recorded As Date)
@@ -135,16 +133,13 @@ Namespace Automation.Receipts
         ''' </summary>
         Public Function Save() As ReceiptStatus.ReceiptCreatedStatusEnum
             If Items.Count = 0 Then Return ReceiptStatus.ReceiptCreatedStatusEnum.NoItems
-            Using cn As New OleDbConnection(DBConStr), cmd As New OleDbCommand("", cn)
+            Using cn As New OleDbConnection(DBConStr)
                 cn.Open()
                 Try
                     ReceiptNumber = CStr(CInt(Val(GetOption("next_receipt_number"))))
-                    cmd.CommandText = "INSERT INTO Receipts (ReceiptNumber, ReceiptDateTime, CustomerID, CustomerName, CustomerAdd1, CustomerAdd2, CustomerCity, CustomerState, CustomerZip, ReturnName, ReturnAdd1, ReturnAdd2, ReturnCity, ReturnState, ReturnZip, UserID, CashDrawerID, Type, Memo, Void, eRecorded) VALUES (?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?, 'Receipt', ?, 0, ?); SELECT @@IDENTITY"
-                    For Each v As Object In {ReceiptNumber, ReceiptDateTime, Customer.ID, Customer.Name, Customer.Address1, Customer.Address2, Customer.City, Customer.State, Customer.Zip,
-                                             ReturnTo.Name, ReturnTo.Address1, ReturnTo.Address2, ReturnTo.City, ReturnTo.State, ReturnTo.Zip, CurrentUser.UserID, CashDrawerID, Memo, If(CreationSource = "eRecording", 1, 0)}
-                        cmd.Parameters.AddWithValue("?", If(v, ""))
-                    Next
-                    ReceiptID = CInt(cmd.ExecuteScalar())
+                    ReceiptID = AdminDb.Insert(cn, Nothing, "INSERT INTO Receipts (ReceiptNumber, ReceiptDateTime, CustomerID, CustomerName, CustomerAdd1, CustomerAdd2, CustomerCity, CustomerState, CustomerZip, ReturnName, ReturnAdd1, ReturnAdd2, ReturnCity, ReturnState, ReturnZip, UserID, CashDrawerID, Type, Memo, Void, eRecorded) VALUES (?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?, 'Receipt', ?, 0, ?)",
+                                               New Object() {ReceiptNumber, ReceiptDateTime, Customer.ID, Customer.Name, Customer.Address1, Customer.Address2, Customer.City, Customer.State, Customer.Zip,
+                                                             ReturnTo.Name, ReturnTo.Address1, ReturnTo.Address2, ReturnTo.City, ReturnTo.State, ReturnTo.Zip, CurrentUser.UserID, CashDrawerID, Memo, If(CreationSource = "eRecording", 1, 0)}.Select(Function(v) If(v, "")).ToArray)
                     SetOption("next_receipt_number", CStr(CInt(ReceiptNumber) + 1))
                     LogEvent("Created", "Receipt " & ReceiptNumber & " was created via " & If(CreationSource <> "", CreationSource, "automation") & ".", EventItemType.Receipt, ReceiptID)
 
@@ -163,29 +158,11 @@ Namespace Automation.Receipts
                             doc.Save(db, True)
                             docID = doc.DocID
                         End If
-                        Dim amount = item.Amount
-                        cmd.Parameters.Clear()
-                        cmd.CommandText = "INSERT INTO ReceiptItems (ReceiptID, Description, DocID, InstrumentID, SortOrder, ChargeTotal, DepartmentID) VALUES (?, ?, ?, ?, ?, ?, ?); SELECT @@IDENTITY"
-                        For Each v As Object In {ReceiptID, If(item.Document IsNot Nothing, "Document", item.Description), docID, item.InstrumentID, sort, amount, item.DepartmentID}
-                            cmd.Parameters.AddWithValue("?", v)
-                        Next
-                        item.ReceiptItemID = CInt(cmd.ExecuteScalar())
-                        For Each inp In item.Fees.FeeInputs
-                            cmd.Parameters.Clear()
-                            cmd.CommandText = "INSERT INTO ReceiptInputs (ReceiptItemID, FeeInputID, Value) VALUES (?, ?, ?)"
-                            cmd.Parameters.AddWithValue("?", item.ReceiptItemID)
-                            cmd.Parameters.AddWithValue("?", inp.ID)
-                            cmd.Parameters.AddWithValue("?", inp.Value & "")
-                            cmd.ExecuteNonQuery()
-                        Next
+                        item.Insert(cn, ReceiptID, docID, sort)
                         If Not item.NoCharge Then
                             For Each fee In item.Fees.FeeItems.Where(Function(f) f.FeeAmount <> 0)
-                                cmd.Parameters.Clear()
-                                cmd.CommandText = "INSERT INTO Transactions (ReceiptID, ReceiptItemID, AccountID, FeeItemID, Amount, DocumentID, TransactionType, PaymentType, PaymentReference, RefTransID, POAReceiptID, ReceiptVoid, Void, CreatedDateStamp) VALUES (?, ?, ?, ?, ?, ?, ?, 'Charge', '', 0, 0, 0, 0, ?)"
-                                For Each v As Object In {ReceiptID, item.ReceiptItemID, fee.AccountID, fee.FeeItemID, -fee.FeeAmount, docID, If(item.Document IsNot Nothing, "Document", item.Description), Now}
-                                    cmd.Parameters.AddWithValue("?", v)
-                                Next
-                                cmd.ExecuteNonQuery()
+                                AdminDb.Execute(cn, Nothing, "INSERT INTO Transactions (ReceiptID, ReceiptItemID, AccountID, FeeItemID, Amount, DocumentID, TransactionType, PaymentType, PaymentReference, RefTransID, POAReceiptID, ReceiptVoid, Void, CreatedDateStamp) VALUES (?, ?, ?, ?, ?, ?, ?, 'Charge', '', 0, 0, 0, 0, ?)",
+                                                ReceiptID, item.ReceiptItemID, fee.AccountID, fee.FeeItemID, -fee.FeeAmount, docID, If(item.Document IsNot Nothing, "Document", item.Description), Now)
                             Next
                         End If
                     Next
@@ -193,10 +170,8 @@ Namespace Automation.Receipts
                 Catch ex As Exception
                     LogEvent("Error creating receipt", ex.Message, EventItemType.Receipt, ReceiptID)
                     If ReceiptID > 0 Then
-                        cmd.Parameters.Clear()
-                        For Each stmt In {"DELETE FROM Transactions WHERE ReceiptID = ", "DELETE FROM ReceiptInputs WHERE ReceiptItemID IN (SELECT ReceiptItemID FROM ReceiptItems WHERE ReceiptID = ", "DELETE FROM ReceiptItems WHERE ReceiptID = ", "UPDATE Documents SET ReceiptID = 0 WHERE ReceiptID = ", "DELETE FROM Receipts WHERE ReceiptID = "}
-                            cmd.CommandText = stmt & ReceiptID & If(stmt.Contains("(SELECT"), ")", "")
-                            cmd.ExecuteNonQuery()
+                        For Each stmt In {"DELETE FROM Transactions WHERE ReceiptID = ?", "DELETE FROM ReceiptInputs WHERE ReceiptItemID IN (SELECT ReceiptItemID FROM ReceiptItems WHERE ReceiptID = ?)", "DELETE FROM ReceiptItems WHERE ReceiptID = ?", "UPDATE Documents SET ReceiptID = 0 WHERE ReceiptID = ?", "DELETE FROM Receipts WHERE ReceiptID = ?"}
+                            AdminDb.Execute(cn, Nothing, stmt, ReceiptID)
                         Next
                         ReceiptID = 0
                     End If
