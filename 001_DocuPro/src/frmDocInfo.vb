@@ -1,6 +1,5 @@
 ' "View Details": who created and last changed an item (for a document: Documents.CreatorID /
 ' LastModID) and its event log entries, newest first; for an ePackage, its status history.
-Imports System.Data.OleDb
 
 Public Class frmDocInfo
     Inherits Form
@@ -36,61 +35,32 @@ Public Class frmDocInfo
 
     Protected Overrides Sub OnLoad(ByVal e As EventArgs)
         MyBase.OnLoad(e)
-        Using con As New OleDbConnection(DBConStr)
-            con.Open()
-            If _itemType = EventLogItemType.ERecording Then
-                ShowPackageHistory(con)
-                Return
-            End If
-            If _itemType = EventLogItemType.Document Then
-                Using cmd As New OleDbCommand("SELECT Documents.CreateDateTime, c.FullName AS Creator, Documents.LastModDateTime, m.FullName AS Modifier FROM Documents" &
-                                              " LEFT JOIN Users c ON c.UserID = Documents.CreatorID LEFT JOIN Users m ON m.UserID = Documents.LastModID WHERE Documents.DocID = ?", con)
-                    cmd.Parameters.AddWithValue("@DocID", _itemID)
-                    Using dr As OleDbDataReader = cmd.ExecuteReader
-                        If dr.Read Then
-                            lblCreated.Text = "Created: " & dr("CreateDateTime") & " by " & dr("Creator")
-                            lblModified.Text = "Last modified: " & dr("LastModDateTime") & " by " & dr("Modifier")
-                        End If
-                    End Using
-                End Using
-            End If
-            Using cmd As New OleDbCommand("SELECT EventLog.EventDateTime, Users.FullName, EventLog.Title, EventLog.Details FROM EventLog LEFT JOIN Users ON Users.UserID = EventLog.UserID" &
-                                          " WHERE EventLog.ItemType = ? AND EventLog.ItemID = ? ORDER BY EventLog.EventDateTime DESC, EventLog.EntryID DESC", con)
-                cmd.Parameters.AddWithValue("@ItemType", CInt(_itemType))
-                cmd.Parameters.AddWithValue("@ItemID", _itemID)
-                Using dr As OleDbDataReader = cmd.ExecuteReader
-                    While dr.Read
-                        lvwEvents.Items.Add(New ListViewItem(New String() {dr(0) & "", dr(1) & "", dr(2) & "", dr(3) & ""}))
-                    End While
-                End Using
-            End Using
-        End Using
+        If _itemType = EventLogItemType.ERecording Then
+            ShowPackageHistory()
+            Return
+        End If
+        If _itemType = EventLogItemType.Document Then
+            For Each r As DataRow In AdminDb.Table("SELECT Documents.CreateDateTime, c.FullName AS Creator, Documents.LastModDateTime, m.FullName AS Modifier FROM Documents" &
+                                                   " LEFT JOIN Users c ON c.UserID = Documents.CreatorID LEFT JOIN Users m ON m.UserID = Documents.LastModID WHERE Documents.DocID = ?", _itemID).Rows
+                lblCreated.Text = "Created: " & r("CreateDateTime") & " by " & r("Creator")
+                lblModified.Text = "Last modified: " & r("LastModDateTime") & " by " & r("Modifier")
+            Next
+        End If
+        For Each r As DataRow In AdminDb.Table("SELECT EventLog.EventDateTime, Users.FullName, EventLog.Title, EventLog.Details FROM EventLog LEFT JOIN Users ON Users.UserID = EventLog.UserID" &
+                                               " WHERE EventLog.ItemType = ? AND EventLog.ItemID = ? ORDER BY EventLog.EventDateTime DESC, EventLog.EntryID DESC", CInt(_itemType), _itemID).Rows
+            lvwEvents.Items.Add(New ListViewItem(New String() {r(0) & "", r(1) & "", r(2) & "", r(3) & ""}))
+        Next
     End Sub
 
     ''' <summary>
     ''' A package writes no event log: its history is eStatusHistory, each entry with the queue the
     ''' package was in and the reasons recorded under it.
     ''' </summary>
-    Private Sub ShowPackageHistory(ByVal con As OleDbConnection)
-        Dim history As New DataTable
-        Using cmd As New OleDbCommand("SELECT h.StatusHistoryID, h.EntryDateTime, Users.FullName, h.HistoryType, WorkflowTasks.TaskName FROM eStatusHistory h" &
-                                      " LEFT JOIN Users ON Users.UserID = h.UserID LEFT JOIN WorkflowTasks ON WorkflowTasks.TaskID = h.QueueID" &
-                                      " WHERE h.ePackageID = ? ORDER BY h.EntryDateTime DESC, h.StatusHistoryID DESC", con)
-            cmd.Parameters.AddWithValue("@ePackageID", _itemID)
-            Using dr As OleDbDataReader = cmd.ExecuteReader
-                history.Load(dr)
-            End Using
-        End Using
-        For Each r As DataRow In history.Rows
-            Dim reasons As New List(Of String)
-            Using cmd As New OleDbCommand("SELECT Message FROM ePackageErrors WHERE StatusHistoryID = ? ORDER BY ePackageErrorID", con)
-                cmd.Parameters.AddWithValue("@StatusHistoryID", r("StatusHistoryID"))
-                Using dr As OleDbDataReader = cmd.ExecuteReader
-                    While dr.Read
-                        reasons.Add(dr(0) & "")
-                    End While
-                End Using
-            End Using
+    Private Sub ShowPackageHistory()
+        For Each r As DataRow In AdminDb.Table("SELECT h.StatusHistoryID, h.EntryDateTime, Users.FullName, h.HistoryType, WorkflowTasks.TaskName FROM eStatusHistory h" &
+                                               " LEFT JOIN Users ON Users.UserID = h.UserID LEFT JOIN WorkflowTasks ON WorkflowTasks.TaskID = h.QueueID" &
+                                               " WHERE h.ePackageID = ? ORDER BY h.EntryDateTime DESC, h.StatusHistoryID DESC", _itemID).Rows
+            Dim reasons = AdminDb.Table("SELECT Message FROM ePackageErrors WHERE StatusHistoryID = ? ORDER BY ePackageErrorID", r("StatusHistoryID")).Rows.Cast(Of DataRow).Select(Function(m) m(0) & "").ToList
             lvwEvents.Items.Add(New ListViewItem(New String() {r("EntryDateTime") & "", r("FullName") & "", CType(CInt(r("HistoryType")), ERecordingModule.StatusHistoryType).ToString,
                                                                r("TaskName") & If(reasons.Count > 0, ": " & String.Join("; ", reasons), "")}))
         Next

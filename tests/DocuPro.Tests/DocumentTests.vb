@@ -27,16 +27,8 @@ Public Class DocumentTests
 
     ''' <summary>Types a party into the new-row line of a party grid, cell by cell, as a clerk does.</summary>
     Friend Shared Sub TypeParty(ple As PartyListEdit, ParamArray values As String())
-        Dim g = ple.gridParty
-        Dim r As Integer = g.Rows.Count - 1
-        For c = 0 To values.Length - 1
-            g.CurrentCell = g.Rows(r).Cells(c)
-            g.BeginEdit(False)
-            g.EditingControl.Text = values(c)
-            g.NotifyCurrentCellDirty(True)
-            g.EndEdit()
-        Next
-        g.CurrentCell = g.Rows(0).Cells(0)
+        TypeInNewRow(ple.gridParty, values)
+        ple.gridParty.CurrentCell = ple.gridParty.Rows(0).Cells(0)
     End Sub
 
     ''' <summary>Closes the document window, its changes dropped.</summary>

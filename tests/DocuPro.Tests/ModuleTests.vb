@@ -145,7 +145,7 @@ Public Class TitleTests
         ' Manage > Titles > Makes.
         Using f As New TitleEditLookup With {.Lookup = LookupType.Make}
             f.Show()
-            ToolsTests.TypeInNewRow(AllControls(f).OfType(Of DataGridView).Single, "FO", "FORD")
+            TypeInNewRow(AllControls(f).OfType(Of DataGridView).Single, "FO", "FORD")
             Dim save = AllControls(f).OfType(Of Button).First(Function(b) b.Text = "&Save")
             Assert.True(f.ClientRectangle.Contains(f.RectangleToClient(save.RectangleToScreen(save.ClientRectangle))))
             Using Answering(Sub(d) d.DialogResult = DialogResult.Cancel)

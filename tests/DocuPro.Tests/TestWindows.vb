@@ -124,4 +124,16 @@ Friend Module TestWindows
         Return target.GetType.GetField(name, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(target)
     End Function
 
+    ''' <summary>Types an entry into a grid's new-row line, cell by cell, as a user does.</summary>
+    Friend Sub TypeInNewRow(ByVal g As DataGridView, ParamArray values As String())
+        Dim r = g.Rows.Count - 1
+        For c = 0 To values.Length - 1
+            g.CurrentCell = g.Rows(r).Cells(c)
+            g.BeginEdit(False)
+            g.EditingControl.Text = values(c)
+            g.NotifyCurrentCellDirty(True)
+            g.EndEdit()
+        Next
+    End Sub
+
 End Module

@@ -66,18 +66,6 @@ Public Class ToolsTests
         Assert.True(New cUser().Login("docupro", "s3cret", False))
     End Sub
 
-    ''' <summary>Types an entry into a grid's new-row line, cell by cell, as a user does.</summary>
-    Friend Shared Sub TypeInNewRow(ByVal g As DataGridView, ParamArray values As String())
-        Dim r = g.Rows.Count - 1
-        For c = 0 To values.Length - 1
-            g.CurrentCell = g.Rows(r).Cells(c)
-            g.BeginEdit(False)
-            g.EditingControl.Text = values(c)
-            g.NotifyCurrentCellDirty(True)
-            g.EndEdit()
-        Next
-    End Sub
-
     <Fact>
     Public Sub AConnectionTypedInTheNewRowOfDatabaseServerIsSaved()
         TestDatabase.Connect()
