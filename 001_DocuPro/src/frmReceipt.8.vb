@@ -185,7 +185,7 @@ Partial Public Class frmReceipt
 
     End Sub
 
-    Private Sub gridEntries_ProcessGridKey(sender As Object, e As KeyEventArgs) Handles gridEntries.KeyDown
+    Private Sub gridEntries_ProcessGridKey(sender As Object, e As KeyEventArgs) Handles gridEntries.ProcessGridKey
 
         ' Tab past the last cell, or Shift+Tab before the first, leaves the grid for the entry
         ' buttons instead of wrapping inside it.

@@ -223,6 +223,15 @@ Namespace DevExpress.XtraGrid
             If mMainView IsNot Nothing Then mMainView.RaiseDoubleClick(e)
         End Sub
 
+        ''' <summary>A key pressed in the grid or its cell editor, before the grid acts on it; Handled keeps it from the grid.</summary>
+        Public Event ProcessGridKey As KeyEventHandler
+
+        Protected Overrides Function ProcessCmdKey(ByRef msg As Message, ByVal keyData As Keys) As Boolean
+            Dim e As New KeyEventArgs(keyData)
+            RaiseEvent ProcessGridKey(Me, e)
+            Return e.Handled OrElse MyBase.ProcessCmdKey(msg, keyData)
+        End Function
+
         Protected Overrides Sub OnContextMenuStripChanged(ByVal e As EventArgs)
             MyBase.OnContextMenuStripChanged(e)
             Grid.ContextMenuStrip = ContextMenuStrip
@@ -328,12 +337,21 @@ Namespace DevExpress.XtraGrid.Columns
             End Set
         End Property
 
+        ''' <summary>The column's place among the visible columns (0, 1, 2, ...), -1 when hidden; setting it moves the column
+        ''' there and the others close up around it.</summary>
         Public Property VisibleIndex As Integer
             Get
                 Return mVisibleIndex
             End Get
             Set(ByVal value As Integer)
                 mVisibleIndex = Math.Max(value, -1)
+                If View IsNot Nothing Then
+                    Dim shown = View.Columns.Where(Function(c) c IsNot Me AndAlso c.mVisibleIndex >= 0).OrderBy(Function(c) c.mVisibleIndex).ToList()
+                    If mVisibleIndex >= 0 Then shown.Insert(Math.Min(mVisibleIndex, shown.Count), Me)
+                    For i = 0 To shown.Count - 1
+                        shown(i).mVisibleIndex = i
+                    Next
+                End If
                 Changed()
             End Set
         End Property
@@ -738,7 +756,8 @@ Namespace DevExpress.XtraGrid.Views.Base
             BeginUpdate()
             Try
                 Dim seen As New List(Of GridColumn)
-                For Each x In doc.Root.Elements("Column")
+                ' In visible order, so that each column moved into place leaves the ones placed before it where they are.
+                For Each x In doc.Root.Elements("Column").OrderBy(Function(k) CInt(k.Attribute("VisibleIndex")))
                     Dim name = CStr(x.Attribute("Name"))
                     Dim field = CStr(x.Attribute("FieldName"))
                     Dim c = Columns.FirstOrDefault(Function(k) name <> "" AndAlso k.Name = name)
