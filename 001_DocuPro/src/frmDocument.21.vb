@@ -398,10 +398,6 @@ Partial Public Class frmDocument
         ' While this flag is set, rotations move neither the stored page angle nor the auto-index
         ' rectangles.
         If _subdueAnnotationRotation Then Return
-        ' A turn reported by the viewer has already carried every annotation of the page, these
-        ' rectangles among them, so they keep their bounds. A rotation of 0 is asked for rectangles
-        ' just drawn in the unturned page's pixels: they are turned about the page by its angle.
-        Dim applyStoredAngle As Boolean = (rotation = 0)
         If Not _imageRotated.ContainsKey(iCurrentImage) Then _imageRotated.Add(iCurrentImage, 0)
         ' Rotation is added up per page and kept within 0–359. For example, a page at 270 turned a
         ' further 180 is stored as 90 (450 Mod 360).
@@ -421,7 +417,16 @@ Partial Public Class frmDocument
                 newRec = New RectangleAnnotation()
                 newRec.Fill = oldRec.Fill
                 newRec.Outline = New AnnotationPen(oldRec.Fill.Color)
-                newRec.Bounds = If(applyStoredAngle, TurnWithPage(oldRec.Bounds, rotation), oldRec.Bounds)
+                ' A quarter turn swaps width and height, so the new rectangle takes the old one's
+                ' height as its width.
+                newRec.Size = New SizeF(oldRec.Size.Height, oldRec.Size.Width)
+                ' At 90 the box moves left by its old height. Any other angle moves it up by its
+                ' old width instead.
+                If rotation = 90 Then
+                    newRec.Location = New PointF(oldRec.Location.X - oldRec.Size.Height, oldRec.Location.Y)
+                Else
+                    newRec.Location = New PointF(oldRec.Location.X, oldRec.Location.Y - oldRec.Size.Width)
+                End If
                 newRec.Translucent = True
                 ' The old rectangle is removed from the layer and the new one is written back into
                 ' _autoIndexingSelections. Later rotations and highlights then work on the shape
@@ -434,23 +439,6 @@ Partial Public Class frmDocument
         Next
     End Sub
 
-    ''' <summary>
-    ''' Where a rectangle drawn on the unturned page lies once the page is turned clockwise by
-    ''' angle (90, 180 or 270); the viewer's image is the turned page.
-    ''' </summary>
-    Private Function TurnWithPage(r As RectangleF, angle As Integer) As RectangleF
-        Dim img = ImageControl.imgMain.Image
-        If img Is Nothing Then Return r
-        Dim w As Single = If(angle = 180, img.Width, img.Height)
-        Dim h As Single = If(angle = 180, img.Height, img.Width)
-        Select Case angle
-            Case 90 : Return New RectangleF(h - r.Bottom, r.X, r.Height, r.Width)
-            Case 180 : Return New RectangleF(w - r.Right, h - r.Bottom, r.Width, r.Height)
-            Case 270 : Return New RectangleF(r.Y, w - r.Right, r.Height, r.Width)
-        End Select
-        Return r
-    End Function
-
     Private Sub UndoRotation(rotation As Integer)
         Dim rotate As Atalasoft.Annotate.DocumentRotation = Atalasoft.Annotate.DocumentRotation.Rotate90
         ' Undo turns by the remainder of a full circle: 90 undoes with Rotate270, 180 with
@@ -461,8 +449,6 @@ Partial Public Class frmDocument
             rotate = Atalasoft.Annotate.DocumentRotation.Rotate270
         End If
         ImageControl.imgMain.RotateDocument(rotate)
-        ' The viewer turned the rectangles with the page; the page's stored angle follows the undo.
-        If (360 - rotation) Mod 360 <> 0 Then ImageControl_ImageRotated((360 - rotation) Mod 360)
     End Sub
 
     Private Sub RedoRotation(rotation As Integer)

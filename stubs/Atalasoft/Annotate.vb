@@ -155,13 +155,20 @@ Namespace Atalasoft.Annotate.UI
         Public Property Size As SizeF
         Public Property Visible As Boolean = True
         Public Property Selected As Boolean
-        ''' <summary>Clockwise turn of the contents in degrees, about the centre.</summary>
+        ''' <summary>Clockwise turn in degrees about Location, Size laid out from Location before the turn.</summary>
         Public Property Rotation As Single
         Public Property Name As String
         Friend Parent As LayerAnnotation
 
+        ''' <summary>The area covered on the page, after the quarter turns of Rotation; set on unturned annotations.</summary>
         Public Property Bounds As RectangleF
             Get
+                Dim w = Size.Width, h = Size.Height
+                Select Case CInt(Rotation)
+                    Case 90 : Return New RectangleF(Location.X - h, Location.Y, h, w)
+                    Case 180 : Return New RectangleF(Location.X - w, Location.Y - h, w, h)
+                    Case 270 : Return New RectangleF(Location.X, Location.Y - w, h, w)
+                End Select
                 Return New RectangleF(Location, Size)
             End Get
             Set(value As RectangleF)
@@ -170,7 +177,7 @@ Namespace Atalasoft.Annotate.UI
             End Set
         End Property
 
-        ''' <summary>Turns the contents clockwise by the given degrees.</summary>
+        ''' <summary>Turns the annotation clockwise about its Location by the given degrees; Location and Size stay.</summary>
         Public Overridable Sub Rotate(angle As Single)
             Rotation = ((Rotation + angle) Mod 360 + 360) Mod 360
         End Sub
@@ -183,14 +190,9 @@ Namespace Atalasoft.Annotate.UI
         Friend Sub Paint(g As Graphics)
             If Not Visible Then Return
             Dim state = g.Save()
-            Dim r = Bounds
-            If Rotation <> 0 Then
-                g.TranslateTransform(r.X + r.Width / 2, r.Y + r.Height / 2)
-                g.RotateTransform(Rotation)
-                ' At a quarter turn the contents fill the bounds with width and height swapped.
-                If CInt(Rotation) Mod 180 = 90 Then r = New RectangleF(-r.Height / 2, -r.Width / 2, r.Height, r.Width) Else r = New RectangleF(-r.Width / 2, -r.Height / 2, r.Width, r.Height)
-            End If
-            PaintContents(g, r)
+            g.TranslateTransform(Location.X, Location.Y)
+            g.RotateTransform(Rotation)
+            PaintContents(g, New RectangleF(PointF.Empty, Size))
             g.Restore(state)
         End Sub
 
@@ -537,17 +539,17 @@ Namespace Atalasoft.Annotate.UI
             Next
         End Sub
 
-        ''' <summary>Moves every annotation along with a clockwise turn of a width x height page.</summary>
+        ''' <summary>Turns every annotation with a clockwise turn of a width x height page: its Location goes where that
+        ''' point of the page goes and it turns about it, keeping its Size.</summary>
         Friend Sub RotateAll(angle As Integer, width As Integer, height As Integer)
             For Each a In AllItems()
-                Dim r = a.Bounds
+                Dim p = a.Location
                 Select Case angle
-                    Case 90 : a.Bounds = New RectangleF(height - r.Bottom, r.X, r.Height, r.Width)
-                    Case 180 : a.Bounds = New RectangleF(width - r.Right, height - r.Bottom, r.Width, r.Height)
-                    Case 270 : a.Bounds = New RectangleF(r.Y, width - r.Right, r.Height, r.Width)
+                    Case 90 : a.Location = New PointF(height - p.Y, p.X)
+                    Case 180 : a.Location = New PointF(width - p.X, height - p.Y)
+                    Case 270 : a.Location = New PointF(p.Y, width - p.X)
                 End Select
-                ' Plain rectangles only move; pictures and text turn with the page.
-                If Not TypeOf a Is RectangleAnnotation Then a.Rotate(angle)
+                a.Rotate(angle)
             Next
             OnChanged()
         End Sub
