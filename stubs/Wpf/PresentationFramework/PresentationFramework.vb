@@ -251,6 +251,11 @@ Namespace System.Windows.Controls
         Public ReadOnly Property RemovedItems As Collections.IList
     End Class
 
+    ''' <summary>The type of the Telerik grid's SelectionMode, which the search results' grid holds.</summary>
+    Public Enum SelectionMode
+        [Single]
+    End Enum
+
     Public Delegate Sub SelectionChangedEventHandler(sender As Object, e As SelectionChangedEventArgs)
 
     Public Class ContentControl
