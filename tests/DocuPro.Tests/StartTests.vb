@@ -128,6 +128,20 @@ Public Class StartTests
     End Sub
 
     ''' <summary>Enters text in the quick search box as the toolbar posts it and waits for the search to end.</summary>
+    ' Doc Search opens the search window, its WPF view hosted in the window (blank under Mono).
+    <Fact>
+    Public Sub DocumentSearchOpensItsWindow()
+        TestDatabase.Connect()
+        Dim f As frmMain = OpenMain()
+        Try
+            f.tbbDocumentSearch.PerformClick()
+            Application.DoEvents()
+            Assert.Single(f.MdiChildren.OfType(Of frmDocSearch))
+        Finally
+            CloseMain(f)
+        End Try
+    End Sub
+
     Private Shared Sub Search(ByVal f As frmMain, ByVal text As String)
         f.tbeQuickSearch.EditValue = text
         WaitFor(Function() f.Cursor Is Cursors.Default)
