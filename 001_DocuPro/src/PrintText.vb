@@ -12,8 +12,6 @@ Public Class PrintText
     Public Property TopMargin As Integer
     Public Property RightMargin As Integer
     Public Property BottomMargin As Integer
-    ' 10 points: the page is drawn in points (world units).
-    Public Property Font As New Font("Courier New", 10, FontStyle.Regular, GraphicsUnit.World)
 
     Public Sub New(ByVal text As String)
         Me.Text = text
@@ -22,11 +20,11 @@ Public Class PrintText
 
     Protected Overrides Sub OnPrintPage(ByVal e As PrintPageEventArgs)
         MyBase.OnPrintPage(e)
-        ' In points: Mono's printer places text in points whatever the page unit, drops text in a box
-        ' otherwise, and sizes a font given in points a third too large.
-        e.Graphics.PageUnit = GraphicsUnit.Point
-        Dim box As New RectangleF(LeftMargin * 0.72F, TopMargin * 0.72F, (PrintWidth - LeftMargin - RightMargin) * 0.72F, (PrintHeight - TopMargin - BottomMargin) * 0.72F)
-        e.Graphics.DrawString(Text, Font, Brushes.Black, box)
+        DrawInHundredths(e.Graphics)
+        Dim box As New RectangleF(LeftMargin, TopMargin, PrintWidth - LeftMargin - RightMargin, PrintHeight - TopMargin - BottomMargin)
+        Using f = PageFont(e.Graphics, "Courier New", 10)
+            e.Graphics.DrawString(Text, f, Brushes.Black, box)
+        End Using
         e.HasMorePages = False
     End Sub
 End Class

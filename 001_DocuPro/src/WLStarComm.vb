@@ -58,11 +58,9 @@ Public Class WLStarComm
             If SpoolPrinter <> "" AndAlso PrinterSettings.InstalledPrinters.Cast(Of String).Contains(SpoolPrinter) Then pd.PrinterSettings.PrinterName = SpoolPrinter
             pd.PrintController = New StandardPrintController
             AddHandler pd.PrintPage, Sub(s, e)
-                                         ' In points, the font's size too (world units): Mono's printer places text in points
-                                         ' whatever the page unit, and sizes a font given in points a third too large.
-                                         e.Graphics.PageUnit = GraphicsUnit.Point
-                                         Using f As New Font("Courier New", 10, FontStyle.Regular, GraphicsUnit.World)
-                                             e.Graphics.DrawString(text, f, Brushes.Black, e.MarginBounds.X * 0.72F, e.MarginBounds.Y * 0.72F)
+                                         DrawInHundredths(e.Graphics)
+                                         Using f = PageFont(e.Graphics, "Courier New", 10)
+                                             e.Graphics.DrawString(text, f, Brushes.Black, e.MarginBounds.X, e.MarginBounds.Y)
                                          End Using
                                      End Sub
             pd.Print()

@@ -22,9 +22,9 @@ Public Class frmLayoutDesigner
         InitializeComponent()
     End Sub
 
-    ''' <summary>The folder of this mode's layouts (made when missing).</summary>
-    Public Function LayoutFolder() As String
-        Dim sub_ As String = If(DesignerMode = DesignerModeEnum.ReceiptMode, "Receipts", If(DesignerMode = DesignerModeEnum.MarriageLicenseMode, "Marriage", "Certificates"))
+    ''' <summary>The folder of a mode's layouts (made when missing).</summary>
+    Public Shared Function LayoutFolder(ByVal mode As DesignerModeEnum) As String
+        Dim sub_ As String = If(mode = DesignerModeEnum.ReceiptMode, "Receipts", If(mode = DesignerModeEnum.MarriageLicenseMode, "Marriage", "Certificates"))
         Dim root As String = GetOption(DocuProResourcePath)
         If root = "" Then root = Application.StartupPath
         Dim folder = Path.Combine(root, sub_)
@@ -32,11 +32,10 @@ Public Class frmLayoutDesigner
         Return folder
     End Function
 
-    Private ReadOnly Property Extension As String
-        Get
-            Return If(DesignerMode = DesignerModeEnum.ReceiptMode, ".dpr", ".xml")
-        End Get
-    End Property
+    ''' <summary>The extension of a mode's layout files.</summary>
+    Public Shared Function LayoutExtension(ByVal mode As DesignerModeEnum) As String
+        Return If(mode = DesignerModeEnum.ReceiptMode, ".dpr", ".xml")
+    End Function
 
     ''' <summary>A new layout's text: a receipt layout lists the receipt's lines, item lines repeat per receipt item;
     ''' a marriage layout lists the lines of the plain license page.</summary>
@@ -64,7 +63,7 @@ Public Class frmLayoutDesigner
 
     Private Sub LoadList(ByVal selectFile As String)
         lstLayouts.Items.Clear()
-        For Each f In Directory.GetFiles(LayoutFolder(), "*" & Extension).OrderBy(Function(x) x, StringComparer.OrdinalIgnoreCase)
+        For Each f In Directory.GetFiles(LayoutFolder(DesignerMode), "*" & LayoutExtension(DesignerMode)).OrderBy(Function(x) x, StringComparer.OrdinalIgnoreCase)
             lstLayouts.Items.Add(New NameValuePair(Path.GetFileNameWithoutExtension(f), f))
         Next
         For i As Integer = 0 To lstLayouts.Items.Count - 1
@@ -91,7 +90,7 @@ Public Class frmLayoutDesigner
     Private Sub btnNew_Click(sender As Object, e As EventArgs) Handles btnNew.Click
         Dim name = InputBox("Name of the new layout:", Text).Trim
         If name = "" Then Return
-        Dim file = Path.Combine(LayoutFolder(), DocuPro.Export.Exporter.SafeFileName(name) & Extension)
+        Dim file = Path.Combine(LayoutFolder(DesignerMode), DocuPro.Export.Exporter.SafeFileName(name) & LayoutExtension(DesignerMode))
         If IO.File.Exists(file) Then
             MessageBox.Show("There is a layout of that name already.", Text, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             Return

@@ -392,13 +392,15 @@ Public Class MarriageTests
         Dim f = NewLicense(main)
         Issue(f)
         Dim events As New List(Of String)
+        Dim caption = ""
         Using Answering(Sub(d)
-                            If TypeOf d Is frmDocInfo Then events.AddRange(CType(d, frmDocInfo).lvwEvents.Items.Cast(Of ListViewItem).Select(Function(i) i.SubItems(2).Text & " " & i.SubItems(3).Text))
+                            If TypeOf d Is frmDocInfo Then caption = d.Text : events.AddRange(CType(d, frmDocInfo).lvwEvents.Items.Cast(Of ListViewItem).Select(Function(i) i.SubItems(2).Text & " " & i.SubItems(3).Text))
                             d.Close()
                         End Sub)
             Click(main.tbbViewMarriageDetails)
         End Using
         Assert.Equal("Created Marriage license 1 was created (Issued).", events.Single)
+        Assert.Equal("Details: " & CStr(TestDatabase.Scalar("SELECT LicenseNumber FROM MarriageLicenses")), caption)
         CloseMain(main)
     End Sub
 
@@ -407,7 +409,7 @@ Public Class MarriageTests
         TestDatabase.Connect()
         modMain.SetOption(DocuProResourcePath, IO.Path.Combine(IO.Path.GetTempPath(), "docupro-layouts-" & Guid.NewGuid.ToString("N")))
         Dim designer As New frmLayoutDesigner With {.DesignerMode = frmLayoutDesigner.DesignerModeEnum.MarriageLicenseMode}
-        IO.File.WriteAllText(IO.Path.Combine(designer.LayoutFolder(), "County.xml"), designer.TemplateText("County"))
+        IO.File.WriteAllText(IO.Path.Combine(frmLayoutDesigner.LayoutFolder(designer.DesignerMode), "County.xml"), designer.TemplateText("County"))
         designer.Show()
         designer.lstLayouts.SelectedIndex = 0
         designer.txtLayout.Text = "<MarriageLayout><Heading>Parties</Heading><Line>[Applicant1.FullName] and [Applicant2.FullName], [option:county_name] County</Line></MarriageLayout>"

@@ -92,21 +92,21 @@ Namespace CustomLayouts
             Dim fontSize = CSng(Val(If(_layout.@FontSize, "9")))
             Dim fontName = If(_layout.@FontName, "Courier New")
             If fontSize <= 0 Then fontSize = 9
-            Using pd As New PrintDocument, f As New Font(fontName, fontSize), printerFont As New Font(fontName, fontSize, FontStyle.Regular, GraphicsUnit.World)
+            Using pd As New PrintDocument
                 pd.DocumentName = DisplayName
                 If printer.PrinterName <> "" Then pd.PrinterSettings.PrinterName = printer.PrinterName
                 Dim index As Integer = 0
                 AddHandler pd.PrintPage, Sub(s, e)
-                                             ' On a printer in points, the font's size too (world units): Mono's printer places text
-                                             ' in points whatever the page unit, and sizes a font given in points a third too large.
-                                             Dim g = e.Graphics, font = f, k = 1.0F
-                                             If Not pd.PrintController.IsPreview Then g.PageUnit = GraphicsUnit.Point : font = printerFont : k = 0.72F
-                                             Dim y As Single = e.MarginBounds.Top * k
-                                             While index < lines.Count AndAlso y + font.GetHeight(g) <= e.MarginBounds.Bottom * k
-                                                 g.DrawString(lines(index), font, Brushes.Black, e.MarginBounds.Left * k, y)
-                                                 y += font.GetHeight(g)
-                                                 index += 1
-                                             End While
+                                             Dim g = e.Graphics
+                                             If Not pd.PrintController.IsPreview Then DrawInHundredths(g)
+                                             Using font = PageFont(g, fontName, fontSize)
+                                                 Dim y As Single = e.MarginBounds.Top
+                                                 While index < lines.Count AndAlso y + font.GetHeight(g) <= e.MarginBounds.Bottom
+                                                     g.DrawString(lines(index), font, Brushes.Black, e.MarginBounds.Left, y)
+                                                     y += font.GetHeight(g)
+                                                     index += 1
+                                                 End While
+                                             End Using
                                              e.HasMorePages = index < lines.Count
                                          End Sub
                 If preview Then

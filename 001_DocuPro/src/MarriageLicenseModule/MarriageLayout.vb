@@ -68,10 +68,8 @@ Namespace CustomLayouts
             _layout = XElement.Parse(DefaultLayout)
             If LayoutName = "" Then Return
             Dim file = LayoutName
-            If Not IO.File.Exists(file) Then
-                Dim root = GetOption(DocuProResourcePath)
-                file = IO.Path.Combine(If(root = "", Application.StartupPath, root), "Marriage", IO.Path.ChangeExtension(file, ".xml"))
-            End If
+            Dim mode = frmLayoutDesigner.DesignerModeEnum.MarriageLicenseMode
+            If Not IO.File.Exists(file) Then file = IO.Path.Combine(frmLayoutDesigner.LayoutFolder(mode), IO.Path.ChangeExtension(file, frmLayoutDesigner.LayoutExtension(mode)))
             Open(file)
         End Sub
 
@@ -191,15 +189,11 @@ Namespace CustomLayouts
 
         Private Sub PrintPage(ByVal sender As Object, ByVal e As PrintPageEventArgs)
             Dim g = e.Graphics
-            ' The page is laid out in hundredths of an inch. A printer draws it in points scaled to
-            ' them, as Mono's printer places text only in points (and drops text in a rectangle).
-            If Not DirectCast(sender, PrintDocument).PrintController.IsPreview Then
-                g.PageUnit = GraphicsUnit.Point
-                g.ScaleTransform(0.72F, 0.72F)
-            End If
+            ' The page is laid out in hundredths of an inch.
+            If Not DirectCast(sender, PrintDocument).PrintController.IsPreview Then DrawInHundredths(g)
             Dim m = e.MarginBounds
-            Using titleFont As New Font("Arial", 16, FontStyle.Bold), headFont As New Font("Arial", 11, FontStyle.Bold),
-                  labelFont As New Font("Arial", 9), valueFont As New Font("Arial", 10, FontStyle.Bold), pen As New Pen(Color.Black, 1)
+            Using titleFont = PageFont(g, "Arial", 16, FontStyle.Bold), headFont = PageFont(g, "Arial", 11, FontStyle.Bold),
+                  labelFont = PageFont(g, "Arial", 9), valueFont = PageFont(g, "Arial", 10, FontStyle.Bold), pen As New Pen(Color.Black, 1)
                 Dim y As Single = m.Top
                 Dim center As New StringFormat With {.Alignment = StringAlignment.Center}
                 Dim office = OfficeText("office_name")

@@ -284,8 +284,7 @@ Public Class frmMarriageLicense : Inherits DocuPro.DocuproFormTemplate : Impleme
         Select Case sCode
             Case "ViewMarriageInfo"
                 If _license Is Nothing OrElse _license.IsNew Then Return
-                Using info As New frmDocInfo(EventLogItemType.MarriageLicense, _license.Id, Nothing)
-                    info.Text = "Marriage License " & _license.LicenseNumber & " Details"
+                Using info As New frmDocInfo(EventLogItemType.MarriageLicense, _license.Id, _license.LicenseNumber)
                     info.ShowDialog(Me)
                 End Using
         End Select
