@@ -90,22 +90,29 @@ Namespace Global.System.Data.OleDb
         Friend Property CurrentTransaction As OleDbTransaction
 
         ' SQL Server locks rows where SQLite locks the file: a connection that writes while another
-        ' one holds a transaction on the same thread would wait for ever. Its commands and
-        ' transactions run inside that transaction instead, on the holder's SQLite connection.
+        ' one holds a transaction on the same thread would wait for ever. Its commands run inside
+        ' that transaction instead, on the holder's SQLite connection, and a transaction it begins
+        ' is a savepoint there: what it writes commits or rolls back with the holder's transaction.
         Private Shared ReadOnly Holders As New List(Of OleDbConnection)
         Private _holderThread As Integer
 
         Friend ReadOnly Property Target As SqliteConnection
             Get
-                If CurrentTransaction IsNot Nothing Then Return CurrentTransaction.Inner.Connection
-                SyncLock Holders
-                    For Each c As OleDbConnection In Holders
-                        If c IsNot Me AndAlso c._holderThread = Threading.Thread.CurrentThread.ManagedThreadId AndAlso c.FilePath = FilePath Then Return c.CurrentTransaction.Inner.Connection
-                    Next
-                End SyncLock
-                Return Inner
+                Dim own As SqliteConnection = Inner
+                If CurrentTransaction IsNot Nothing Then Return CurrentTransaction.Target
+                Return If(HeldElsewhere(), own)
             End Get
         End Property
+
+        ' The SQLite connection of the transaction another connection holds on this thread and database.
+        Private Function HeldElsewhere() As SqliteConnection
+            SyncLock Holders
+                For Each c As OleDbConnection In Holders
+                    If c IsNot Me AndAlso c.CurrentTransaction IsNot Nothing AndAlso c._holderThread = Threading.Thread.CurrentThread.ManagedThreadId AndAlso c.FilePath = FilePath Then Return c._inner
+                Next
+            End SyncLock
+            Return Nothing
+        End Function
 
         Friend Sub Release()
             SyncLock Holders
@@ -164,8 +171,14 @@ Namespace Global.System.Data.OleDb
 
         Protected Overrides Function BeginDbTransaction(isolationLevel As IsolationLevel) As DbTransaction
             If CurrentTransaction IsNot Nothing Then Throw New InvalidOperationException("OleDbConnection does not support parallel transactions.")
+            Dim own As SqliteConnection = Inner
+            Dim held As SqliteConnection = HeldElsewhere()
             Try
-                CurrentTransaction = New OleDbTransaction(Me, Target.BeginTransaction(), isolationLevel)
+                If held IsNot Nothing Then
+                    CurrentTransaction = New OleDbTransaction(Me, held, isolationLevel)
+                    Return CurrentTransaction
+                End If
+                CurrentTransaction = New OleDbTransaction(Me, own.BeginTransaction(), isolationLevel)
                 _holderThread = Threading.Thread.CurrentThread.ManagedThreadId
                 SyncLock Holders
                     Holders.Add(Me)
@@ -196,22 +209,42 @@ Namespace Global.System.Data.OleDb
         Private ReadOnly _connection As OleDbConnection
         Private _inner As SqliteTransaction
         Private ReadOnly _level As IsolationLevel
+        Private _target As SqliteConnection
+        Private ReadOnly _savepoint As String
+        Private Shared _savepoints As Integer
 
-        Friend ReadOnly Property Inner As SqliteTransaction
+        Friend ReadOnly Property Target As SqliteConnection
             Get
-                Return _inner
+                Return _target
             End Get
         End Property
 
         Friend Sub New(connection As OleDbConnection, inner As SqliteTransaction, level As IsolationLevel)
             _connection = connection
             _inner = inner
+            _target = inner.Connection
             _level = level
+        End Sub
+
+        ' A second connection's transaction: a savepoint in the transaction the holder's SQLite connection runs.
+        Friend Sub New(connection As OleDbConnection, holder As SqliteConnection, level As IsolationLevel)
+            _connection = connection
+            _target = holder
+            _level = level
+            _savepoint = "j" & Threading.Interlocked.Increment(_savepoints)
+            Execute("SAVEPOINT " & _savepoint)
+        End Sub
+
+        Private Sub Execute(sql As String)
+            Using cmd As SqliteCommand = _target.CreateCommand()
+                cmd.CommandText = sql
+                cmd.ExecuteNonQuery()
+            End Using
         End Sub
 
         Public Shadows ReadOnly Property Connection As OleDbConnection
             Get
-                Return If(_inner Is Nothing, Nothing, _connection)
+                Return If(_target Is Nothing, Nothing, _connection)
             End Get
         End Property
 
@@ -228,9 +261,9 @@ Namespace Global.System.Data.OleDb
         End Property
 
         Public Overrides Sub Commit()
-            If _inner Is Nothing Then Throw New InvalidOperationException("This OleDbTransaction has completed; it is no longer usable.")
+            If _target Is Nothing Then Throw New InvalidOperationException("This OleDbTransaction has completed; it is no longer usable.")
             Try
-                _inner.Commit()
+                If _inner Is Nothing Then Execute("RELEASE " & _savepoint) Else _inner.Commit()
             Catch ex As SqliteException
                 Throw New OleDbException(ex.Message, ex)
             Finally
@@ -239,23 +272,24 @@ Namespace Global.System.Data.OleDb
         End Sub
 
         Public Overrides Sub Rollback()
-            If _inner Is Nothing Then Throw New InvalidOperationException("This OleDbTransaction has completed; it is no longer usable.")
+            If _target Is Nothing Then Throw New InvalidOperationException("This OleDbTransaction has completed; it is no longer usable.")
             Try
-                _inner.Rollback()
+                If _inner Is Nothing Then Execute("ROLLBACK TO " & _savepoint & "; RELEASE " & _savepoint) Else _inner.Rollback()
             Finally
                 Finish()
             End Try
         End Sub
 
         Private Sub Finish()
-            _inner.Dispose()
+            If _inner IsNot Nothing Then _inner.Dispose()
             _inner = Nothing
+            _target = Nothing
             If _connection.CurrentTransaction Is Me Then _connection.CurrentTransaction = Nothing
             _connection.Release()
         End Sub
 
         Protected Overrides Sub Dispose(disposing As Boolean)
-            If disposing AndAlso _inner IsNot Nothing Then Rollback()
+            If disposing AndAlso _target IsNot Nothing Then Rollback()
             MyBase.Dispose(disposing)
         End Sub
     End Class
