@@ -183,10 +183,9 @@ Namespace Global.System.Data.OleDb
                     Next
                 Next
                 ' The columns go before the subquery's own FROM.
-                Dim from As Integer = NextIndex(toks, subOpen), depth As Integer = 0
-                While from < subClose AndAlso Not (depth = 0 AndAlso toks(from).IsWord("FROM"))
-                    If toks(from).Text = "(" Then depth += 1
-                    If toks(from).Text = ")" Then depth -= 1
+                Dim from As Integer = NextIndex(toks, subOpen)
+                While from < subClose AndAlso Not toks(from).IsWord("FROM")
+                    If toks(from).Text = "(" Then from = Closing(toks, from)
                     from += 1
                 End While
                 toks(onIndex).Text = "ON " & String.Join("", conditions)
@@ -400,17 +399,9 @@ Namespace Global.System.Data.OleDb
                 While open < toks.Count AndAlso toks(open).Text <> "("
                     open += 1
                 End While
-                Dim depth As Integer = 0, close As Integer = open
-                While close < toks.Count
-                    If toks(close).Text = "(" Then depth += 1
-                    If toks(close).Text = ")" Then
-                        depth -= 1
-                        If depth = 0 Then Exit While
-                    End If
-                    close += 1
-                End While
+                Dim close As Integer = Closing(toks, open)
                 Dim hasIdentity As Boolean = False
-                depth = 0
+                Dim depth As Integer = 0
                 Dim j As Integer = open + 1
                 While j < close
                     Dim t As Token = toks(j)
