@@ -403,6 +403,20 @@ Public Class MarriageTests
     End Sub
 
     <Fact>
+    Public Sub TheMarriagePaneListsNoMoreLicensesThanItsMaximum()
+        TestDatabase.Connect()
+        For Each number In {"1", "2"}
+            TestDatabase.Insert("INSERT INTO MarriageLicenses (LicenseNumber, Status, ApplicationDate, Applicant1LastName, Applicant1FirstName) VALUES (?, 0, ?, 'ROE', 'JANE')", number, Today)
+        Next
+        Dim found As Integer = -1
+        Using grid As New MarriageLicenseModule.MarriageLicensingGridControl
+            AddHandler grid.SearchComplete, Sub(n) found = n
+            grid.LoadLicenseSearch(New MarriageLicenseModule.Model.Data.MarriageSearchCriteria With {.ApplicantName = "ROE", .MaxReturns = "1"})
+        End Using
+        Assert.Equal(1, found)
+    End Sub
+
+    <Fact>
     Public Sub ALayoutSavedInTheMarriageDesignerDecidesWhatTheLicensePrints()
         TestDatabase.Connect()
         modMain.SetOption(DocuProResourcePath, IO.Path.Combine(IO.Path.GetTempPath(), "docupro-layouts-" & Guid.NewGuid.ToString("N")))

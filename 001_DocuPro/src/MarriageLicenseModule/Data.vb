@@ -159,7 +159,8 @@ Namespace Global.MarriageLicenseModule.Data
                 If criteria.NotExportedOnly Then where.Add("ISNULL(Exported, 0) = 0")
             End If
             Dim top = If(criteria Is Nothing, 0, CInt(Val(criteria.MaxReturns & "")))
-            Dim sql = GridSelect.Replace("SELECT ", If(top > 0, "SELECT TOP " & top & " ", "SELECT ")) &
+            If top > 0 Then args.Insert(0, top)
+            Dim sql = GridSelect.Replace("SELECT ", If(top > 0, "SELECT TOP (?) ", "SELECT ")) &
                       If(where.Count > 0, "WHERE " & String.Join(" AND ", where) & " ", "") &
                       "ORDER BY ApplicationDate DESC, MarriageLicenseID DESC"
             Dim dt = AdminDb.Table(Connection, Nothing, sql, args.ToArray)
