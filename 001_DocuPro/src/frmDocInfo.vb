@@ -57,12 +57,13 @@ Public Class frmDocInfo
     ''' package was in and the reasons recorded under it.
     ''' </summary>
     Private Sub ShowPackageHistory()
+        Dim reasons = AdminDb.Table("SELECT StatusHistoryID, Message FROM ePackageErrors WHERE ePackageID = ? ORDER BY ePackageErrorID", _itemID).Rows.Cast(Of DataRow).ToLookup(Function(m) m(0) & "", Function(m) m(1) & "")
         For Each r As DataRow In AdminDb.Table("SELECT h.StatusHistoryID, h.EntryDateTime, Users.FullName, h.HistoryType, WorkflowTasks.TaskName FROM eStatusHistory h" &
                                                " LEFT JOIN Users ON Users.UserID = h.UserID LEFT JOIN WorkflowTasks ON WorkflowTasks.TaskID = h.QueueID" &
                                                " WHERE h.ePackageID = ? ORDER BY h.EntryDateTime DESC, h.StatusHistoryID DESC", _itemID).Rows
-            Dim reasons = AdminDb.Table("SELECT Message FROM ePackageErrors WHERE StatusHistoryID = ? ORDER BY ePackageErrorID", r("StatusHistoryID")).Rows.Cast(Of DataRow).Select(Function(m) m(0) & "").ToList
+            Dim messages = reasons(r("StatusHistoryID") & "")
             lvwEvents.Items.Add(New ListViewItem(New String() {r("EntryDateTime") & "", r("FullName") & "", CType(CInt(r("HistoryType")), ERecordingModule.StatusHistoryType).ToString,
-                                                               r("TaskName") & If(reasons.Count > 0, ": " & String.Join("; ", reasons), "")}))
+                                                               r("TaskName") & If(messages.Any, ": " & String.Join("; ", messages), "")}))
         Next
     End Sub
 End Class
@@ -73,6 +74,6 @@ Public Enum EventLogItemType As Integer
     Receipt = EventItemType.Receipt
     Torrens = EventItemType.TorrensCertificates
     MarriageLicense = EventItemType.MarriageLicense
-    Title = 7
+    Title = CSA.Titles.Data.TitleRepository.TitleEventItemType
     ERecording = 8
 End Enum
