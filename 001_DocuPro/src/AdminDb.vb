@@ -1,8 +1,8 @@
 ' AdminDb: the data calls that the program's added windows and modules share: a query's rows, a
 ' statement, a single value, an insert's new identity, each with its values passed for the ?
 ' markers in order, on a connection of its own (DBConStr) or on the caller's connection and
-' transaction. A caller's connection that is not open yet (a module's own database) is opened for
-' the call and closed after it.
+' transaction. A closed connection handed in (a module's Connection()) is opened for that one
+' call and disposed after it; an open one is left to its caller.
 Imports System.Data.OleDb
 
 Friend NotInheritable Class AdminDb

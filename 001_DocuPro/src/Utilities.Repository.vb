@@ -1,6 +1,6 @@
 ' Utilities.Repository: option reads on a connection string handed in first
 ' (CreateConnectionString, as LabelDefinition's settings fields do with its DataContext's
-' connection), and the resource folder that the "resource_path" option names.
+' connection), and the resource folder (modMain's ResourcePath).
 Imports System.Data.OleDb
 
 Namespace Global.DocuPro.Utilities.Repository
@@ -17,11 +17,7 @@ Namespace Global.DocuPro.Utilities.Repository
     Public NotInheritable Class Options
         ''' <summary>A global option's value, "" when the key has no row or a null value.</summary>
         Public Shared Function GetValueFromOptions(ByVal key As String) As String
-            Using cn As New OleDbConnection(RepositoryConnectionString), cmd As New OleDbCommand("SELECT OptionValue FROM Options WHERE OptionKey = ?", cn)
-                cmd.Parameters.AddWithValue("@OptionKey", If(key, ""))
-                cn.Open()
-                Return cmd.ExecuteScalar() & ""
-            End Using
+            Return AdminDb.Scalar(New OleDbConnection(RepositoryConnectionString), Nothing, "SELECT OptionValue FROM Options WHERE OptionKey = ?", If(key, "")) & ""
         End Function
     End Class
 
@@ -29,7 +25,7 @@ Namespace Global.DocuPro.Utilities.Repository
         ''' <summary>The resource folder (labels, images, deleted documents live under it).</summary>
         Public Shared ReadOnly Property DocurProResourcePath As String
             Get
-                Return Options.GetValueFromOptions(DocuProResourcePath)
+                Return ResourcePath
             End Get
         End Property
     End Class
