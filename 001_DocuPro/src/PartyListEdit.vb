@@ -3,7 +3,7 @@
 ' (UseAutoLookup). DataSource is the party table the window loads and saves (PartyID, PartyName,
 ' FirstName, LastName, Address1, Address2, City, State, Zip, SortOrder, RekeyValid). GridView1 is
 ' the grid's view as the window uses it (rows, focus, colours, format conditions).
-' The grid holds the table as its DataSource, but is filled from it and writes its edits back
+' The grid hands back the table as its DataSource, but is filled from it and writes its edits back
 ' (each grid row's Tag is its DataRow) rather than being data-bound: Mono's bound DataGridView
 ' doubles its new-row line when the table is refilled and then fails on the first cell focused.
 Imports System.Data.OleDb
@@ -97,7 +97,6 @@ Public Class PartyListEdit
             If value Is Nothing Then value = NewPartyTable()
             _table = value
             _table.DefaultView.Sort = If(_table.Columns.Contains("SortOrder"), "SortOrder", "")
-            gridParty.DataSource = _table
             FillGrid()
         End Set
     End Property
@@ -334,7 +333,11 @@ Public Class PartyListEdit
     Public Class PartyGrid
         Inherits DataGridView
 
-        Public Shadows Property DataSource As Object
+        Public Shadows ReadOnly Property DataSource As Object
+            Get
+                Return DirectCast(Parent, PartyListEdit)._table
+            End Get
+        End Property
     End Class
 
     ''' <summary>The grid as the document window drives it: rows by handle (the row index), focus and editing, colours.</summary>
