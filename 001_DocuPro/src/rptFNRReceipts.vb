@@ -81,8 +81,8 @@ Public Class rptFNRReceipts
         subAccounts.Report.DataSource = If(dsPrimary.Tables.Contains("AccountTotals"), dsPrimary.Tables("AccountTotals"), Nothing)
         subInstruments.Report.DataSource = If(dsPrimary.Tables.Contains("Instruments"), dsPrimary.Tables("Instruments"), Nothing)
         subInstruments.Visible = ShowInstrumentTotals
-        subPOAs.Report.DataSource = If(dsPrimary.Tables.Contains("POAs"), dsPrimary.Tables("POAs"), Nothing)
-        subPOAs.Visible = dsPrimary.Tables.Contains("POAs") AndAlso dsPrimary.Tables("POAs").Rows.Count > 0
+        subPOAs.Report.DataSource = dsPrimary.Tables("POAs")
+        subPOAs.Visible = dsPrimary.Tables("POAs").Rows.Count > 0
     End Sub
 
     ''' <summary>
