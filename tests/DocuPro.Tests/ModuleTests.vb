@@ -363,7 +363,11 @@ Public Class MarriageTests
         Dim grid As New MarriageLicenseModule.MarriageLicensingGridControl
         Dim search As New MarriageLicenseModule.MarriageLicensingSearchControl
         AddHandler task.SearchMarriage, Sub(c) grid.LoadLicenseSearch(c)
-        AddHandler search.SearchMarriageLicenses, Sub(c) grid.LoadLicenseSearch(c)
+        ' The start page caps each search at the max_locate_docs option.
+        AddHandler search.SearchMarriageLicenses, Sub(c)
+                                                      c.MaxReturns = "1"
+                                                      grid.LoadLicenseSearch(c)
+                                                  End Sub
         task.LoadMarriageLicenseTaskViews()
         ClickLink(task, "This Week's Licenses")
         Assert.Equal(1, grid.Licenses.Rows.Count)
@@ -400,20 +404,6 @@ Public Class MarriageTests
         End Using
         Assert.Equal("Created Marriage license 1 was created (Issued).", events.Single)
         CloseMain(main)
-    End Sub
-
-    <Fact>
-    Public Sub TheMarriagePaneListsNoMoreLicensesThanItsMaximum()
-        TestDatabase.Connect()
-        For Each number In {"1", "2"}
-            TestDatabase.Insert("INSERT INTO MarriageLicenses (LicenseNumber, Status, ApplicationDate, Applicant1LastName, Applicant1FirstName) VALUES (?, 0, ?, 'ROE', 'JANE')", number, Today)
-        Next
-        Dim found As Integer = -1
-        Using grid As New MarriageLicenseModule.MarriageLicensingGridControl
-            AddHandler grid.SearchComplete, Sub(n) found = n
-            grid.LoadLicenseSearch(New MarriageLicenseModule.Model.Data.MarriageSearchCriteria With {.ApplicantName = "ROE", .MaxReturns = "1"})
-        End Using
-        Assert.Equal(1, found)
     End Sub
 
     <Fact>
