@@ -363,7 +363,11 @@ Public Class MarriageTests
         Dim grid As New MarriageLicenseModule.MarriageLicensingGridControl
         Dim search As New MarriageLicenseModule.MarriageLicensingSearchControl
         AddHandler task.SearchMarriage, Sub(c) grid.LoadLicenseSearch(c)
-        AddHandler search.SearchMarriageLicenses, Sub(c) grid.LoadLicenseSearch(c)
+        ' The start page caps each search at the max_locate_docs option.
+        AddHandler search.SearchMarriageLicenses, Sub(c)
+                                                      c.MaxReturns = "1"
+                                                      grid.LoadLicenseSearch(c)
+                                                  End Sub
         task.LoadMarriageLicenseTaskViews()
         ClickLink(task, "This Week's Licenses")
         Assert.Equal(1, grid.Licenses.Rows.Count)
