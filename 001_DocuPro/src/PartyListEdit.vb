@@ -36,6 +36,8 @@ Public Class PartyListEdit
     Private _lookup As New AutoCompleteStringCollection
     Private _useAutoLookup As Boolean
     Private _raising As Boolean
+    ''' <summary>The grid row SyncRow is adding while it raises its events; -1 otherwise.</summary>
+    Private _adding As Integer = -1
 
     Public Sub New()
         GridView1 = New PartyGridView(Me)
@@ -256,6 +258,7 @@ Public Class PartyListEdit
                 row = _table.NewRow
                 _table.Rows.Add(row)
                 gridRow.Tag = row
+                _adding = index
             End If
             Dim nameChanged As Boolean = False
             For Each c As DataGridViewColumn In gridParty.Columns
@@ -272,6 +275,7 @@ Public Class PartyListEdit
                 RaiseEvent LookupAdded()
             End If
         Finally
+            _adding = -1
             _raising = False
         End Try
         ShowRow(index)
@@ -404,8 +408,9 @@ Public Class PartyListEdit
             Return TryCast(Grid.Rows(rowHandle).Tag, DataRow)
         End Function
 
-        ''' <summary>The focused row (one at most).</summary>
+        ''' <summary>The focused row (one at most); while SyncRow adds a row typed into the new-row line, that row.</summary>
         Public Function GetSelectedRows() As Integer()
+            If _owner._adding >= 0 Then Return New Integer() {_owner._adding}
             If Grid.CurrentCell Is Nothing Then Return New Integer() {}
             Return New Integer() {Grid.CurrentCell.RowIndex}
         End Function

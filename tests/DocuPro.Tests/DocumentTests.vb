@@ -110,17 +110,32 @@ Public Class DocumentTests
 
     <Fact>
     Public Sub ADocumentFromTheValidationQueueHasItsPartiesKeyedAgain()
-        Dim f = NewDocument(Prepare())
-        TypeParty(f.pleGrantors, "SMITH JOHN")
+        Dim instrument = Prepare()
+        Dim f = NewDocument(instrument)
+        TypeParty(f.pleGrantors, "SMITH JOHN", "1 MAIN ST")
         TypeParty(f.pleGrantees, "JONES MARY")
         WhenShown(Of frmWarnList)(Sub(d) d.btnOK.PerformClick())
         Assert.True(f.SaveDoc())
         Discard(f)
+        Dim earlier = CInt(TestDatabase.Scalar("SELECT PartyID FROM Parties WHERE DocID = ? AND PartyType = 1", f.lDocID))
+        ' The validation queue is the start page's, which the save takes the document off.
+        NewMain()
         Dim again = modMain.OpenDocument(f.lDocID, modMain.DocOpenSource.ValidationQueue)
         Try
             Assert.Empty(again.pleGrantors.DataSource.Rows)
             Assert.Empty(again.pleGrantees.DataSource.Rows)
             Assert.Equal(Drawing.Color.FromArgb(255, 255, 211, 156), again.pleGrantors.GridView1.Appearance.Row.BackColor)
+            ' The instrument picked and the names keyed again, each edit ended as Enter ends it, and
+            ' saved: the Validated step is done and the grantor keeps the earlier entry's address and party.
+            again.cboInstrument.SelectedValue = instrument
+            TypeInNewRow(again.pleGrantors.gridParty, "SMITH JOHN")
+            TypeInNewRow(again.pleGrantees.gridParty, "JONES MARY")
+            WhenShown(Of frmWarnList)(Sub(d) d.btnOK.PerformClick())
+            Assert.True(again.SaveDoc())
+            Assert.Equal(1L, CLng(TestDatabase.Scalar("SELECT COUNT(*) FROM EventLog WHERE Title = 'Validated' AND ItemType = 2 AND ItemID = ?", f.lDocID)))
+            Dim grantor As DataRow = again.pleGrantors.DataSource.Rows(0)
+            Assert.Equal("1 MAIN ST", grantor("Address1") & "")
+            Assert.Equal(earlier, CInt(grantor("PartyID")))
         Finally
             Discard(again)
         End Try
