@@ -408,7 +408,7 @@ Public Class PartyListEdit
             Return TryCast(Grid.Rows(rowHandle).Tag, DataRow)
         End Function
 
-        ''' <summary>The focused row (one at most); while SyncRow adds a row typed into the new-row line, that row.</summary>
+        ''' <summary>The focused row (one at most); while SyncRow adds a row typed into the new-row line, that row, which SetFocusedRowCellValue then writes to.</summary>
         Public Function GetSelectedRows() As Integer()
             If _owner._adding >= 0 Then Return New Integer() {_owner._adding}
             If Grid.CurrentCell Is Nothing Then Return New Integer() {}
@@ -461,8 +461,9 @@ Public Class PartyListEdit
         End Sub
 
         Public Sub SetFocusedRowCellValue(ByVal column As DevExpress.XtraGrid.Columns.GridColumn, ByVal value As Object)
-            If Grid.CurrentCell Is Nothing OrElse column Is Nothing Then Exit Sub
-            Dim row As DataRow = GetDataRow(Grid.CurrentCell.RowIndex)
+            If GetSelectedRows.Length = 0 OrElse column Is Nothing Then Exit Sub
+            Dim index As Integer = GetSelectedRows(0)
+            Dim row As DataRow = GetDataRow(index)
             If row Is Nothing Then Exit Sub
             _owner._raising = True
             Try
@@ -470,8 +471,8 @@ Public Class PartyListEdit
             Finally
                 _owner._raising = False
             End Try
-            _owner.ShowRow(Grid.CurrentCell.RowIndex)
-            Grid.InvalidateRow(Grid.CurrentCell.RowIndex)
+            _owner.ShowRow(index)
+            Grid.InvalidateRow(index)
         End Sub
     End Class
 End Class

@@ -126,7 +126,7 @@ Public Class DocumentTests
             Assert.Empty(again.pleGrantees.DataSource.Rows)
             Assert.Equal(Drawing.Color.FromArgb(255, 255, 211, 156), again.pleGrantors.GridView1.Appearance.Row.BackColor)
             ' The instrument picked and the names keyed again, each edit ended as Enter ends it, and
-            ' saved: the Validated step is done and the grantor keeps the earlier entry's address and party.
+            ' saved: the Validated step is done and the grantor keeps the earlier entry's address and party, confirmed.
             again.cboInstrument.SelectedValue = instrument
             TypeInNewRow(again.pleGrantors.gridParty, "SMITH JOHN")
             TypeInNewRow(again.pleGrantees.gridParty, "JONES MARY")
@@ -136,6 +136,7 @@ Public Class DocumentTests
             Dim grantor As DataRow = again.pleGrantors.DataSource.Rows(0)
             Assert.Equal("1 MAIN ST", grantor("Address1") & "")
             Assert.Equal(earlier, CInt(grantor("PartyID")))
+            Assert.Equal("1", grantor("RekeyValid") & "")
         Finally
             Discard(again)
         End Try
