@@ -461,8 +461,9 @@ Public Class PartyListEdit
         End Sub
 
         Public Sub SetFocusedRowCellValue(ByVal column As DevExpress.XtraGrid.Columns.GridColumn, ByVal value As Object)
-            If GetSelectedRows.Length = 0 OrElse column Is Nothing Then Exit Sub
-            Dim index As Integer = GetSelectedRows(0)
+            Dim selected As Integer() = GetSelectedRows()
+            If selected.Length = 0 OrElse column Is Nothing Then Exit Sub
+            Dim index As Integer = selected(0)
             Dim row As DataRow = GetDataRow(index)
             If row Is Nothing Then Exit Sub
             _owner._raising = True
