@@ -438,8 +438,19 @@ Public Class PartyListEdit
             Grid.Refresh()
         End Sub
 
-        ''' <summary>Puts back the value the focused cell had before its edit.</summary>
+        ''' <summary>
+        ''' Puts back the value the focused cell had before its edit. A row SyncRow is adding is taken off
+        ''' again: its DataRow at once, its grid row once the grid's edit event has ended (Mono's grid
+        ''' fails if the row goes while it is still ending the edit).
+        ''' </summary>
         Public Sub CancelUpdateCurrentRow()
+            If _owner._adding >= 0 Then
+                Dim gridRow As DataGridViewRow = Grid.Rows(_owner._adding)
+                _owner._table.Rows.Remove(DirectCast(gridRow.Tag, DataRow))
+                gridRow.Tag = Nothing
+                Grid.BeginInvoke(Sub() Grid.Rows.Remove(gridRow))
+                Exit Sub
+            End If
             If Grid.CurrentCell Is Nothing Then Exit Sub
             Grid.CancelEdit()
             Dim row As DataRow = GetDataRow(Grid.CurrentCell.RowIndex)

@@ -129,6 +129,11 @@ Public Class DocumentTests
             ' saved: the Validated step is done and the grantor keeps the earlier entry's address and party, confirmed.
             again.cboInstrument.SelectedValue = instrument
             TypeInNewRow(again.pleGrantors.gridParty, "SMITH JOHN")
+            ' A differing grantee typed into the new-row line and the prompt cancelled: the row is taken off again.
+            WhenShown(Of frmValidate)(Sub(d) d.btnCancel.PerformClick())
+            TypeInNewRow(again.pleGrantees.gridParty, "JONES MARIE")
+            Assert.Empty(again.pleGrantees.DataSource.Rows)
+            WaitFor(Function() again.pleGrantees.gridParty.Rows.Count = 1)
             TypeInNewRow(again.pleGrantees.gridParty, "JONES MARY")
             WhenShown(Of frmWarnList)(Sub(d) d.btnOK.PerformClick())
             Assert.True(again.SaveDoc())
