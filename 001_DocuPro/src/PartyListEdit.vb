@@ -446,7 +446,7 @@ Public Class PartyListEdit
         Public Sub CancelUpdateCurrentRow()
             If _owner._adding >= 0 Then
                 Dim gridRow As DataGridViewRow = Grid.Rows(_owner._adding)
-                _owner._table.Rows.Remove(DirectCast(gridRow.Tag, DataRow))
+                _owner._table.Rows.Remove(GetDataRow(_owner._adding))
                 gridRow.Tag = Nothing
                 Grid.BeginInvoke(Sub() Grid.Rows.Remove(gridRow))
                 Exit Sub
