@@ -440,14 +440,18 @@ Public Class PartyListEdit
 
         ''' <summary>
         ''' Puts back the value the focused cell had before its edit. A row SyncRow is adding is taken off
-        ''' again: its DataRow at once, its grid row once the grid's edit event has ended (Mono's grid
-        ''' fails if the row goes while it is still ending the edit).
+        ''' again: its DataRow and its cells at once (under SyncRow's _raising, so that SyncRow skips the
+        ''' emptied row), its grid row once the grid's edit event has ended (Mono's grid fails if the row
+        ''' goes while it is still ending the edit).
         ''' </summary>
         Public Sub CancelUpdateCurrentRow()
             If _owner._adding >= 0 Then
                 Dim gridRow As DataGridViewRow = Grid.Rows(_owner._adding)
                 _owner._table.Rows.Remove(GetDataRow(_owner._adding))
                 gridRow.Tag = Nothing
+                For Each c As DataGridViewCell In gridRow.Cells
+                    c.Value = Nothing
+                Next
                 Grid.BeginInvoke(Sub() Grid.Rows.Remove(gridRow))
                 Exit Sub
             End If

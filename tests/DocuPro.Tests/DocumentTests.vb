@@ -129,9 +129,22 @@ Public Class DocumentTests
             ' saved: the Validated step is done and the grantor keeps the earlier entry's address and party, confirmed.
             again.cboInstrument.SelectedValue = instrument
             TypeInNewRow(again.pleGrantors.gridParty, "SMITH JOHN")
-            ' A differing grantee typed into the new-row line and the prompt cancelled: the row is taken off again.
-            WhenShown(Of frmValidate)(Sub(d) d.btnCancel.PerformClick())
-            TypeInNewRow(again.pleGrantees.gridParty, "JONES MARIE")
+            ' A differing grantee typed into the new-row line and left as Tab leaves it, for the address cell,
+            ' and the prompt cancelled: one prompt, and the row is taken off again.
+            Dim g = again.pleGrantees.gridParty
+            Dim prompts As Integer = 0
+            Using Answering(Sub(d)
+                                If TypeOf d IsNot frmValidate Then Return
+                                prompts += 1
+                                DirectCast(d, frmValidate).btnCancel.PerformClick()
+                            End Sub)
+                g.CurrentCell = g.Rows(g.Rows.Count - 1).Cells(0)
+                g.BeginEdit(False)
+                g.EditingControl.Text = "JONES MARIE"
+                g.NotifyCurrentCellDirty(True)
+                g.CurrentCell = g.Rows(g.CurrentCell.RowIndex).Cells(1)
+            End Using
+            Assert.Equal(1, prompts)
             Assert.Empty(again.pleGrantees.DataSource.Rows)
             WaitFor(Function() again.pleGrantees.gridParty.Rows.Count = 1)
             TypeInNewRow(again.pleGrantees.gridParty, "JONES MARY")
