@@ -127,7 +127,6 @@ Public Class StartTests
         Assert.Matches("^[0-9.]+$", DirectCast(info.Single, Reflection.AssemblyInformationalVersionAttribute).InformationalVersion)
     End Sub
 
-    ''' <summary>Enters text in the quick search box as the toolbar posts it and waits for the search to end.</summary>
     ' Doc Search opens the search window, its WPF view hosted in the window (blank under Mono).
     <Fact>
     Public Sub DocumentSearchOpensItsWindow()
@@ -142,6 +141,7 @@ Public Class StartTests
         End Try
     End Sub
 
+    ''' <summary>Enters text in the quick search box as the toolbar posts it and waits for the search to end.</summary>
     Private Shared Sub Search(ByVal f As frmMain, ByVal text As String)
         f.tbeQuickSearch.EditValue = text
         WaitFor(Function() f.Cursor Is Cursors.Default)
