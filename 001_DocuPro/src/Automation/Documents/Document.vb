@@ -160,6 +160,7 @@ Public Class Document
                 ' below is submitted through db; the child rows it removes are all inserted again
                 ' further down.
                 DeleteDocumentChildren(doc.DocID)
+                db.AssessorNumbers.DeleteAllOnSubmit(From a In db.AssessorNumbers Where a.DocID = doc.DocID)
             End If
         End If
         If doc Is Nothing Then
