@@ -75,11 +75,19 @@ Public Class ReportToDocument
                     Dim newName As String
                     Dim imageFullName As String = docRoot & "\" & img.RelativePath & "\" & img.Filename
                     newName = imageFullName.Replace(".tif", ".old")
+                    Dim copied As Boolean = False
                     Try
                         IO.File.Copy(imageFullName, newName)
+                        copied = True
                         IO.File.Delete(imageFullName)
                         backups.Add(newName)
                     Catch ex As Exception
+                        If copied Then
+                            Try
+                                IO.File.Delete(newName)
+                            Catch
+                            End Try
+                        End If
                         failed = True
                         Exit For
                     End Try
@@ -97,6 +105,8 @@ Public Class ReportToDocument
 
                 End If
             End Using
+        Else
+            failed = True
         End If
         Return Not failed
     End Function
