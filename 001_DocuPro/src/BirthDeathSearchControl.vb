@@ -124,6 +124,7 @@ Public Class BirthDeathSearchControl
         If searcher.IsBusy = True Then
 
         Else
+            SearchButton.Enabled = False
             ClearResults()
             RaiseEvent SearchStarted()
             Dim type As Tyler.BirthAndDeath.Enums.Types = Tyler.BirthAndDeath.Enums.Types.Both
@@ -241,10 +242,16 @@ Public Class BirthDeathSearchControl
     End Sub
 
     ''' <summary>
-    ''' This runs on the UI thread. If DoWork threw, reading e.Result raises that error here.
+    ''' This runs on the UI thread. If DoWork threw, the error is shown and the results are emptied.
     ''' </summary>
     Private Sub searcher_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles searcher.RunWorkerCompleted
         SearchButton.Enabled = True
+
+        If e.Error IsNot Nothing Then
+            MessageBox.Show(e.Error.Message, "Search failed", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            ClearResults()
+            Return
+        End If
 
         RaiseEvent FoundBirthDeath(CType(e.Result, List(Of Tyler.BirthAndDeath.Domain.BirthAndDeath)), BirthDeathCriteria)
     End Sub
