@@ -144,7 +144,7 @@ Partial Public Class LabelDefinition
     ''' </summary>
     Public Function Open(ByVal Filename As String) As Boolean
         Dim x As New System.Xml.Serialization.XmlSerializer(Me.GetType)
-        Dim f As System.IO.FileStream
+        Dim f As System.IO.FileStream = Nothing
         Dim ld As LabelDefinition
 
         Try
@@ -166,11 +166,13 @@ Partial Public Class LabelDefinition
             mPageRange = False
             _filename = Filename
             _FieldsLoaded = False
+            Return True
         Catch ex As Exception
             Dim msg As String
             msg = String.Format("An error occurred while trying to retrieve a Label file. Label file name: {0}", Filename)
             MessageBox.Show(msg, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
+            If f IsNot Nothing Then f.Close()
         End Try
 
     End Function
@@ -226,6 +228,8 @@ Partial Public Class LabelDefinition
                     Else
                         g.DrawString(itm.Text, f, sb, rf, sf)
                     End If
+                    f.Dispose()
+                    sb.Dispose()
                 Case LabelItem.LabelItemType.Rectangle
                     Dim p As New Pen(Color.Black, 2)
                     rf = New Rectangle(itm.Left * g.DpiX, itm.Top * g.DpiY, itm.Width * g.DpiX, itm.Height * g.DpiY)
@@ -242,6 +246,7 @@ Partial Public Class LabelDefinition
                             Dim img As New Bitmap(labelImageFilename)
                             rf = New Rectangle(itm.Left * g.DpiX, itm.Top * g.DpiY, itm.Width * g.DpiX, itm.Height * g.DpiY)
                             g.DrawImage(img, rf)
+                            img.Dispose()
                         End If
                     End If
             End Select
@@ -321,6 +326,7 @@ Partial Public Class LabelDefinition
         Else
             PrintDocLabels(DocID)
         End If
+        mPageRange = False
     End Sub
 
     Public Sub PDBeginPrint(ByVal sender As System.Object, ByVal e As System.Drawing.Printing.PrintEventArgs)
@@ -422,6 +428,7 @@ Partial Public Class LabelDefinition
             DeptName = di.Document.Department.DeptName, _
             DeptCode = di.Document.Department.DeptCode).FirstOrDefault
 
+            mPages = 0
             If Not doc Is Nothing Then
                 If doc.Pages Is Nothing OrElse doc.Pages = 0 Then
                     MessageBox.Show("Document #" & doc.DocNumber & " does not have any pages to print.", "Nothing to Print", MessageBoxButtons.OK, MessageBoxIcon.Warning)
