@@ -106,6 +106,8 @@ Public Class ReceiptSearchControl
     End Sub
 
     Private Sub StartSearch()
+        If Not SearchButton.Enabled Then Exit Sub
+        SearchButton.Enabled = False
         ''Clear results from previous search
         ClearResults()
         RaiseEvent SearchStarted()
@@ -156,14 +158,20 @@ Public Class ReceiptSearchControl
     Private Sub searcher_DoWork(ByVal sender As Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles searcher.DoWork
         ' This runs on the worker thread, so ReceiptCriteria holds the criteria of the last search
         ' actually run, not of the form's current contents.
-        ReceiptCriteria = CType(e.Argument, ReceiptSearchCriteria)
-        e.Result = ReceiptSearch.GetResults(ReceiptCriteria)
+        Dim criteria As ReceiptSearchCriteria = CType(e.Argument, ReceiptSearchCriteria)
+        ReceiptCriteria = criteria
+        e.Result = ReceiptSearch.GetResults(criteria)
     End Sub
 
     Private Sub searcher_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles searcher.RunWorkerCompleted
         ' RunWorkerCompleted is raised on the UI thread, so the button and the host's handlers can
         ' be touched here.
         SearchButton.Enabled = True
+        If e.Error IsNot Nothing Then
+            MessageBox.Show(e.Error.Message)
+            RaiseEvent FoundReceipts(New List(Of ReceiptSearchResults))
+            Exit Sub
+        End If
         RaiseEvent FoundReceipts(CType(e.Result, List(Of ReceiptSearchResults)))
     End Sub
 
