@@ -538,6 +538,8 @@ Partial Public Class frmDocument
         Next
 
         lvwRelateTo.EndUpdate()
+
+        ShowRelatedToCount()
     End Sub
 
 
