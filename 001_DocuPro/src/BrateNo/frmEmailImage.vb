@@ -396,15 +396,15 @@ Public Class frmEmailImage
 					_sender.ReportProgress(50, "Sending message...")
 				End If
 
-				For Each t As String In GetValidToAddresses(txtTo.Text)
+				For Each t As String In GetValidToAddresses(MessageDetails.To)
 					currentMessage.To.Add(t)
 				Next
 
-				For Each t As String In GetValidToAddresses(CcTextBox.Text)
+				For Each t As String In GetValidToAddresses(MessageDetails.Cc)
 					currentMessage.CC.Add(t)
 				Next
 
-				For Each t As String In GetValidToAddresses(BccTextBox.Text)
+				For Each t As String In GetValidToAddresses(MessageDetails.Bcc)
 					currentMessage.Bcc.Add(t)
 				Next
 
@@ -447,15 +447,15 @@ Public Class frmEmailImage
 			currentMessage.Subject = MessageDetails.Subject
 			_sender.ReportProgress(50, "Sending message...")
 
-			For Each t As String In GetValidToAddresses(txtTo.Text)
+			For Each t As String In GetValidToAddresses(MessageDetails.To)
 				currentMessage.To.Add(t)
 			Next
 
-			For Each t As String In GetValidToAddresses(CcTextBox.Text)
+			For Each t As String In GetValidToAddresses(MessageDetails.Cc)
 				currentMessage.CC.Add(t)
 			Next
 
-			For Each t As String In GetValidToAddresses(BccTextBox.Text)
+			For Each t As String In GetValidToAddresses(MessageDetails.Bcc)
 				currentMessage.Bcc.Add(t)
 			Next
 
@@ -571,10 +571,10 @@ Public Class frmEmailImage
 
 	Private Sub _sender_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles _sender.RunWorkerCompleted
 
-		' SendMessage returns its exception instead of throwing, so a failure arrives through
-		' e.Result. On error the controls come back for another try. On success the options are
+		' SendMessage returns most exceptions instead of throwing, so a failure arrives through
+		' e.Result or e.Error. On error the controls come back for another try. On success the options are
 		' saved and the form closes.
-		Dim myException As Exception = CType(e.Result, System.Exception)
+		Dim myException As Exception = If(e.Error IsNot Nothing, e.Error, CType(e.Result, System.Exception))
 
 		If Not myException Is Nothing Then
 			MessageBox.Show(myException.Message, "Email Images", MessageBoxButtons.OK, MessageBoxIcon.Error)
