@@ -56,7 +56,7 @@ Partial Public Class frmReceipt
         ' up. Example: text "DEED" with "ED" selected looks up "DE". A selection covering the
         ' whole text is kept.
         If cboInstrumentType.SelectedText.Length > 0 And cboInstrumentType.SelectedText <> sCode Then
-            sCode = sCode.Replace(cboInstrumentType.SelectedText, "")
+            sCode = sCode.Remove(cboInstrumentType.SelectionStart, cboInstrumentType.SelectionLength)
         End If
 
         If sCode = "" Then Exit Sub
@@ -198,6 +198,7 @@ Partial Public Class frmReceipt
 
             Call ShowPayments()
         End If
+        frmRcpPay.Dispose()
     End Sub
 
     Public Function ReceiptNumberTaken() As Boolean
@@ -332,7 +333,7 @@ Partial Public Class frmReceipt
                 bOverrides = True
             ElseIf dCharges - dPreviousReceiptTotal > (dPOABalance + dCreditBalance) Then
 
-                frmWarn.AddWarning("Charges exceed credit limit by " & Format(dCharges - (dPOABalance + dCreditBalance), "Currency"), True, -1)
+                frmWarn.AddWarning("Charges exceed credit limit by " & Format(dCharges - dPreviousReceiptTotal - (dPOABalance + dCreditBalance), "Currency"), True, -1)
                 bOverrides = True
             End If
         End If
