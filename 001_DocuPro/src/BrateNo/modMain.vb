@@ -78,6 +78,9 @@ Partial Module modMain
             ' The insert is only queued. It reaches the database when SubmitChanges is called on
             ' this context.
             dc.EventLogs.InsertOnSubmit(Log)
+            If dataContext Is Nothing Then
+                dc.SubmitChanges()
+            End If
         Else
             If Details <> "" Then
                 LogEvent(dc, "Modified", Details, modMain.EventItemType.Document, DocID)
@@ -381,6 +384,7 @@ Partial Module modMain
         Dim sqlStr As String
         Dim largestDate As Integer
         sqlConn.Open()
+        Try
         sqlComm.Connection = sqlConn
         sqlComm.CommandText = "SELECT DeptName FROM Departments WHERE DeptID = @deptid" _
             & " AND ShowValidatedTodayOnSearch = 1"
@@ -402,6 +406,11 @@ Partial Module modMain
         Else
             Return False
         End If
+        Finally
+            sqlComm.Dispose()
+            sqlConn.Close()
+            sqlConn.Dispose()
+        End Try
     End Function
 
 #End Region
