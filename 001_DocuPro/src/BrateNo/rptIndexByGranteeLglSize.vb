@@ -151,7 +151,7 @@ Public Class rptIndexByGranteeLglSize
                               "WHERE RelatedDocs.DocID = " & lDocID & " " & _
                               "AND RelatedDocs.RelatedDocID <= 0 " & _
                               "UNION SELECT RelatedDocs.DocID, Documents.DocNumber, DocInstruments.Book, DocInstruments.Page, Instruments.Name AS InstrumentName, PrimaryID " & _
-                              "FROM RelatedDocs INNER JOIN Documents ON RelatedDocs.RelatedDocID = Documents.DocID LEFT JOIN DocInstruments ON Documents.DocID = DocInstruments.DocID AND DocInstruments.IsPrimary = <TRUE /> INNER JOIN Instruments ON DocInstruments.InstrumentID = Instruments.InstrumentID " & _
+                              "FROM RelatedDocs INNER JOIN Documents ON RelatedDocs.RelatedDocID = Documents.DocID LEFT JOIN DocInstruments ON Documents.DocID = DocInstruments.DocID AND DocInstruments.IsPrimary = <TRUE /> LEFT JOIN Instruments ON DocInstruments.InstrumentID = Instruments.InstrumentID " & _
                               "WHERE RelatedDocs.DocID = " & lDocID
             cm.CommandText = SQLCompat(sRel)
             da.SelectCommand = cm
@@ -163,7 +163,7 @@ Public Class rptIndexByGranteeLglSize
                               "RIGHT('00000000000000000000' + RelatedDocs.RelatedDocNumber, 20) AS RelatedDocOrder, " & _
                               "RIGHT('000000000000000000000000000000' + RelatedDocs.RelatedBook, 30) AS BookOrder, " & _
                               "RIGHT('0000000000' + RelatedDocs.RelatedPage, 10) AS PageOrder " & _
-                              "FROM RelatedDocs INNER JOIN Documents ON RelatedDocs.DocID = Documents.DocID LEFT JOIN DocInstruments ON Documents.DocID = DocInstruments.DocID AND DocInstruments.IsPrimary = <TRUE /> INNER JOIN Instruments ON DocInstruments.InstrumentID = Instruments.InstrumentID " & _
+                              "FROM RelatedDocs INNER JOIN Documents ON RelatedDocs.DocID = Documents.DocID LEFT JOIN DocInstruments ON Documents.DocID = DocInstruments.DocID AND DocInstruments.IsPrimary = <TRUE /> LEFT JOIN Instruments ON DocInstruments.InstrumentID = Instruments.InstrumentID " & _
                               "WHERE RelatedDocs.RelatedDocID IN (" & lDocID & ") " & _
                               "ORDER BY Documents.RecordDateTime, DocOrder, RelatedDocOrder, BookOrder, PageOrder"
             ' Left-padding makes text numbers sort by value. "9" becomes nineteen zeros then 9,
@@ -221,10 +221,10 @@ Public Class rptIndexByGranteeLglSize
             mRow = mRow + 1
         End If
 
-        ' This uses And, not AndAlso, so the Collateral column is read even when
-        ' ShowCollateralInfo is False. Appending "" turns a null collateral into an empty string,
+        ' This uses AndAlso, so the Collateral column is read only when ShowCollateralInfo is
+        ' True and a document row was found. Appending "" turns a null collateral into an empty string,
         ' which hides both the label and the text box.
-        If ShowCollateralInfo And drDoc("Collateral") & "" <> "" Then
+        If ShowCollateralInfo AndAlso drDoc IsNot Nothing AndAlso drDoc("Collateral") & "" <> "" Then
             txtCollateral.Visible = True
             lblCollateral.Visible = True
         Else
