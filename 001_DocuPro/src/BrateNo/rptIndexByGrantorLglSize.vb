@@ -204,7 +204,7 @@ Partial Public Class rptIndexByGrantorLglSize
             sGrantors = "Select RelatedDocs.DocID, RelatedDocs.RelatedDocNumber AS DocNumber, RelatedDocs.RelatedBook AS Book, RelatedDocs.RelatedPage AS Page, '' AS InstrumentName, PrimaryID " _
                                 & "FROM RelatedDocs WHERE RelatedDocs.DocID = " & CStr(CRId) _
                                 & " AND RelatedDocs.RelatedDocID <= 0 UNION SELECT RelatedDocs.DocID, Documents.DocNumber, DocInstruments.Book, DocInstruments.Page, Instruments.Name AS InstrumentName, PrimaryID " _
-                                & "FROM RelatedDocs INNER JOIN Documents ON RelatedDocs.RelatedDocID = Documents.DocID LEFT JOIN DocInstruments ON Documents.DocID = DocInstruments.DocID AND DocInstruments.IsPrimary = <TRUE /> INNER JOIN Instruments ON DocInstruments.InstrumentID = Instruments.InstrumentID " _
+                                & "FROM RelatedDocs INNER JOIN Documents ON RelatedDocs.RelatedDocID = Documents.DocID LEFT JOIN DocInstruments ON Documents.DocID = DocInstruments.DocID AND DocInstruments.IsPrimary = <TRUE /> LEFT JOIN Instruments ON DocInstruments.InstrumentID = Instruments.InstrumentID " _
                                 & "WHERE RelatedDocs.DocID = " & CStr(CRId)
 
             cm.CommandText = modMain.SQLCompat(sGrantors)
@@ -215,7 +215,7 @@ Partial Public Class rptIndexByGrantorLglSize
             ' The zero-padded keys make text numbers sort by value: "9" and "10" become "...0009"
             ' and "...0010" at 20 characters, so 9 sorts first.
             sGrantees = "SELECT RelatedDocs.RelatedDocID AS DocID, Documents.DocNumber, DocInstruments.Book, DocInstruments.Page, Instruments.Name as InstrumentName, PrimaryID, RIGHT('00000000000000000000' + Documents.DocNumber, 20) AS DocOrder, RIGHT('00000000000000000000' + RelatedDocs.RelatedDocNumber, 20) AS RelatedDocOrder, RIGHT('000000000000000000000000000000' + RelatedDocs.RelatedBook, 30) AS BookOrder, RIGHT('0000000000' + RelatedDocs.RelatedPage, 10) AS PageOrder " _
-                             & "FROM RelatedDocs INNER JOIN Documents ON RelatedDocs.DocID = Documents.DocID LEFT JOIN DocInstruments ON Documents.DocID = DocInstruments.DocID AND DocInstruments.IsPrimary = <TRUE /> INNER JOIN Instruments ON DocInstruments.InstrumentID = Instruments.InstrumentID " _
+                             & "FROM RelatedDocs INNER JOIN Documents ON RelatedDocs.DocID = Documents.DocID LEFT JOIN DocInstruments ON Documents.DocID = DocInstruments.DocID AND DocInstruments.IsPrimary = <TRUE /> LEFT JOIN Instruments ON DocInstruments.InstrumentID = Instruments.InstrumentID " _
                              & "WHERE RelatedDocs.RelatedDocID = " & CStr(CRId) & " ORDER BY Documents.RecordDateTime, DocOrder, RelatedDocOrder, BookOrder, PageOrder"
 
             cm.CommandText = modMain.SQLCompat(sGrantees)
@@ -278,7 +278,7 @@ Partial Public Class rptIndexByGrantorLglSize
 
         End If
 
-        If ShowCollateralInfo And (current("Collateral") & "" <> "") Then
+        If ShowCollateralInfo AndAlso Not current Is Nothing AndAlso (current("Collateral") & "" <> "") Then
             Me.txtCollateral.Visible = True
             Me.lblCollateral.Visible = True
         Else
