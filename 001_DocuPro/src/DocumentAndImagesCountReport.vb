@@ -119,8 +119,8 @@ Public Class DocumentAndImagesCountReport
             "SUM(CASE WHEN IT.Name = 'Extra' THEN 1 ELSE 0 END) AS ExtraImagesCount, SUM(CASE WHEN IMG.ImageID IS NULL THEN 0 ELSE 1 END) AS ImagesCount " & _
             "FROM Documents DOC " & _
             "INNER JOIN Departments DEP ON DEP.DeptID = DOC.DepartmentID " & _
-            "INNER JOIN DocInstruments DI ON DI.DocID = DOC.DocID " & _
-            "LEFT OUTER JOIN Instruments INS ON INS.InstrumentID = DI.InstrumentID " & If(_excludeDocsWithoutImage, "INNER ", "LEFT OUTER ") & _
+            "INNER JOIN (SELECT DI.DocID, MAX(CASE WHEN I.Restricted = 1 AND DI.IsPrimary = 1 THEN 1 ELSE 0 END) AS Restricted FROM DocInstruments DI " & _
+            "LEFT OUTER JOIN Instruments I ON I.InstrumentID = DI.InstrumentID GROUP BY DI.DocID) INS ON INS.DocID = DOC.DocID " & If(_excludeDocsWithoutImage, "INNER ", "LEFT OUTER ") & _
             "JOIN (Images IMG INNER JOIN ImageTypes IT ON IT.ImageTypeID = IMG.ImageTypeID) ON IMG.DocID = DOC.DocID " & _
             If(_excludeRestricted, "WHERE INS.Restricted <> 1 " & GetDynamicWhereClause(cmd, "AND "), GetDynamicWhereClause(cmd, "WHERE ")) & _
             "GROUP BY DEP.DeptName, DOC.DocID " & _
@@ -131,13 +131,17 @@ Public Class DocumentAndImagesCountReport
             If(_yearGrouping, ", ImageYear ", "")
 
         conStr.ConnectionString = DBConStr
-        conStr.Open()
+        Try
+            conStr.Open()
 
-        cmd.Connection = conStr
-        cmd.CommandText = selectStatement
+            cmd.Connection = conStr
+            cmd.CommandText = selectStatement
 
-        da.SelectCommand = cmd
-        da.Fill(tbData)
+            da.SelectCommand = cmd
+            da.Fill(tbData)
+        Finally
+            conStr.Dispose()
+        End Try
 
         Return tbData
     End Function
