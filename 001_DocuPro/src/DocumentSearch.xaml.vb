@@ -25,6 +25,7 @@ Public Class DocumentSearch
 
     Private WithEvents _queryEngine As New DocSearchEngine
     Private WithEvents _loader As New ComponentModel.BackgroundWorker
+    Private _loadStarted As Boolean = False
     Public Event OnShowCriteria()
     Public Event OnShowResults()
 
@@ -44,8 +45,9 @@ Public Class DocumentSearch
     End Sub
 
     Private Sub DocumentSearch_Loaded(ByVal sender As System.Object, ByVal e As System.Windows.RoutedEventArgs) Handles Me.Loaded
-        ' RunWorkerAsync throws if the worker is still busy, so Loaded must not fire again before
-        ' the first load finishes.
+        ' Loading runs once; Loaded fires again whenever the control is reloaded.
+        If _loadStarted Then Return
+        _loadStarted = True
         _loader.RunWorkerAsync()
 
     End Sub
@@ -740,6 +742,11 @@ Public Class DocumentSearch
     End Sub
 
     Private Sub _loader_RunWorkerCompleted(ByVal sender As System.Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles _loader.RunWorkerCompleted
+        If e.Error IsNot Nothing Then
+            _loadStarted = False
+            MessageBox.Show("Unable to load search lists: " & e.Error.Message)
+            Return
+        End If
         AfterBackgroundLoad()
     End Sub
 End Class
