@@ -105,11 +105,15 @@ Public Class DocumentsNotValidatedReport
                     " ORDER BY DOC.DocNumber, RecordDateTime"
 
         connection.ConnectionString = DBConStr
-        connection.Open()
-        command.Connection = connection
-        command.CommandText = statement
-        adapter.SelectCommand = command
-        adapter.Fill(dataTable)
+        Try
+            connection.Open()
+            command.Connection = connection
+            command.CommandText = statement
+            adapter.SelectCommand = command
+            adapter.Fill(dataTable)
+        Finally
+            connection.Dispose()
+        End Try
         Return dataTable
     End Function
 
