@@ -26,7 +26,8 @@ Partial Class EmailCustomerStatementsForm
         Me.CustomerListView = New System.Windows.Forms.ListView
         Me.MissingEmailColumn = New System.Windows.Forms.ColumnHeader
         Me.NameHeader = New System.Windows.Forms.ColumnHeader
-        Me.EmailCustomerImageList = New System.Windows.Forms.ImageList
+        Me.components = New System.ComponentModel.Container
+        Me.EmailCustomerImageList = New System.Windows.Forms.ImageList(Me.components)
         Me.BccButton = New System.Windows.Forms.Button
         Me.BccTextBox = New System.Windows.Forms.TextBox
         Me.CcButton = New System.Windows.Forms.Button
