@@ -264,6 +264,7 @@ Public Class EmailCustomerStatementsForm
                         CustomerItem.ImageIndex = 0
                         MissingEmails = True
                         CustomerItem.ForeColor = Color.Gray
+                        CustomerItem.ToolTipText = ""
                     End If
                 Else
                     ' Other rows are not validated again; their existing warning icon decides.
@@ -610,11 +611,11 @@ Public Class EmailCustomerStatementsForm
                     If GetOption("use_email_disclaimer") = "yes" Then
                         aMail.Body &= Environment.NewLine & Environment.NewLine & Environment.NewLine & GetOption("email_disclaimer")
                     End If
-                    For Each li As String In GetValidToAddresses(Me.CcTextBox.Text)
+                    For Each li As String In GetValidToAddresses(messageDetails.Cc)
                         aMail.CC.Add(li)
                     Next
 
-                    For Each li As String In GetValidToAddresses(Me.BccTextBox.Text)
+                    For Each li As String In GetValidToAddresses(messageDetails.Bcc)
                         aMail.Bcc.Add(li)
                     Next
 
