@@ -33,6 +33,12 @@ Partial Public Class ImageEditor
 
     Private _pageToLoad As Integer = 0
 
+    Private _reloadPending As Boolean = False
+
+    <DllImport("gdi32.dll")>
+    Private Shared Function DeleteObject(ByVal hObject As IntPtr) As <MarshalAs(UnmanagedType.Bool)> Boolean
+    End Function
+
     Public Event PageAdded() Implements IeImageEditor.PageAdded
 
     Public Property EditorTool() As EditorToolEnum Implements IeImageEditor.EditorTool
@@ -143,7 +149,11 @@ Partial Public Class ImageEditor
     Private Sub LoadCurrentPage()
         ' While a load is running, this does not start another. _pageToLoad still holds the latest
         ' request.
-        If Not _loader.IsBusy Then _loader.RunWorkerAsync(_pageToLoad)
+        If Not _loader.IsBusy Then
+            _loader.RunWorkerAsync(_pageToLoad)
+        Else
+            _reloadPending = True
+        End If
     End Sub
 
     Private Sub AddMargins()
@@ -247,7 +257,9 @@ Partial Public Class ImageEditor
             Dim imgCol As New ImageCollection()
             ' Pages are numbered from 1.
             For i As Integer = 1 To CurrentImageSet.PageCount
-                imgCol.Add(AtalaImage.FromBitmap(CurrentImageSet.GetImage(i)))
+                Using pageBitmap As Bitmap = CurrentImageSet.GetImage(i)
+                    imgCol.Add(AtalaImage.FromBitmap(pageBitmap))
+                End Using
             Next
 
             imgDoc.SetImagesFromImageCollection(imgCol)
@@ -275,8 +287,13 @@ Partial Public Class ImageEditor
             If PrintDialog1.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
                 imgDoc.Print()
             End If
+
+            For Each pageImg As AtalaImage In imgCol
+                pageImg.Dispose()
+            Next
         End If
 
+        imgDoc.Dispose()
     End Sub
 
     Public Function GetStamp(ByVal dpi As Integer) As System.Drawing.Image Implements IeImageEditor.GetStamp
@@ -288,7 +305,8 @@ Partial Public Class ImageEditor
 
         Dim g As Graphics = Graphics.FromImage(img)
         g.Clear(Drawing.Color.White)
-        Dim p As New Drawing.Pen(New SolidBrush(Drawing.Color.FromArgb(255, 230, 230, 230)), 10)
+        Dim b As New SolidBrush(Drawing.Color.FromArgb(255, 230, 230, 230))
+        Dim p As New Drawing.Pen(b, 10)
         g.DrawRectangle(p, 5, 5, img.Width - 5, img.Height - 5)
 
         g.DrawLine(p, 0, 0, img.Width, img.Height)
@@ -298,6 +316,8 @@ Partial Public Class ImageEditor
         Dim sizedata As SizeF = g.MeasureString(txt, f)
         g.DrawString(txt, f, Drawing.Brushes.DarkGray, New PointF(CSng((img.Width / 2) - (sizedata.Width / 2)), CSng((img.Height / 2) - (sizedata.Height / 2))))
         p.Dispose()
+        b.Dispose()
+        f.Dispose()
         g.Dispose()
 
         Return img
@@ -389,7 +409,7 @@ Partial Public Class ImageEditor
     End Sub
 
     Private Sub Hand_Click(sender As System.Object, e As System.Windows.RoutedEventArgs) Handles Hand.Click
-        ShowHandTool()
+        EditorTool = EditorToolEnum.Hand
     End Sub
 
     Private Sub ToggleGrid_Click(sender As System.Object, e As System.Windows.RoutedEventArgs) Handles ToggleGrid.Click
@@ -410,8 +430,12 @@ Partial Public Class ImageEditor
     End Sub
     Private Sub _loader_RunWorkerCompleted(sender As Object, e As RunWorkerCompletedEventArgs) Handles _loader.RunWorkerCompleted
         ' A failed GoToPage leaves Result as Nothing and the current page stays on screen.
-        If e.Result IsNot Nothing Then
+        If e.Error Is Nothing AndAlso e.Result IsNot Nothing Then
             ShowImage(e.Result)
+        End If
+        If _reloadPending Then
+            _reloadPending = False
+            LoadCurrentPage()
         End If
     End Sub
     Private Sub ShowImage(ByVal image As Atalasoft.Imaging.AtalaImage)
@@ -546,7 +570,10 @@ Partial Public Class ImageEditor
         End Using
 
         Dim imgPreview As New Controls.Image()
-        imgPreview.Source = Imaging.CreateBitmapSourceFromHBitmap(previewBitmap.GetHbitmap(), IntPtr.Zero, Int32Rect.Empty, BitmapSizeOptions.FromEmptyOptions())
+        Dim hBitmap As IntPtr = previewBitmap.GetHbitmap()
+        imgPreview.Source = Imaging.CreateBitmapSourceFromHBitmap(hBitmap, IntPtr.Zero, Int32Rect.Empty, BitmapSizeOptions.FromEmptyOptions())
+        DeleteObject(hBitmap)
+        previewBitmap.Dispose()
         imgPreview.MaxWidth = 200
         imgPreview.MaxHeight = 100
 
