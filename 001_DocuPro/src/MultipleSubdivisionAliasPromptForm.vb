@@ -146,7 +146,7 @@ Public Class MultipleSubdivisionAliasPromptForm
 
     Private Sub ApplyButton_Click(sender As Object, e As EventArgs) Handles ApplyButton.Click
 
-        If AssignSubdivisionComboBox.SelectedIndex = -1 OrElse AssignSubdivisionComboBox.SelectedValue = -1 Then
+        If Not IgnoreCheckBox.Checked AndAlso (AssignSubdivisionComboBox.SelectedIndex = -1 OrElse AssignSubdivisionComboBox.SelectedValue = -1) Then
             'Make sure subdivision is selected
             SelectSubdivisionWarningLabel.Visible = True
             Exit Sub
@@ -232,8 +232,8 @@ Public Class MultipleSubdivisionAliasPromptForm
                 realPrompt.Handled = True
 
                 If ApplyUpdatesCheckBox.Checked Then
-                    ' Dictionary.Add throws if this ItemID is already a key.
-                    AddedAliases.Add(sp.AutoIndexFieldEntry.ItemID, subdivisionId)
+                    ' A later value for the same ItemID replaces the earlier one.
+                    AddedAliases(sp.AutoIndexFieldEntry.ItemID) = subdivisionId
                 End If
             Next
 
@@ -250,8 +250,8 @@ Public Class MultipleSubdivisionAliasPromptForm
 
     Private Sub OkayButton_Click(sender As Object, e As EventArgs) Handles OkayButton.Click
 
-        ' Values without a real subdivision chosen are left unhandled when the form closes.
-        If Not (AssignSubdivisionComboBox.SelectedIndex = -1 OrElse AssignSubdivisionComboBox.SelectedValue = -1) Then SaveCurrentAlias()
+        ' Values without a real subdivision chosen (and not ignored) are left unhandled when the form closes.
+        If IgnoreCheckBox.Checked OrElse Not (AssignSubdivisionComboBox.SelectedIndex = -1 OrElse AssignSubdivisionComboBox.SelectedValue = -1) Then SaveCurrentAlias()
         Me.Close()
 
     End Sub
@@ -289,12 +289,12 @@ Public Class MultipleSubdivisionAliasPromptForm
         secondValue = RemoveSpecialCharacters(secondValue)
 
         'Calculate the number of matching charaters at the beginning of the string
-        Dim startingMatching = Enumerable.Range(0, Math.Min(firstValue.Length, secondValue.Length)).Sum(Function(i) If(firstValue(i) = secondValue(i), 1, 0) * i)
+        Dim startingMatching = Enumerable.Range(0, Math.Min(firstValue.Length, secondValue.Length)).Sum(Function(i) If(firstValue(i) = secondValue(i), 1, 0) * (Math.Min(firstValue.Length, secondValue.Length) - i))
         'Used for weighting the end of string values to be less important, then weight the beginning of the string first
         firstValue = New String(firstValue.Reverse().ToArray())
         secondValue = New String(secondValue.Reverse().ToArray())
         'Calculate the number of matching charaters at the end of the string
-        Dim endMatching = Enumerable.Range(0, Math.Min(firstValue.Length, secondValue.Length)).Sum(Function(i) If(firstValue(i) = secondValue(i), 1, 0) * i)
+        Dim endMatching = Enumerable.Range(0, Math.Min(firstValue.Length, secondValue.Length)).Sum(Function(i) If(firstValue(i) = secondValue(i), 1, 0) * (Math.Min(firstValue.Length, secondValue.Length) - i))
         'Edit the values less important to weight it less.
         Return startingMatching * 2 + endMatching
     End Function
