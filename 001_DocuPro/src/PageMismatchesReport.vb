@@ -99,7 +99,7 @@ Public Class PageMismatchesReport
                     "Documents DOC " & _
                     "INNER JOIN DocInstruments DI ON DI.DocID = DOC.DocID " & _
                     "INNER JOIN Instruments INS ON INS.InstrumentID = DI.InstrumentID " & _
-                    If(_excludeRestricted, "AND INS.Restricted = 0 ", "") & _
+                    If(_excludeRestricted, "AND INS.Restricted = 0 AND DOC.DocID NOT IN (SELECT PDI.DocID FROM DocInstruments PDI INNER JOIN Instruments PINS ON PINS.InstrumentID = PDI.InstrumentID WHERE PDI.IsPrimary = 1 AND PINS.Restricted = 1) ", "") & _
                     If(_excludeDocsWithoutImage, "INNER ", "LEFT OUTER ") & _
                     "JOIN Images IMG ON IMG.DocID = DOC.DocID AND IMG.ImageTypeID = 1 " & _
                     GetDynamicWhereClause(dbCommand, "WHERE ") & _
@@ -110,11 +110,15 @@ Public Class PageMismatchesReport
                     "HAVING SUM(CASE WHEN IMG.ImageID IS NULL THEN 0 ELSE 1 END) <> DOC.Pages " & _
                     "ORDER BY DOC.RecordDateTime"
         dbConnection.ConnectionString = DBConStr
-        dbConnection.Open()
-        dbCommand.Connection = dbConnection
-        dbCommand.CommandText = sqlString
-        dbDataAdapter.SelectCommand = dbCommand
-        dbDataAdapter.Fill(dsData)
+        Try
+            dbConnection.Open()
+            dbCommand.Connection = dbConnection
+            dbCommand.CommandText = sqlString
+            dbDataAdapter.SelectCommand = dbCommand
+            dbDataAdapter.Fill(dsData)
+        Finally
+            dbConnection.Dispose()
+        End Try
         Return dsData
     End Function
 
