@@ -249,7 +249,7 @@ Public Class ReceiptBuilder
                        "Receipts.CustomerID, Receipts.CustomerName, Receipts.Void, Receipts.Memo, CashDrawers.Name AS CashDrawer, " & _
                        "Users.UserName FROM Receipts LEFT JOIN Users ON Receipts.UserID = Users.UserID " & _
                        "LEFT JOIN CashDrawers ON Receipts.CashDrawerID = CashDrawers.CashDrawerID WHERE " & whereIDs & _
-                       " ORDER BY " & orderBy & ""
+                       If(orderBy = "", "", " ORDER BY " & orderBy)
 
                 conn.ConnectionString = modMain.DBConStr
                 conn.Open()
@@ -283,9 +283,15 @@ Public Class ReceiptBuilder
 
                     cmd.CommandText = SQLCompat(sql)
                     ' An empty match makes Sum return NULL. Concatenating with "" turns NULL or
-                    ' Nothing into "", which maps to 0 below. This call has no Try, so an error
-                    ' here leaves BuildStatement.
-                    tmpStr = cmd.ExecuteScalar & ""
+                    ' Nothing into "", which maps to 0 below. An error here closes the
+                    ' connection and leaves BuildStatement.
+                    Try
+                        tmpStr = cmd.ExecuteScalar & ""
+                    Catch
+                        conn.Close()
+                        conn.Dispose()
+                        Throw
+                    End Try
 
                     If tmpStr = "" Then
                         tmpDec = 0
@@ -504,11 +510,10 @@ Public Class ReceiptBuilder
                 Next
                 tbl.TableName = "Items"
                 ds.Tables.Add(tbl)
-                ' Relations.Add creates a foreign-key constraint by default. It throws if any
-                ' child ReceiptID has no parent row. The empty Catch then leaves the DataSet
-                ' without this relation, and the report shows no nested rows.
+                ' The relation is added without a foreign-key constraint, so a child ReceiptID
+                ' with no parent row, such as an item of a POA receipt, is simply not nested.
                 Try
-                    ds.Relations.Add("ReceiptItems", ds.Tables("Receipts").Columns("ReceiptID"), ds.Tables("Items").Columns("ReceiptID"))
+                    ds.Relations.Add("ReceiptItems", ds.Tables("Receipts").Columns("ReceiptID"), ds.Tables("Items").Columns("ReceiptID"), False)
                 Catch
                 End Try
                 tbl = New DataTable
@@ -665,17 +670,18 @@ Public Class ReceiptBuilder
                 End Try
                 tbl = New DataTable
                 tbl.TableName = "PaymentInfo"
-                ' The four branches are, in order: payments by type and reference, all non-charge
-                ' payments with a "(Refund)" label when there is no reference, POA refunds with
+                ' The four branches are, in order: payments by type and reference, refunds
+                ' with a "(Refund)" label when there is no reference, POA refunds with
                 ' the sign flipped, and on-account amounts as DebitedAmount. UNION drops rows that
                 ' are identical across all columns.
                 sql = "SELECT Transactions.ReceiptID, SUM(Amount) AS PaidAmount, SUM(0) AS DebitedAmount, SUM(Amount) AS Total, " & _
-                      "[PaymentType] + ' ' + [PaymentReference] AS PaymentType " & _
+                      "CASE WHEN [PaymentReference] IS NULL THEN [PaymentType] ELSE [PaymentType] + ' ' + [PaymentReference] END AS PaymentType " & _
                       "FROM Transactions INNER JOIN Receipts ON Transactions.ReceiptID = Receipts.ReceiptID " & _
                       "WHERE Transactions.ReceiptID IN (" & receiptSuspend & ") AND " & _
                       whereItems & "AND Transactions.PaymentType <> 'Charge' " & _
                       "AND Transactions.PaymentType <> 'On Account' " & _
                       "AND Transactions.TransactionType <> 'ROA' " & _
+                      "AND Transactions.TransactionType <> 'Refund' " & _
                       "AND Transactions.Void = <FALSE /> " & _
                       "GROUP BY Transactions.ReceiptID, PaymentType, PaymentReference " & _
                       "UNION " & _
@@ -687,6 +693,8 @@ Public Class ReceiptBuilder
                       "WHERE Transactions.ReceiptID IN (" & receiptSuspend & ") AND " & _
                       whereItems & _
                       "AND Transactions.PaymentType <> 'Charge' " & _
+                      "AND Transactions.PaymentType <> 'On Account' " & _
+                      "AND Transactions.TransactionType = 'Refund' " & _
                       "AND Transactions.Void = <FALSE /> " & _
                       "GROUP BY  Transactions.ReceiptID, PaymentType, PaymentReference " & _
                       "UNION " & _
@@ -729,7 +737,7 @@ Public Class ReceiptBuilder
                 ds.Tables.Add(tbl)
 
                 Try
-                    ds.Relations.Add("PaymentDetails", ds.Tables("Receipts").Columns("ReceiptID"), ds.Tables("PaymentInfo").Columns("ReceiptID"))
+                    ds.Relations.Add("PaymentDetails", ds.Tables("Receipts").Columns("ReceiptID"), ds.Tables("PaymentInfo").Columns("ReceiptID"), False)
                 Catch
                 End Try
 
