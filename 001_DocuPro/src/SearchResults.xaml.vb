@@ -234,8 +234,11 @@ Public Class SearchResults
   Private Sub GridViewList_SelectionChanged(sender As Object, e As SelectionChangedEventArgs) Handles GridViewList.SelectionChanged
     ' Custom labels are applied after the view loads, so they replace whatever headers the view
     ' set.
-    LoadCurrentGridView()
-    ShowCustomFieldNames()
+    ' The combo text updates only after this event, so the load waits until it holds the new view.
+    Dispatcher.BeginInvoke(New Action(Sub()
+                                        LoadCurrentGridView()
+                                        ShowCustomFieldNames()
+                                      End Sub))
   End Sub
 
   Private Sub ShowCustomFieldNames()
