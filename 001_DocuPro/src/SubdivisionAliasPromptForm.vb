@@ -223,7 +223,7 @@ Public Class SubdivisionAliasPromptForm
     End Function
 
     Private Sub AssignSubdivisionComboBox_SelectedIndexChanged(sender As Object, e As System.EventArgs) Handles AssignSubdivisionComboBox.SelectedIndexChanged
-        SelectSubdivisionWarningLabel.Visible = (AssignSubdivisionComboBox.SelectedIndex <> -1)
+        SelectSubdivisionWarningLabel.Visible = (AssignSubdivisionComboBox.SelectedIndex <= 0)
     End Sub
 
     Private Sub CancelButton_Click(sender As System.Object, e As System.EventArgs) Handles CancelButton.Click
