@@ -276,6 +276,7 @@ Partial Public Class TitleForm
                          .Name = _title.ReturnToName,
                          .State = _title.ReturnToState,
                          .Zip = _title.ReturnToZip}
+                    lienReceiptItem.Value.Document.Save(New ServerDataDC, False)
                 End If
 
             Next
@@ -413,11 +414,11 @@ Partial Public Class TitleForm
 
         Next
 
-        If receiptItemTitle.Document IsNot Nothing Then
+        If receiptItemTitle IsNot Nothing AndAlso receiptItemTitle.Document IsNot Nothing Then
             receiptItemTitle.Document.CustomerID = 0
         End If
 
-        receiptItemTitle.SaveOrphan(serverData, 1)
+        If receiptItemTitle IsNot Nothing Then receiptItemTitle.SaveOrphan(serverData, 1)
 
         If receiptItemTitle IsNot Nothing Then _title.DocID = receiptItemTitle.Document.DocID
 
