@@ -45,12 +45,12 @@ Partial Public Class TitleForm
 
     Private Sub PagesText_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles PagesText.KeyPress
         ' Don't allow any entry other than numbers, backspace or delete
-        e.Handled = Not (Char.IsDigit(e.KeyChar) Or e.KeyChar = Convert.ToChar(Keys.Back) Or e.KeyChar = Convert.ToChar(Keys.Delete))
+        e.Handled = Not (Char.IsDigit(e.KeyChar) Or e.KeyChar = Convert.ToChar(Keys.Back))
     End Sub
 
     Private Sub LienPagesTextBox_KeyPress(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles LienPagesTextBox.KeyPress
         ' Don't allow any entry other than numbers, backspace or delete
-        e.Handled = Not (Char.IsDigit(e.KeyChar) Or e.KeyChar = Convert.ToChar(Keys.Back) Or e.KeyChar = Convert.ToChar(Keys.Delete))
+        e.Handled = Not (Char.IsDigit(e.KeyChar) Or e.KeyChar = Convert.ToChar(Keys.Back))
     End Sub
 
     Private Sub IssueTimeTextBox_Leave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles IssueTimeTextBox.Leave
@@ -160,7 +160,7 @@ Partial Public Class TitleForm
         e.DataRepeaterItem.Controls(ReleasedCheckBox.Name).Left = formAtRight
         e.DataRepeaterItem.Controls(LienReleasedDateText.Name).Left = formAtRight - 1
         e.DataRepeaterItem.Controls(LienNotesTextBox.Name).Left = 444
-        e.DataRepeaterItem.Controls(LienNotesTextBox.Name).Width = formAtRight - LienRepeater.CurrentItem.Controls(LienNotesTextBox.Name).Left - 20 'Multipline textbox with scrollbar
+        e.DataRepeaterItem.Controls(LienNotesTextBox.Name).Width = formAtRight - e.DataRepeaterItem.Controls(LienNotesTextBox.Name).Left - 20 'Multipline textbox with scrollbar
         e.DataRepeaterItem.Controls(LienCommentLabel.Name).Left = 444
         e.DataRepeaterItem.Controls(ViewLienDocumentLinkLabel.Name).Left = formAtRight
         e.DataRepeaterItem.Controls(CreateNewLienCheckBox.Name).Left = formAtRight
@@ -270,7 +270,7 @@ Partial Public Class TitleForm
 
     Private Sub NumberOfTitlesTextBox_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles NumberOfTitlesTextBox.KeyPress
         ' Don't allow any entry other than numbers, backspace or delete
-        e.Handled = Not (Char.IsDigit(e.KeyChar) Or e.KeyChar = Convert.ToChar(Keys.Back) Or e.KeyChar = Convert.ToChar(Keys.Delete))
+        e.Handled = Not (Char.IsDigit(e.KeyChar) Or e.KeyChar = Convert.ToChar(Keys.Back))
     End Sub
 
 #End Region
