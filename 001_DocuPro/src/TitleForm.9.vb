@@ -205,7 +205,7 @@ Partial Public Class TitleForm
     ''' stores.
     ''' </summary>
     Private Sub ListCombos_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles ModelCombo.Leave, SecondaryColorCombo.Leave, PrimaryColorCombo.Leave, BodyTypeCombo.Leave, SecondaryMakeCombo.Leave, MakeCombo.Leave
-        SetComboValue(sender, CType(sender, ComboBox).Text, True)
+        SetComboValue(sender, CType(sender, ComboBox).Text, sender IsNot ModelCombo)
     End Sub
     ''' <summary>
     ''' Seller and return-to combos select a matching item but keep free text when none matches.
