@@ -881,7 +881,7 @@ Partial Class TitleForm
         '
         Me.LienReleasedDateText.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
         Me.LienReleasedDateText.DataBindings.Add(New System.Windows.Forms.Binding("Text", Me.LiensBinding, "ReleaseDateTime", True, System.Windows.Forms.DataSourceUpdateMode.OnPropertyChanged, Nothing, "d"))
-        Me.LienReleasedDateText.Location = New System.Drawing.Point(-12, 100)
+        Me.LienReleasedDateText.Location = New System.Drawing.Point(513, 100)
         Me.LienReleasedDateText.Name = "LienReleasedDateText"
         Me.LienReleasedDateText.Size = New System.Drawing.Size(115, 20)
         Me.LienReleasedDateText.TabIndex = 12
