@@ -102,7 +102,7 @@ Partial Public Class eRecAcceptPrompt
             elementWithFocus.MoveFocus(traversalRequest)
             elementWithFocus = CType(Keyboard.FocusedElement, UIElement)
             If TypeOf elementWithFocus Is Telerik.Windows.Controls.RadWatermarkTextBox Then
-                elementWithFocus.MoveFocus(traversalRequest)
+                elementWithFocus.Focus()
                 TryCast(elementWithFocus, Telerik.Windows.Controls.RadWatermarkTextBox).SelectAll()
             End If
 
@@ -115,7 +115,7 @@ Partial Public Class eRecAcceptPrompt
     Private Sub ReceiptDatePicker_SelectionChanged(ByVal sender As Object, ByVal e As System.Windows.Controls.SelectionChangedEventArgs) Handles ReceiptDatePicker.SelectionChanged
         ' Dates after today are pulled back to today only when a selectable end date is set.
         If ReceiptDatePicker.SelectableDateEnd IsNot Nothing Then
-            Dim selectedItem As Object = e.AddedItems(0)
+            Dim selectedItem As Object = If(e.AddedItems.Count > 0, e.AddedItems(0), Nothing)
             If selectedItem IsNot Nothing Then
                 Dim selectedDate As Date = selectedItem
                 If selectedDate.Date > Today Then
