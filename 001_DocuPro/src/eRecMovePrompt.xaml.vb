@@ -5,6 +5,7 @@ Partial Public Class eRecMovePrompt
     Implements IeRecDialog
     ' VARIABLES
     Private _status As New eRecDialogStatus
+    Private _callback As Action(Of IeRecDialog)
 
     ' EVENTS
     Public Event Closing(sender As IeRecDialog) Implements IeRecDialog.Closing
@@ -26,6 +27,7 @@ Partial Public Class eRecMovePrompt
     Public Sub ShowDialog(width As Integer, height As Integer, callback As Action(Of IeRecDialog)) Implements IeRecDialog.ShowDialog
         Me.Width = width
         Me.Height = height
+        _callback = callback
     End Sub
     Private Sub AcceptButton_Click(ByVal sender As Object, ByVal e As System.Windows.RoutedEventArgs) Handles AcceptButton.Click
         ' Cancelled is set before Closing is raised so handlers reading DialogStatus see the
@@ -33,6 +35,7 @@ Partial Public Class eRecMovePrompt
         _status.Cancelled = False
 
         RaiseEvent Closing(Me)
+        If _callback IsNot Nothing Then _callback(Me)
     End Sub
 
     Private Sub CancelButton_Click(ByVal sender As Object, ByVal e As System.Windows.RoutedEventArgs) Handles CancelButton.Click
