@@ -227,7 +227,6 @@ Partial Public Class eRecPackageReview
         Dim doc As DocumentBinding = DirectCast(e.Argument, DocumentBinding)
 
         doc.InitDoc()
-        LoadCurrentImages(doc)
 
         ' The document is passed on so the completed handler, running on the thread that started
         ' the worker, can bind it.
@@ -237,6 +236,8 @@ Partial Public Class eRecPackageReview
     Private Sub _docLoader_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles _docLoader.RunWorkerCompleted
 
         Dim doc As DocumentBinding = DirectCast(e.Result, DocumentBinding)
+
+        LoadCurrentImages(doc)
 
         ' Both controls are bound before InitBindings runs.
         Me.DocDetails.DataContext = doc
@@ -364,9 +365,8 @@ Partial Public Class eRecPackageReview
 
     End Sub
     ''' <summary>
-    ''' Returns True when a prompt was shown, or when nothing applied in a termination queue.
-    ''' Returns False when some document is undecided and the clerk did not ask, when labels are
-    ''' missing, or on any exception.
+    ''' Returns True when a prompt, label message or error was shown, or when nothing applied in a
+    ''' termination queue. Returns False when some document is undecided and the clerk did not ask.
     ''' </summary>
     Private Function TryProcessPackage(ByVal userInitiated As Boolean) As Boolean
 
@@ -386,7 +386,7 @@ Partial Public Class eRecPackageReview
                         approvePrompt.DataContext = pkg
                         Me.ShowDialog(approvePrompt, 640, 400)
                     ElseIf Me.AllDocsApproved Then
-                        If Me.RequireAnnotations Then Return False
+                        If Me.RequireAnnotations Then Return True
                         Dim recordPrompt As New eRecAcceptPrompt
                         ' The receipt time is fixed when the prompt opens. AcceptPackage copies it
                         ' into the receipt.
@@ -397,7 +397,7 @@ Partial Public Class eRecPackageReview
                 Else
                     ' AndAlso keeps RequireAnnotations, which shows a message, from running unless
                     ' every document is approved.
-                    If Me.AllDocsApproved AndAlso Me.RequireAnnotations AndAlso (Not Me.AnyDocRejected) Then Return False
+                    If Me.AllDocsApproved AndAlso Me.RequireAnnotations AndAlso (Not Me.AnyDocRejected) Then Return True
                     Dim movePrompt As New eRecMovePrompt
                     movePrompt.DataContext = pkg
                     Me.ShowDialog(movePrompt, 640, 400)
@@ -406,7 +406,10 @@ Partial Public Class eRecPackageReview
                 retVal = False
             End If
         Catch ex As Exception
-            retVal = False
+            retVal = True
+            Dim errDlg As New eRecDialog
+            errDlg.MessageText.Text = ex.Message
+            Me.ShowDialog(errDlg, 640, 300)
         End Try
 
         Return retVal
@@ -716,7 +719,7 @@ Partial Public Class eRecPackageReview
 
         Try
             Dim instDlg As eRecInstrumentList = DirectCast(dialog, eRecInstrumentList)
-            ' A failure below is discarded. The instrument dialog has already closed.
+            ' A failure below is shown in a message. The instrument dialog has already closed.
             Dim newInstrumentID As Integer = CInt(instDlg.InstrumentList.SelectedValue)
             Dim doc As DocumentBinding = Me.DocList.CurrentItem
     
@@ -727,6 +730,9 @@ Partial Public Class eRecPackageReview
             Dim bindExpression As BindingExpression = BindingOperations.GetBindingExpression(Me.DocDetails.TotalFees, ContentProperty)
             bindExpression.UpdateTarget()
         Catch ex As Exception
+            Dim errDlg As New eRecDialog
+            errDlg.MessageText.Text = ex.Message
+            Me.ShowDialog(errDlg, 640, 300)
 
         End Try
 
