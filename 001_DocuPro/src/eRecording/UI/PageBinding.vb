@@ -161,9 +161,11 @@ Public Class PageBinding
 
     Public Function AddStamp(ByVal stamp As LabelStamp) As Atalasoft.Annotate.Wpf.WpfEmbeddedImageAnnotation
         Dim annotation As Atalasoft.Annotate.Wpf.WpfEmbeddedImageAnnotation = GetRenderedLabel(stamp, DPI, StampRenderStyle.Current)
-        annotation.SetValue(FrameworkElement.TagProperty, stamp)
-        annotation.UserName = currentuser.UserName
-        _currentLayer.Items.Add(annotation)
+        If annotation IsNot Nothing Then
+            annotation.SetValue(FrameworkElement.TagProperty, stamp)
+            annotation.UserName = currentuser.UserName
+            _currentLayer.Items.Add(annotation)
+        End If
         Return annotation
     End Function
 
