@@ -173,7 +173,14 @@ Partial Public Class frmDocument
                        sSQL = "UPDATE PT55PartyNames SET FirstName = '" & SQLSafe(sFirst, False) & "', LastName = '" &
                               SQLSafe(sLast, False) & "' WHERE PartyID = " & iPartyID
                        comSave.CommandText = sSQL
-                       comSave.ExecuteNonQuery()
+                       If comSave.ExecuteNonQuery() = 0 Then
+                           Using comName As New OleDbCommand("INSERT INTO PT55PartyNames (PartyID, FirstName, LastName) VALUES (?, ?, ?)", con, tTransaction)
+                               comName.Parameters.AddWithValue("@PartyID", iPartyID)
+                               comName.Parameters.AddWithValue("@FirstName", sFirst)
+                               comName.Parameters.AddWithValue("@LastName", sLast)
+                               comName.ExecuteNonQuery()
+                           End Using
+                       End If
                    End If
                End If
            Next
