@@ -327,16 +327,17 @@ Partial Public Class frmDocument
                         File.Move(targetFilePath, targetFilePath & ".bak")
                         Application.DoEvents()
                     Catch ex As Exception
-                        ' This copy does not overwrite, so an existing .bak file makes it throw
-                        ' and the whole step is tried again.
-                        File.Copy(targetFilePath, targetFilePath & ".bak")
+                        ' This copy overwrites an existing .bak file, and the target is then
+                        ' deleted. If that throws, the whole step is tried again.
+                        File.Copy(targetFilePath, targetFilePath & ".bak", True)
+                        File.Delete(targetFilePath)
                         Application.DoEvents()
                     End Try
                 End If
                 errPath = tgtTempPath
-                ' Replace removes every ".tmp" in the path. For example, "A100-0007.tif.tmp"
+                ' The .tmp file is renamed to the target name. For example, "A100-0007.tif.tmp"
                 ' becomes "A100-0007.tif".
-                File.Move(tgtTempPath, tgtTempPath.Replace(".tmp", ""))
+                File.Move(tgtTempPath, targetFilePath)
                 Application.DoEvents()
                 Return targetFilePath & ".bak"
             Catch ex As Exception
@@ -365,9 +366,10 @@ Partial Public Class frmDocument
     Public Function GetDistinctFileName(ByVal fileName As String) As String
         Dim i As Integer = 0
         Dim fn As String = Path.GetFileNameWithoutExtension(fileName)
+        Dim dir As String = Path.GetDirectoryName(fileName)
         While File.Exists(fileName)
             i += 1
-            fileName = fn & "_" & i.ToString & ".tmp"
+            fileName = Path.Combine(dir, fn & "_" & i.ToString & ".tmp")
         End While
         Return fileName
     End Function
