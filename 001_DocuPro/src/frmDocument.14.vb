@@ -232,6 +232,7 @@ Partial Public Class frmDocument
         End If
 
         objConPayInts.ConnectionString = DBConStr
+        Try
         objConPayInts.Open()
         selectSQL = "SELECT * FROM Documents INNER JOIN DocInstruments ON Documents.DocID = DocInstruments.DocID WHERE RecordDateTime = " & SQLDate & selfClause & insClause
         ocmPayInts.Connection = objConPayInts
@@ -247,9 +248,12 @@ Partial Public Class frmDocument
         If bTaken = True Then
             If bAllowed Then bTaken = False
         End If
+        Finally
+        If oReader IsNot Nothing Then oReader.Close()
         ocmPayInts.Dispose()
         objConPayInts.Close()
         objConPayInts.Dispose()
+        End Try
         RecDateTimeTaken = bTaken
 
     End Function
@@ -262,6 +266,7 @@ Partial Public Class frmDocument
         Dim sSQL As String
 
         oConnection.ConnectionString = DBConStr
+        Try
         oConnection.Open()
         Dim deptID As Integer = CurrentUser.CurrentDeptID
         If _birthDeath IsNot Nothing Then
@@ -278,9 +283,11 @@ Partial Public Class frmDocument
         ' re-saved with its own number.
         If lDocID > 0 And lDocID <> Me.lDocID Then bTaken = True
 
+        Finally
         oCommand.Dispose()
         oConnection.Close()
         oConnection.Dispose()
+        End Try
         DocNumberTaken = bTaken
 
     End Function
@@ -432,7 +439,7 @@ Partial Public Class frmDocument
             selectedItem.SubItems(4).Text = frmRelated.InstrumentName
             selectedItem.SubItems(5).Text = frmRelated.iSort
             selectedItem.Tag = ri
-            If ri.FullRelease Then selectedItem.ImageIndex = 0
+            If ri.FullRelease Then selectedItem.ImageIndex = 0 Else selectedItem.ImageIndex = -1
         End If
     End Sub
 
