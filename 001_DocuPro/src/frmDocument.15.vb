@@ -113,7 +113,7 @@ Partial Public Class frmDocument
         If Not bWorkflowRowRemoved Then
             gridRow = fMain.fStart.gvWorkflow.GetNextVisibleRow(gridRow)
         End If
-        Do Until bItemsExhausted
+        Do Until bItemsExhausted OrElse gridRow < 0
             gridRow = fMain.fStart.gvWorkflow.GetNextVisibleRow(gridRow)
         Loop
 
@@ -484,8 +484,7 @@ Partial Public Class frmDocument
                 ' In metes mode, survey and abstract are compared in place of township, range,
                 ' section and legal text. And binds tighter than Or, so each mode's group of tests
                 ' stands alone.
-                If li.Selected AndAlso
-                    tLegal.City = lgl.City And
+                If tLegal.City = lgl.City And
                     tLegal.Subdivision = lgl.Subdivision And
                     tLegal.Block = lgl.Block And
                     tLegal.Lot = lgl.Lot And
@@ -510,6 +509,7 @@ Partial Public Class frmDocument
         Dim cm As New OleDbCommand
         Dim found As Boolean = False
 
+        Try
         cn.ConnectionString = DBConStr
         cn.Open()
         cm.Connection = cn
@@ -529,9 +529,11 @@ Partial Public Class frmDocument
             found = True
         End If
 
-        cm.Dispose()
-        cn.Close()
-        cn.Dispose()
+        Finally
+            cm.Dispose()
+            cn.Close()
+            cn.Dispose()
+        End Try
 
         Return found
     End Function
@@ -598,6 +600,7 @@ Partial Public Class frmDocument
         newrge = Val(StripChars(newrge))
         newsec = Val(Section)
 
+        Try
         cn.ConnectionString = DBConStr
         cn.Open()
         cm.Connection = cn
@@ -615,9 +618,11 @@ Partial Public Class frmDocument
             found = True
         End If
 
-        cm.Dispose()
-        cn.Close()
-        cn.Dispose()
+        Finally
+            cm.Dispose()
+            cn.Close()
+            cn.Dispose()
+        End Try
 
         Return found
     End Function
@@ -697,6 +702,7 @@ Partial Public Class frmDocument
             TwpDir = ""
         End If
 
+        Try
         cn.ConnectionString = DBConStr
         cn.Open()
         cm.Connection = cn
@@ -715,9 +721,11 @@ Partial Public Class frmDocument
         cm.Parameters.AddWithValue("@Section", newsec)
         cm.ExecuteNonQuery()
 
-        cm.Dispose()
-        cn.Close()
-        cn.Dispose()
+        Finally
+            cm.Dispose()
+            cn.Close()
+            cn.Dispose()
+        End Try
     End Sub
 
     Private Sub btnLegalCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnLegalCancel.Click
