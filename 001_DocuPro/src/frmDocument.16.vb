@@ -187,9 +187,8 @@ Partial Public Class frmDocument
 
         Dim LegalData As New LegalInfo
 
-        txtLotEnd.Text = ""
-
         If lvwLegals.SelectedItems.Count = 1 Then
+            txtLotEnd.Text = ""
             ' While adding or inserting with hold checked, the held values stay in the fields and
             ' the selected entry is not shown.
             If (bLegalAddMode Or legalInsertMode) And chkHoldLegals.Checked Then Exit Sub
@@ -292,7 +291,7 @@ Partial Public Class frmDocument
     Private Sub SetHeldLegal()
         ' City is kept only when the combo has a non-blank selected value. Subdivision is kept
         ' unless the value is DBNull.
-        _heldLegal.CityID = If(Not String.IsNullOrWhiteSpace(cboCity.SelectedValue), CInt(cboCity.SelectedValue), Nothing)
+        _heldLegal.CityID = If(Not String.IsNullOrWhiteSpace(cboCity.SelectedValue), CType(CInt(cboCity.SelectedValue), Integer?), Nothing)
         _heldLegal.SubdivsionID = If(Not IsDBNull(cboSubdiv.SelectedValue), CType(cboSubdiv.SelectedValue, Integer?), Nothing)
         _heldLegal.LotStart = txtLot.Text
         _heldLegal.LotEnd = txtLotEnd.Text
@@ -481,8 +480,8 @@ Partial Public Class frmDocument
             newVal = FormatTwp(txtTwp.Text)
         End If
 
+        ' Typed text is kept when the formatter returns nothing.
         If newVal <> "" Then txtTwp.Text = newVal
-        txtTwp.Text = newVal
     End Sub
 
     Private Sub txtRge_EnabledChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtRge.EnabledChanged
