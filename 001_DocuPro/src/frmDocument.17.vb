@@ -78,7 +78,7 @@ Partial Public Class frmDocument
                 End If
                 UpdateCurrentImage()
                 ImageControl.ZoomImage()
-                If tvThumbs.Items.Count > 0 Then
+                If tvThumbs.Items.Count >= iPage Then
                     ' Thumbnails are indexed from 0 while pages start at 1.
                     tvThumbs.Items(iPage - 1).Selected = True
                     tvThumbs.EnsureVisible(iPage - 1)
@@ -123,14 +123,17 @@ Partial Public Class frmDocument
         dWidth = img.Width
         dHeight = img.Height
         dDiagonal = Math.Sqrt(dWidth * dWidth + dHeight * dHeight)
-        ' The angle is asin(width / diagonal) in degrees; a 3000 x 4000 image gives a diagonal of
-        ' 5000 and about 36.87 degrees.
-        dAngle = Math.Asin(dWidth / dDiagonal)
+        ' The angle is asin(height / diagonal) in degrees; a 3000 x 4000 image gives a diagonal of
+        ' 5000 and about 53.13 degrees.
+        dAngle = Math.Asin(dHeight / dDiagonal)
         dAngle = dAngle * (180 / Math.PI)
         g = img.GetGraphics()
         g.TranslateTransform(0, CSng(dHeight))
-        g.RotateTransform(CSng(dAngle))
-        g.DrawString("TEST WATERMARK", New Font("Arial", 1, FontStyle.Bold, GraphicsUnit.Inch), Brushes.Silver, 0, 0)
+        g.RotateTransform(-CSng(dAngle))
+        Using fnt As New Font("Arial", 1, FontStyle.Bold, GraphicsUnit.Inch)
+            g.DrawString("TEST WATERMARK", fnt, Brushes.Silver, 0, 0)
+        End Using
+        g.Dispose()
         Return img
     End Function
 
@@ -475,6 +478,7 @@ Partial Public Class frmDocument
             mReturnTo = frm.Address
             lblReturnTo.Text = FormatAddress(mReturnTo)
         End If
+        frm.Dispose()
     End Sub
 
     Private Sub miRelatedPartialRelease_Click(sender As Object, e As EventArgs) Handles miRelatedPartialRelease.Click
