@@ -87,8 +87,10 @@ Partial Public Class frmDocument : Inherits DocuproFormTemplate
         'update the thumbnail in the thumbnail view
 
         For Each drThisRow As DataRow In dtImages.Rows
-            If drThisRow("Page") = Page Then
-                tvThumbs.Items.Update(tvThumbs.Items.Item(Page - 1), AtalaImage.FromBitmap(System.Drawing.Image.FromFile(Filename)))
+            If Val(drThisRow("Page") & "") = Page Then
+                Using bmpThumb As System.Drawing.Image = System.Drawing.Image.FromFile(Filename)
+                    tvThumbs.Items.Update(tvThumbs.Items.Item(Page - 1), AtalaImage.FromBitmap(bmpThumb))
+                End Using
             End If
         Next
     End Sub
@@ -272,7 +274,7 @@ Partial Public Class frmDocument : Inherits DocuproFormTemplate
             Select Case sType.ToLower
                 Case "text"
                 Case "bool"
-                    e.DisplayText = "True"
+                    e.DisplayText = If(e.Value & "" = "", "", CBool(e.Value).ToString)
                 Case "curr"
                     ' The & "" turns a null value into an empty string before formatting.
                     e.DisplayText = Format(e.Value & "", "Currency")
@@ -338,7 +340,7 @@ Partial Public Class frmDocument : Inherits DocuproFormTemplate
                 e = Val(GetNumber(sRawEnd))
 
                 Do While i <= e
-                    sFormattedNumber = (sPrefix & i.ToString).PadLeft(iPadLen, "0")
+                    sFormattedNumber = (sPrefix & i.ToString.PadLeft(GetNumber(sRawStart).Length, "0")).PadLeft(iPadLen, "0")
                     AddAssessorNumber(sFormattedNumber)
                     i += 1
                 Loop
@@ -359,6 +361,7 @@ Partial Public Class frmDocument : Inherits DocuproFormTemplate
         If lvwAssessors.Items.ContainsKey(Number) Then Exit Sub
         If GetOption("assessor_pad") = "yes" Then
             iPadLen = Val(GetOption("assessor_pad_length"))
+            If lvwAssessors.Items.ContainsKey(Number.PadLeft(iPadLen, "0")) Then Exit Sub
             lvwAssessors.Items.Add(Number.PadLeft(iPadLen, "0"), Number.PadLeft(iPadLen, "0"), 0)
         Else
             lvwAssessors.Items.Add(Number, Number, 0)
@@ -456,6 +459,7 @@ Partial Public Class frmDocument : Inherits DocuproFormTemplate
                 sNewNumber = sNewNumber.PadLeft(iPadLen, "0")
             End If
             lviAssessor.Text = sNewNumber
+            lviAssessor.Name = sNewNumber
             ' The form leaves edit mode only on success. With a bad selection, edit mode stays on
             ' and False is returned.
             CancelAssessorNumberEdit()
