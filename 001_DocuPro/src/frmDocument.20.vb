@@ -64,7 +64,7 @@ Partial Public Class frmDocument
             CollateralIsValid = False
         End If
         ' The duplicate check runs only when the caller has not asked to ignore duplicates.
-        If Not IgnoreDups And CollateralExists() Then
+        If Not IgnoreDups AndAlso CollateralExists() Then
             dlgWarn.AddWarning("Collateral already exists", True, -1)
             CollateralIsValid = False
         End If
@@ -363,6 +363,7 @@ Partial Public Class frmDocument
     End Sub
 
     Private Sub txtSelectedLegal_ButtonClick(ByVal sender As Object, ByVal e As DevExpress.XtraEditors.Controls.ButtonPressedEventArgs) Handles txtSelectedLegal.ButtonClick
+        If lvwLegals.SelectedItems.Count = 0 Then Exit Sub
         Dim iSel As Integer = lvwLegals.SelectedItems(0).Index
         Dim iNew As Integer
         If e.Button.Tag = "Prev" Then
@@ -370,6 +371,7 @@ Partial Public Class frmDocument
         ElseIf e.Button.Tag = "Next" Then
             iNew = iSel + 1
         End If
+        If iNew < 0 Or iNew >= lvwLegals.Items.Count Then Exit Sub
         lvwLegals.SelectedItems.Clear()
         lvwLegals.Items(iNew).Selected = True
         lvwLegals.Items(iNew).EnsureVisible()
@@ -604,6 +606,7 @@ Partial Public Class frmDocument
 
         linkConnection.ConnectionString = modMain.DBConStr
         linkConnection.Open()
+        Try
 
         strSQL = "SELECT UseAutoNumberDirectIndex FROM Departments WHERE DeptID = " & iDeptID
         linkCommand.Connection = linkConnection
@@ -614,9 +617,11 @@ Partial Public Class frmDocument
         Else
             sAutoNumber = False
         End If
+        Finally
         linkCommand.Dispose()
         linkConnection.Close()
         linkConnection.Dispose()
+        End Try
 
         Return sAutoNumber
 
@@ -698,6 +703,7 @@ Partial Public Class frmDocument
         End If
     End Sub
     Private Sub txtTwp_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtTwp.TextChanged
+        SendUpdatedTRS()
         ToggleGovernmentLotSearch()
     End Sub
 
