@@ -293,6 +293,8 @@ Partial Public Class frmDocument
 
             DeathReturnToLabel.Text = FormatAddress(mReturnTo)
         End If
+
+        returnToDia.Dispose()
     End Sub
 
 End Class
