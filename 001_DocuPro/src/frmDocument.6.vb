@@ -51,6 +51,7 @@ Partial Public Class frmDocument : Inherits DocuproFormTemplate
         cm.Parameters.AddWithValue("@DocID", DocID)
         rs = cm.ExecuteReader
 
+        Try
         If rs.Read = True Then
             ' The image can be viewed only when the document has a validated date or the user
             ' holds view_nonvalidated_images. Otherwise the image is hidden and print, email,
@@ -96,7 +97,7 @@ Partial Public Class frmDocument : Inherits DocuproFormTemplate
             UpdateTabIcon()
 
 
-            If rs("ExportToNDRIN") = SQL_TRUE Then
+            If Not IsDBNull(rs("ExportToNDRIN")) AndAlso rs("ExportToNDRIN") = SQL_TRUE Then
                 bIsExported = True
             End If
 
@@ -175,7 +176,7 @@ Partial Public Class frmDocument : Inherits DocuproFormTemplate
             ValidatedDatePicker.Text = sValidatedDate
             sReleasedBy = rs("ReleasedBy") & ""
             txtReleasedBy.Text = sReleasedBy
-            iReceiptID = Val(rs("ReceiptID"))
+            iReceiptID = Val(rs("ReceiptID") & "")
             ' The receipt link is enabled only for a positive receipt ID.
             If iReceiptID > 0 Then
                 linkViewReceipt.Enabled = True
@@ -208,8 +209,10 @@ Partial Public Class frmDocument : Inherits DocuproFormTemplate
             End If
         End If
 
-        ' The reader is closed before any further work so it does not hold SharedConnection.
-        rs.Close()
+        Finally
+            ' The reader is closed before any further work so it does not hold SharedConnection.
+            rs.Close()
+        End Try
         InitTables()
         LoadParties(PartyType.GrantorType)
         LoadParties(PartyType.GranteeType)
