@@ -120,6 +120,7 @@ Partial Public Class frmDocument
         oComm.CommandText = sSQL
         oRead = oComm.ExecuteReader
 
+        Try
         Do While oRead.Read
             tInstrument = New InstrumentInfo
             tInstrument.Instrument = oRead("Name")
@@ -179,8 +180,10 @@ Partial Public Class frmDocument
             End If
         Loop
 
+        Finally
         oRead.Close()
         oComm.Dispose()
+        End Try
     End Sub
 
     Public Sub SetFormCaption()
@@ -651,9 +654,16 @@ Partial Public Class frmDocument
         ' Nothing is returned when the file does not exist.
         If File.Exists(Filename) Then
             oStream = New FileStream(Filename, FileMode.Open, FileAccess.Read, FileShare.ReadWrite)
-            b = New Bitmap(CType(oStream, Global.System.IO.Stream))
-            oStream.Close()
-            SafeLoadImageOld = Atalasoft.Imaging.AtalaImage.FromBitmap(b)
+            Try
+                b = New Bitmap(CType(oStream, Global.System.IO.Stream))
+            Finally
+                oStream.Close()
+            End Try
+            Try
+                SafeLoadImageOld = Atalasoft.Imaging.AtalaImage.FromBitmap(b)
+            Finally
+                b.Dispose()
+            End Try
         End If
     End Function
 
