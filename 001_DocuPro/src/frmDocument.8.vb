@@ -556,7 +556,7 @@ Partial Public Class frmDocument
         Dim acn As New OleDb.OleDbConnection
         Dim acm As New OleDb.OleDbCommand
 
-        Dim adr As OleDb.OleDbDataReader
+        Dim adr As OleDb.OleDbDataReader = Nothing
         Dim SQL As String
         Dim sRI As String
         Dim li As ListViewItem
@@ -569,6 +569,7 @@ Partial Public Class frmDocument
         ' This reads through its own connection from DBConStr, not SharedConnection, and closes it
         ' at the end.
         acn.ConnectionString = DBConStr
+        Try
         acn.Open()
 
         acm.Connection = acn
@@ -591,16 +592,18 @@ Partial Public Class frmDocument
 
         End While
 
+        Finally
         ' EndUpdate comes before ShowAssessorCount so the list is redrawn with all rows before the
         ' count is shown.
         lvwAssessors.EndUpdate()
 
-        ShowAssessorCount()
-
-        adr.Close()
+        If adr IsNot Nothing Then adr.Close()
         acm.Dispose()
         acn.Close()
         acn.Dispose()
+        End Try
+
+        ShowAssessorCount()
 
     End Sub
 
