@@ -18,45 +18,47 @@ Partial Public Class frmDocument
 
         Dim conn As New OleDb.OleDbConnection
         Dim cmd As New OleDb.OleDbCommand
-        Dim rs As OleDb.OleDbDataReader
+        Dim rs As OleDb.OleDbDataReader = Nothing
         Dim sSQL As String
         Dim lstItem As ListViewItem
 
         'Clear the list view and begin updating screen
         lvwCollateral.BeginUpdate()
-        ' The list is cleared first so that repeated calls do not stack the same rows.
-        lvwCollateral.Items.Clear()
+        Try
+            ' The list is cleared first so that repeated calls do not stack the same rows.
+            lvwCollateral.Items.Clear()
 
-        'Open connection and set reader
-        conn.ConnectionString = DBConStr
-        conn.Open()
-        cmd.Connection = conn
-        sSQL = "SELECT * FROM Collateral WHERE DocID = ?"
-        cmd.CommandText = sSQL
-        ' OleDb binds "?" placeholders by position, not by name, so the parameter order must match
-        ' the SQL.
-        cmd.Parameters.AddWithValue("@DocID", lDocID)
-        rs = cmd.ExecuteReader()
+            'Open connection and set reader
+            conn.ConnectionString = DBConStr
+            conn.Open()
+            cmd.Connection = conn
+            sSQL = "SELECT * FROM Collateral WHERE DocID = ?"
+            cmd.CommandText = sSQL
+            ' OleDb binds "?" placeholders by position, not by name, so the parameter order must match
+            ' the SQL.
+            cmd.Parameters.AddWithValue("@DocID", lDocID)
+            rs = cmd.ExecuteReader()
 
-        'Loop through reader, adding items into the list view control
-        Do While rs.Read()
-            lstItem = New ListViewItem
-            ' Year has no DBNull guard, unlike the other columns, which use & "".
-            lstItem.Text = CStr(rs("Year"))
-            lstItem.SubItems.Add(rs("Make") & "")
-            lstItem.SubItems.Add(rs("VIN") & "")
-            lstItem.SubItems.Add(rs("Notes") & "")
-            lvwCollateral.Items.Add(lstItem)
-        Loop
+            'Loop through reader, adding items into the list view control
+            Do While rs.Read()
+                lstItem = New ListViewItem
+                ' Year, like the other columns, uses & "" so DBNull becomes empty text.
+                lstItem.Text = CStr(rs("Year") & "")
+                lstItem.SubItems.Add(rs("Make") & "")
+                lstItem.SubItems.Add(rs("VIN") & "")
+                lstItem.SubItems.Add(rs("Notes") & "")
+                lvwCollateral.Items.Add(lstItem)
+            Loop
+        Finally
+            'Update the screen
+            lvwCollateral.EndUpdate()
 
-        'Update the screen
-        lvwCollateral.EndUpdate()
-
-        'Cleanup ressources
-        rs.Close()
-        cmd.Dispose()
-        conn.Close()
-        conn.Dispose()
+            'Cleanup ressources
+            If rs IsNot Nothing Then rs.Close()
+            cmd.Dispose()
+            conn.Close()
+            conn.Dispose()
+        End Try
 
     End Sub
 
@@ -156,7 +158,7 @@ Partial Public Class frmDocument
                             newGrantorInfo.State = CStr(drNew("State") & String.Empty)
                             newGrantorInfo.Zip = CStr(drNew("Zip") & String.Empty)
 
-                            If IsPartyDuplicated(newGrantorInfo, CType(pleGrantors.DataSource, DataTable), IncludeAddresses) Then doCopy = False
+                            If IsPartyDuplicated(newGrantorInfo, target, IncludeAddresses) Then doCopy = False
                         End If
 
                         If doCopy Then
@@ -200,7 +202,7 @@ Partial Public Class frmDocument
                             newGranteeInfo.State = CStr(drNew("State") & String.Empty)
                             newGranteeInfo.Zip = CStr(drNew("Zip") & String.Empty)
 
-                            If IsPartyDuplicated(newGranteeInfo, CType(pleGrantees.DataSource, DataTable), IncludeAddresses) Then doCopy = False
+                            If IsPartyDuplicated(newGranteeInfo, target, IncludeAddresses) Then doCopy = False
                         End If
 
                         If doCopy Then
@@ -340,6 +342,7 @@ Partial Public Class frmDocument
                             relatedAdded += 1
                         End If
                     Next
+                    ShowRelatedToCount()
                 Case DocCopyUtil.DocFieldEnum.Volume
                     txtBook.Text = util.GetBook(PrevID)
                 Case DocCopyUtil.DocFieldEnum.DocumentDate
