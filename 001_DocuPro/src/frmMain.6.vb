@@ -44,6 +44,11 @@ Partial Public Class frmMain
     End Sub
 
     Private Sub _quickSearcher_RunWorkerCompleted(sender As Object, e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles _quickSearcher.RunWorkerCompleted
+        If e.Error IsNot Nothing Then
+            Me.Cursor = Windows.Forms.Cursors.Default
+            MessageBox.Show(e.Error.Message, "Error while searching", Windows.Forms.MessageBoxButtons.OK, Windows.Forms.MessageBoxIcon.Error)
+            Exit Sub
+        End If
         Dim results As List(Of Integer) = DirectCast(e.Result, List(Of Integer))
         ShowQuickResults(results)
     End Sub
@@ -106,6 +111,7 @@ Partial Public Class frmMain
         If IsLicensedFor("XF") Then allowExtended = True
         Dim s As String = query
         If s <> "" Then
+            Try
             adoCon.ConnectionString = DBConStr
             adoCon.Open()
             cmd.Connection = adoCon
@@ -226,6 +232,11 @@ Partial Public Class frmMain
             ' row order when the rights filter ran.
             Dim converted = From searchResult In results.Cast(Of Object)() Select CInt(searchResult)
             Return converted.ToList
+            Finally
+                If rdr IsNot Nothing Then rdr.Close()
+                cmd.Dispose()
+                adoCon.Dispose()
+            End Try
         Else
             ' An empty query returns Nothing, not an empty list. ShowQuickResults then shows no
             ' toast and only resets the cursor and box.
