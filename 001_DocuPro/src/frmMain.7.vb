@@ -256,7 +256,7 @@ Partial Public Class frmMain
 
         Dim DBCon As New OleDb.OleDbConnection
         Dim Cmd As New OleDb.OleDbCommand
-        Dim Reader As OleDb.OleDbDataReader
+        Dim Reader As OleDb.OleDbDataReader = Nothing
         Dim SQL As String
         Dim Item As ToolStripButton
 
@@ -264,6 +264,7 @@ Partial Public Class frmMain
         cmDepts.Items.Clear()
 
         DBCon.ConnectionString = DBConStr
+        Try
         DBCon.Open()
 
         ' The join limits the list to departments assigned to the current user.
@@ -288,10 +289,12 @@ Partial Public Class frmMain
             End If
             cmDepts.Items.Add(Item)
         End While
-        Reader.Close()
-        Cmd.Dispose()
-        DBCon.Close()
-        DBCon.Dispose()
+        Finally
+            If Reader IsNot Nothing Then Reader.Close()
+            Cmd.Dispose()
+            DBCon.Close()
+            DBCon.Dispose()
+        End Try
 
     End Sub
 
@@ -447,9 +450,10 @@ Partial Public Class frmMain
 
         Dim DBCon As New OleDb.OleDbConnection
         Dim Cmd As New OleDb.OleDbCommand
-        Dim Reader As OleDb.OleDbDataReader
+        Dim Reader As OleDb.OleDbDataReader = Nothing
         Dim SQL As String
         Dim Item As ToolStripButton
+        Dim UserItem As ToolStripButton = Nothing
         Dim ComputerName As String
         Dim CurDrawer As Integer
         Dim HasBold As Boolean
@@ -459,6 +463,7 @@ Partial Public Class frmMain
         SQL = "SELECT CashDrawerID FROM Users WHERE UserID = " & CurrentUser.UserID
 
         DBCon.ConnectionString = DBConStr
+        Try
         DBCon.Open()
         Cmd.Connection = DBCon
         Cmd.CommandText = SQL
@@ -479,8 +484,8 @@ Partial Public Class frmMain
             If UCase(Reader.Item("Workstation") & "") = ComputerName.ToUpper Then
                 Item.Font = New Font(Item.Font, FontStyle.Bold)
                 HasBold = True
-            ElseIf Not HasBold And CInt(Reader.Item("CashDrawerID") & "") = CurDrawer Then
-                Item.Font = New Font(Item.Font, FontStyle.Bold)
+            ElseIf CInt(Reader.Item("CashDrawerID") & "") = CurDrawer Then
+                UserItem = Item
             End If
             ' Checks the drawer the start form is using now, which may differ from the bolded
             ' ones.
@@ -489,10 +494,15 @@ Partial Public Class frmMain
             End If
             cmCashDrawers.Items.Add(Item)
         End While
-        Reader.Close()
-        Cmd.Dispose()
-        DBCon.Close()
-        DBCon.Dispose()
+        If Not HasBold AndAlso UserItem IsNot Nothing Then
+            UserItem.Font = New Font(UserItem.Font, FontStyle.Bold)
+        End If
+        Finally
+            If Reader IsNot Nothing Then Reader.Close()
+            Cmd.Dispose()
+            DBCon.Close()
+            DBCon.Dispose()
+        End Try
 
     End Sub
 
