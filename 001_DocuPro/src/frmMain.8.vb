@@ -60,7 +60,9 @@ Partial Public Class frmMain
             ElseIf fStart.navBar.SelectedPane.Tag = "workflow" Then
                 ' Val returns 0 for text that is not numeric, so a workflow node whose Tag is not
                 ' a number loads document ID 0.
-                lDocID = CInt(Val(fStart.tvwWorkflowTasks.SelectedNode.Tag))
+                If fStart.tvwWorkflowTasks.SelectedNode IsNot Nothing Then
+                    lDocID = CInt(Val(fStart.tvwWorkflowTasks.SelectedNode.Tag))
+                End If
                 fStart.LoadWorkflow(lDocID)
             ElseIf fStart.navBar.SelectedPane.Tag = "marriagelicenses" Then
                 fStart.RefreshMarriageLicenses()
@@ -540,6 +542,8 @@ Partial Public Class frmMain
         fRestore.ShowDialog(Me)
     End Sub
 
+    Private _menuTabPage As XtraMdiTabPage
+
     Private Sub TabbedMdiManager_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles TabbedMdiManager.MouseUp
         If e.Button = MouseButtons.Right Then
             ' A right-click that hits no tab page leaves currentPage Nothing, and no menu is
@@ -556,6 +560,7 @@ Partial Public Class frmMain
 
                 ' The mouse position is converted to coordinates relative to this form, because
                 ' that is the control the menu is shown against.
+                _menuTabPage = currentPage
                 Me.cmMDITabs.Show(Me, Me.PointToClient(Control.MousePosition))
             End If
         End If
@@ -602,14 +607,15 @@ Partial Public Class frmMain
     End Sub
 
     Private Sub tsbMDIClose_Click(sender As Object, e As System.EventArgs) Handles tsbMDIClose.Click
-        TabbedMdiManager.SelectedPage.MdiChild.Close()
+        Dim page As XtraMdiTabPage = If(_menuTabPage, TabbedMdiManager.SelectedPage)
+        page.MdiChild.Close()
     End Sub
 
     Private Sub tsbMDICloseAllButThis_Click(sender As Object, e As System.EventArgs) Handles tsbMDICloseAllButThis.Click
         ' Closing a form removes its page from TabbedMdiManager.Pages, so the forms are collected
         ' here first and closed in a second loop rather than while Pages is being enumerated.
         Dim l As New List(Of Form)
-        Dim currentPageForm As Form = TabbedMdiManager.SelectedPage.MdiChild
+        Dim currentPageForm As Form = If(_menuTabPage, TabbedMdiManager.SelectedPage).MdiChild
         For Each p As XtraMdiTabPage In TabbedMdiManager.Pages
             ' The start page and the tab the menu was opened from are always kept open.
             If p.MdiChild.Name <> "frmStartPage" And p.MdiChild IsNot currentPageForm Then
