@@ -110,7 +110,7 @@ Partial Public Class frmOptions
 			' The stored department is an ID kept as text. It is compared with
 			' DeptID.ToString, and the combo shows the matching department's name.
 			Dim matches = From x In _departments Where x.DeptID.ToString = departmentValue
-			Me.BirthDeathDepartmentComboBox.Text = matches.FirstOrDefault.DeptName
+			If matches.Any() Then Me.BirthDeathDepartmentComboBox.Text = matches.First().DeptName
 		End If
 
 		tmp = GetOption(Tyler.BirthAndDeath.Options.Keys.BirthInstrument)
@@ -581,19 +581,19 @@ Partial Public Class frmOptions
 			' The cash drawer is matched by its ID as text, and the combo shows the drawer
 			' name.
 			Dim matches = From x In _cashdrawers Where x.CashDrawerID.ToString = tmp
-			Me.TitlesCashDrawerCombo.Text = matches.FirstOrDefault.Name
+			If matches.Any() Then Me.TitlesCashDrawerCombo.Text = matches.First().Name
 		End If
 
 		tmp = GetOption(CSA.Titles.Options.Keys.RecordedTitleDepartment)
 		If Not String.IsNullOrWhiteSpace(tmp) Then
 			Dim matches = From x In _departments Where x.DeptID.ToString = tmp
-			Me.TitlesTitleDepartmentCombo.Text = matches.FirstOrDefault.DeptName
+			If matches.Any() Then Me.TitlesTitleDepartmentCombo.Text = matches.First().DeptName
 		End If
 
 		tmp = GetOption(CSA.Titles.Options.Keys.RecordedLienDepartment)
 		If Not String.IsNullOrWhiteSpace(tmp) Then
 			Dim matches = From x In _departments Where x.DeptID.ToString = tmp
-			Me.TitlesLienDepartmentCombo.Text = matches.FirstOrDefault.DeptName
+			If matches.Any() Then Me.TitlesLienDepartmentCombo.Text = matches.First().DeptName
 		End If
 
 		' Any value other than "file", empty included, selects FTP export.
