@@ -99,7 +99,7 @@ Partial Public Class frmOptions
         db.ConnectionString = DBConStr
         db.Open()
         dbCom.Connection = db
-        sSQL = "SELECT DISTINCT LabelCode FROM FeeItems WHERE (LabelCode IS NOT NULL OR LabelCode <> '') ORDER BY LabelCode"
+        sSQL = "SELECT DISTINCT LabelCode FROM FeeItems WHERE (LabelCode IS NOT NULL AND LabelCode <> '') ORDER BY LabelCode"
         dbCom.CommandText = sSQL
         dbRead = dbCom.ExecuteReader
 
@@ -132,7 +132,7 @@ Partial Public Class frmOptions
         db.ConnectionString = DBConStr
         db.Open()
         dbCom.Connection = db
-        sSQL = "SELECT DISTINCT LabelCode FROM FeeItems WHERE (LabelCode IS NOT NULL OR LabelCode <> '') ORDER BY LabelCode"
+        sSQL = "SELECT DISTINCT LabelCode FROM FeeItems WHERE (LabelCode IS NOT NULL AND LabelCode <> '') ORDER BY LabelCode"
         dbCom.CommandText = sSQL
         dbRead = dbCom.ExecuteReader
 
@@ -313,11 +313,14 @@ Partial Public Class frmOptions
         Try
             Dim conn As New FTPConnection()
             conn.Open(server, userName, password)
-            ' With no folder given, the test checks only the server login.
-            If Not String.IsNullOrWhiteSpace(folder) Then
-                conn.SetCurrentDirectory(folder)
-            End If
-            conn.Close()
+            Try
+                ' With no folder given, the test checks only the server login.
+                If Not String.IsNullOrWhiteSpace(folder) Then
+                    conn.SetCurrentDirectory(folder)
+                End If
+            Finally
+                conn.Close()
+            End Try
             MessageBox.Show("Connection successful.", "Test Connection", MessageBoxButtons.OK, MessageBoxIcon.Information)
         Catch ex As Exception
             MessageBox.Show("Error connecting to server: " & Environment.NewLine & ex.Message, "Test Connection", MessageBoxButtons.OK, MessageBoxIcon.Error)
@@ -346,7 +349,7 @@ Partial Public Class frmOptions
     End Sub
 
     Private Sub TitlesWarnPurchaseDateMonthsTextBox_KeyPress(sender As Object, e As KeyPressEventArgs) Handles TitlesWarnPurchaseDateMonthsTextBox.KeyPress
-        e.Handled = Not (Char.IsDigit(e.KeyChar) Or e.KeyChar = Convert.ToChar(Keys.Back) Or e.KeyChar = Convert.ToChar(Keys.Delete))
+        e.Handled = Not (Char.IsDigit(e.KeyChar) Or e.KeyChar = Convert.ToChar(Keys.Back))
     End Sub
 
     Private Sub eRecordingDepartmentLookupListView_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles eRecordingDepartmentLookupListView.SelectedIndexChanged
@@ -434,16 +437,16 @@ Partial Public Class frmOptions
         Me.eRecordingDepartmentLookupListView.Items.Clear()
         For Each dep As Department In departmentList
             Me.eRecordingDepartmentLookupListView.Items.Add(New ListViewItem(New String() {CStr(dep.PriaTranslationValue.Value), dep.DeptName}))
-            ' Departments that already have a value are taken out of the add list.
-            Me.eRecordingAddDepartmentComboBox.Items.Remove(Me.eRecordingAddDepartmentComboBox.FindString(dep.DeptName))
         Next
+        ' Departments that already have a value are taken out of the add list.
+        Me.eRecordingAddDepartmentComboBox.DataSource = (From x In _departments Where Not departmentList.Any(Function(d) d.DeptID = x.DeptID)).ToList
         ' The rebuilt list has no selection, so the remove button starts disabled.
         Me.eRecordingDepartmentLookupListView.SelectedIndices.Clear()
         eRecordingDepartmentRemoveButton.Enabled = False
     End Sub
 
     Private Sub eRecordingAddDepartmentValueTextBox_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles eRecordingAddDepartmentValueTextBox.KeyPress
-        e.Handled = Not (Char.IsDigit(e.KeyChar) Or e.KeyChar = Convert.ToChar(Keys.Back) Or e.KeyChar = Convert.ToChar(Keys.Delete))
+        e.Handled = Not (Char.IsDigit(e.KeyChar) Or e.KeyChar = Convert.ToChar(Keys.Back))
     End Sub
 
 
