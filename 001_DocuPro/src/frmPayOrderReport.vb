@@ -82,7 +82,7 @@ Public Class frmPayOrderReport
         daAccounts.SelectCommand = cmdAccounts
         daAccounts.Fill(dtAccounts)
         ' DoReport reads this flag to choose between the preview and the no-items message.
-        If dtAccounts.Rows.Count > 0 Then bPayOrders = True
+        bPayOrders = (dtAccounts.Rows.Count > 0)
 
         Application.DoEvents()
         ' These columns are added after Fill, so the query does not return them; the loop below
