@@ -79,6 +79,7 @@ Public Class frmPrintLabels
 
         lstLabels = GetLabelList()
         If lstLabels.Count = 0 Then
+            chkOverrideLabel.Enabled = False
 
         Else
             cboLabels.DataSource = lstLabels
@@ -100,7 +101,7 @@ Public Class frmPrintLabels
         Dim cnn As New OleDbConnection()
         Dim cmd As New OleDbCommand()
         Dim sSQL As String, sWhere As String
-        Dim rsLabels As OleDbDataReader
+        Dim rsLabels As OleDbDataReader = Nothing
         Dim LabelFile = New LabelDefinition
         Dim i As Integer
         Dim sLabelFile As String
@@ -120,6 +121,7 @@ Public Class frmPrintLabels
         Dim endTime = Me.DateAndTimeControl1.txtEndTime.Text.Trim
 
         cnn.ConnectionString = DBConStr
+        Try
         cnn.Open()
 
         cmd.Connection = cnn
@@ -266,10 +268,12 @@ Public Class frmPrintLabels
             lblStatus.Text = "Complete" & If(bLabelExists, String.Empty, " - No labels found.")
         End If
         bCancel = False
-        rsLabels.Close()
-        cmd.Dispose()
-        cnn.Close()
-        cnn.Dispose()
+        Finally
+            If rsLabels IsNot Nothing Then rsLabels.Close()
+            cmd.Dispose()
+            cnn.Close()
+            cnn.Dispose()
+        End Try
 
     End Sub
     ''' <summary>
@@ -308,9 +312,11 @@ Public Class frmPrintLabels
         btnClose.Enabled = False
         btnPrint.Text = "Cancel"
 
-        If IsFormValid() Then
-            PrintLabels()
-        End If
+        Try
+            If IsFormValid() Then
+                PrintLabels()
+            End If
+        Finally
 
         btnPrint.Text = "Print"
         txtDocFrom.Enabled = True
@@ -323,6 +329,7 @@ Public Class frmPrintLabels
         radAllPages.Enabled = True
         radPageRange.Enabled = True
         btnClose.Enabled = True
+        End Try
 
     End Sub
 
