@@ -55,8 +55,8 @@ Partial Public Class frmReceipt
         Dim dtRecChargeDate As Date
         Dim dtRecChargeTime As Date
         If Not (ReceiptDatePicker.Text = "" OrElse txtReceiptTime.Text = "") Then
-            dtRecChargeDate = DateValue(ReceiptDatePicker.Text)
-            dtRecChargeTime = TimeValue(txtReceiptTime.Text)
+            dtRecChargeDate = If(ReceiptDatePicker.Text = "<-auto->", Today, DateValue(ReceiptDatePicker.Text))
+            dtRecChargeTime = If(txtReceiptTime.Text = "<-auto->", Now, TimeValue(txtReceiptTime.Text))
             dtNewDate = dtRecChargeDate.Add(dtRecChargeTime.TimeOfDay)
         End If
         Dim view As New DataView(dtInputs)
@@ -98,8 +98,8 @@ Partial Public Class frmReceipt
         ' If either box is blank, dtNewDate stays at Date's default value, and the fallbacks below
         ' use that value.
         If Not (ReceiptDatePicker.Text = "" OrElse txtReceiptTime.Text = "") Then
-            dtRecChargeDate = DateValue(ReceiptDatePicker.Text)
-            dtRecChargeTime = TimeValue(txtReceiptTime.Text)
+            dtRecChargeDate = If(ReceiptDatePicker.Text = "<-auto->", Today, DateValue(ReceiptDatePicker.Text))
+            dtRecChargeTime = If(txtReceiptTime.Text = "<-auto->", Now, TimeValue(txtReceiptTime.Text))
             dtNewDate = dtRecChargeDate.Add(dtRecChargeTime.TimeOfDay)
         End If
         cmdTimes.Connection = SharedConnection
@@ -293,6 +293,7 @@ Partial Public Class frmReceipt
             frmDocsToDelete.ShowDialog(Me)
             ' The dialog's selection replaces the list, so the save uses only what the user kept.
             colDocsToDelete = frmDocsToDelete.DocsToDelete
+            frmDocsToDelete.Dispose()
         End If
 
     End Sub
