@@ -90,15 +90,17 @@ Partial Public Class frmReceipt
 			End If
 
 			dtReceiptDate = String.Empty
-			' If either field is not "<-auto->", both are parsed. When dtReceiptDate stays empty,
+			' If either field is not "<-auto->", both are read, and an auto field gives the current
+			' date or time. When dtReceiptDate stays empty,
 			' ReceiptDateTime is written as NULL.
 			If ReceiptDatePicker.Text <> "<-auto->" Or txtReceiptTime.Text <> "<-auto->" Then
 				Dim dtDate, dtTime As Date
-				dtDate = DateValue(ReceiptDatePicker.Text)
-				dtTime = TimeValue(txtReceiptTime.Text)
+				dtDate = If(ReceiptDatePicker.Text = "<-auto->", Today, DateValue(ReceiptDatePicker.Text))
+				dtTime = If(txtReceiptTime.Text = "<-auto->", Now, TimeValue(txtReceiptTime.Text))
 				dtNewReceiptDateTime = dtDate.Add(dtTime.TimeOfDay)
 				dtReceiptDate = dtNewReceiptDateTime.ToString
 			Else
+				dtNewReceiptDateTime = Now
 				dtReceiptDate = String.Empty
 			End If
 
@@ -159,12 +161,12 @@ Partial Public Class frmReceipt
 			scCmd.Transaction = scTrans
 			scCmd.ExecuteNonQuery()
 
-			' The ID is read back by receipt number, newest first. Several receipts can share
+			' For a new receipt, the ID is read back by receipt number, newest first. Several receipts can share
 			' "<-auto->" or a reused number, so the most recent row is taken.
 			scCmd.CommandText = "SELECT TOP 1 ReceiptID FROM Receipts WHERE ReceiptNumber = '" & SQLSafe(sReceiptNumber, False) & "' ORDER BY ReceiptID DESC"
 			' Appending "" turns a missing or DBNull result into a string, so Val gives 0 instead
 			' of throwing.
-			iReceiptID = CInt(Val(scCmd.ExecuteScalar & ""))
+			If Not bEditMode Then iReceiptID = CInt(Val(scCmd.ExecuteScalar & ""))
 
 			' On edit, the old money rows are voided rather than deleted, and the items, inputs
 			' and document links are rebuilt from the rows in memory.
@@ -288,10 +290,7 @@ Partial Public Class frmReceipt
 								' time.
 								If iOffsetCount = 0 Then
 									'Calculates the Rect date with time. If every entry time entered in receipt then this won't work.
-									Dim dtDate, dtTime As Date
-									dtDate = DateValue(ReceiptDatePicker.Text)
-									dtTime = TimeValue(txtReceiptTime.Text)
-									dtCurrDate = dtDate.Add(dtTime.TimeOfDay)
+									dtCurrDate = dtNewReceiptDateTime
 									sRecDateTime = DateValue(dtCurrDate.ToShortDateString) & " " & TimeValue(dtCurrDate).ToLongTimeString
 								Else
 									dtCurrDate = dtCurrDate.AddSeconds(iOffsetCycle)
@@ -328,7 +327,7 @@ Partial Public Class frmReceipt
 						sRecDateTime = "'" & sRecDateTime & "'"
 
 						sDTRecDate = GetInternalInputValue("docdate", rnum)
-						If Not IsDate(sDTRecDate) Then sDTRecDate = "NULL"
+						If Not IsDate(sDTRecDate) Then sDTRecDate = "NULL" Else sDTRecDate = "<DT>" & sDTRecDate & "</DT>"
 
 						If HasAutoFileNumber(instrID, rnum) Then
 							sFilingNo = sAutoFileNumber & ""
