@@ -245,6 +245,7 @@ Partial Public Class frmReceipt
         rr.Close()
 
         Dim strRTotal As String
+        If strReceiptItemIDs = "" Then strReceiptItemIDs = "NULL"
         ' Voided receipts read transactions flagged ReceiptVoid for this receipt's items. Live
         ' receipts read non-void transactions. In both cases refunds are grouped separately and
         ' rows are ordered by amount, largest first.
