@@ -188,8 +188,10 @@ Partial Public Class frmReceipt
         ' plus or minus one and need that numbering.
         Dim i As Integer = 1
         For Each row As DataRow In dtCharges.Rows
-            row("Sort") = i
-            i += 1
+            If row.RowState <> DataRowState.Deleted Then
+                row("Sort") = i
+                i += 1
+            End If
         Next
 
 
@@ -463,6 +465,7 @@ Partial Public Class frmReceipt
             If frmvoid.ShowDialog() = Windows.Forms.DialogResult.OK Then
 
                 Dim sReason As String = frmvoid.sResult
+                frmvoid.Dispose()
 
                 ' The reason goes on its own line after any existing memo text.
                 If sVoidMemo <> "" Then
@@ -492,6 +495,7 @@ Partial Public Class frmReceipt
                     LogEvent("Receipt Voided", "Receipt " & SQLSafe(txtReceiptNumber.Text, False) & " was voided by user.", EventItemType.Receipt, iReceiptID)
                 End If
             Else
+                frmvoid.Dispose()
                 MessageBox.Show("You did not complete the reason for voiding the receipt. Procedure canceled.", "Must indicate reason")
                 Exit Function
             End If
@@ -548,6 +552,7 @@ Partial Public Class frmReceipt
         Dim connection1 As New OleDbConnection
         Dim command1 As OleDbCommand = New OleDbCommand
 
+        Try
         ' Set the connection string for local DB
         connection1.ConnectionString = DBConStr
 
@@ -587,9 +592,11 @@ Partial Public Class frmReceipt
         End If
 
         ' Close the connection.
-        command1.Dispose()
-        connection1.Close()
-        connection1.Dispose()
+        Finally
+            command1.Dispose()
+            connection1.Close()
+            connection1.Dispose()
+        End Try
 
         ' The flags are set only after every database update above has run without throwing.
         bVoided = True
