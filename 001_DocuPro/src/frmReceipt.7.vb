@@ -546,6 +546,8 @@ Partial Public Class frmReceipt
                 ''-- THIS IS TO ACCOMODATE OLD FileNumberGroups THAT HAVE NO CONDITIONAL STATEMENTS. - 4/2/08.
                 sAutoFileNumber = NextFileNum
                 HasAutoFileNumber = True
+            ElseIf sConditionStmt.IndexOf("[") < 0 Then
+                HasAutoFileNumber = False
             Else
 
                 Dim sCode As String
@@ -557,9 +559,9 @@ Partial Public Class frmReceipt
 
                 sCustString = sConditionStmt
 
-                sCode = sCustString.Substring(sCustString.IndexOf("["), sCustString.IndexOf("[") + (sCustString.IndexOf("]") + 1))
+                sCode = sCustString.Substring(sCustString.IndexOf("["), sCustString.IndexOf("]") - sCustString.IndexOf("[") + 1)
                 ''-- Remove [CHARGETOTAL] from the string.
-                sCustString = sCustString.Substring(sCode.Length, sCustString.Length - sCode.Length)
+                sCustString = sCustString.Substring(sCustString.IndexOf("]") + 1)
 
                 ''-- Find the last space so we can get the part that they want to match in
                 ''-- <property_0.use> = 'GOVERNMENT AGENCY'
