@@ -174,8 +174,9 @@ Partial Public Class frmReceipt
 
     Private Sub btnAddMultiInstrument_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAddMultiInstrument.Click
 
-        Dim frmMultiInstrument As New frmMultiInstrument
-        frmMultiInstrument.ShowDialog(Me)
+        Using frmMultiInstrument As New frmMultiInstrument
+            frmMultiInstrument.ShowDialog(Me)
+        End Using
 
     End Sub
 
