@@ -17,7 +17,7 @@ Partial Public Class frmStartPage
     Public Sub LoadWorkflowDeptFilter()
         Dim WFconn As New OleDbConnection
         Dim WFcmd As New OleDbCommand
-        Dim rst As OleDbDataReader
+        Dim rst As OleDbDataReader = Nothing
         Dim Default_Item As String = ""
         cboWorkflowFilterDept.Items.Clear()
 
@@ -26,6 +26,7 @@ Partial Public Class frmStartPage
         cboWorkflowFilterDept.Items.Add(New NameValuePair("All Depts", 0))
 
 
+        Try
         WFconn.ConnectionString = DBConStr
         WFconn.Open()
         WFcmd.Connection = WFconn
@@ -56,16 +57,18 @@ Partial Public Class frmStartPage
         ' exactly.
         cboWorkflowFilterDept.Text = Default_Item
 
-        rst.Close()
+        Finally
+        If rst IsNot Nothing Then rst.Close()
         WFcmd.Dispose()
         WFconn.Close()
         WFconn.Dispose()
+        End Try
     End Sub
 
     Public Sub LoadFilterDepartments()
         Dim WFconn As New OleDbConnection
         Dim WFcmd As New OleDbCommand
-        Dim rst As OleDbDataReader
+        Dim rst As OleDbDataReader = Nothing
         Dim Default_Item As String = ""
         cboDocFilterDept.Items.Clear()
         cboDocFilterDept.DisplayMember = "Name"
@@ -73,6 +76,7 @@ Partial Public Class frmStartPage
         cboDocFilterDept.Items.Add(New NameValuePair("All Depts", 0))
 
 
+        Try
         WFconn.ConnectionString = DBConStr
         WFconn.Open()
         WFcmd.Connection = WFconn
@@ -97,10 +101,12 @@ Partial Public Class frmStartPage
         End If
         cboDocFilterDept.Text = Default_Item
 
-        rst.Close()
+        Finally
+        If rst IsNot Nothing Then rst.Close()
         WFcmd.Dispose()
         WFconn.Close()
         WFconn.Dispose()
+        End Try
     End Sub
 #End Region
 
