@@ -82,9 +82,9 @@ Partial Public Class frmStartPage
         TitleCriteria = newCriteria
 
         gridTitles.DataSource = titles
-        ' A missing start date shows as today and a missing end date as yesterday. With neither
-        ' set, the header reads today's date followed by the day before.
-        headerTitles.Text = String.Format(TitleCriteria.SearchTitle, If(TitleCriteria.DateFrom, Date.Today).ToShortDateString(), If(TitleCriteria.DateTo, Date.Today.AddDays(-1)).ToShortDateString())
+        ' A missing start date or end date shows as today. With neither set, the header reads
+        ' today's date for both.
+        headerTitles.Text = String.Format(TitleCriteria.SearchTitle, If(TitleCriteria.DateFrom, Date.Today).ToShortDateString(), If(TitleCriteria.DateTo, Date.Today).ToShortDateString())
         ' The "No titles found" text has no placeholders, so its arguments are ignored. A count of
         ' 1 gives "Found 1 title" and 3 gives "Found 3 titles".
         TitleCountLabel.Text = If(titles.Count <= 0, "No titles found", "Found {0} title{1}").FormatWith(titles.Count, If(titles.Count = 1, "", "s"))
@@ -322,8 +322,7 @@ Partial Public Class frmStartPage
             SetReceiptPaneHeader("Receipt Search")
         Else
             ' With neither date set, SearchTitle is shown as it stands. Otherwise a missing date
-            ' of either kind becomes today, unlike the titles header, which uses yesterday for a
-            ' missing end date.
+            ' of either kind becomes today, as in the titles header.
             If ReceiptCriteria.DateFrom Is Nothing AndAlso ReceiptCriteria.DateTo Is Nothing Then
                 SetReceiptPaneHeader(ReceiptCriteria.SearchTitle)
             Else
