@@ -2347,7 +2347,7 @@ Inherits DocuproFormTemplate
         Me.BirthDeathHeader.TabIndex = 27
         Me.BirthDeathHeader.Text = "Birth && Death Records"
         'BirthDeathGrid
-        Me.BirthDeathGrid.ContextMenuStrip = Me.TitlesContextMenu
+        Me.BirthDeathGrid.ContextMenuStrip = Nothing
         Me.BirthDeathGrid.Dock = System.Windows.Forms.DockStyle.Fill
         Me.BirthDeathGrid.EmbeddedNavigator.Name = ""
         Me.BirthDeathGrid.Location = New System.Drawing.Point(1, 26)
