@@ -326,6 +326,7 @@ Partial Public Class frmStartPage
         End If
 
         Me.tvwWorkflowTasks.BeginUpdate()
+        Try
         Me.tvwWorkflowTasks.Nodes.Clear()
         myConnection.ConnectionString = DBConStr
         myConnection.Open()
@@ -357,10 +358,15 @@ Partial Public Class frmStartPage
             Me.tvwWorkflowTasks.Nodes.Add(tn)
         End While
 
-        wDR.Close()
-        myCommand.Dispose()
-        myConnection.Close()
-        myConnection.Dispose()
+        Catch
+            Me.tvwWorkflowTasks.EndUpdate()
+            Throw
+        Finally
+            If wDR IsNot Nothing Then wDR.Close()
+            myCommand.Dispose()
+            myConnection.Close()
+            myConnection.Dispose()
+        End Try
 
         ' "All tasks" is added after the loop, so it is always the last node.
         tn = New TreeNode
