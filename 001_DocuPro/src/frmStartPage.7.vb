@@ -22,6 +22,7 @@ Partial Public Class frmStartPage
       Dim i As Integer
       Dim validateOwnWork As Boolean = (GetOption("wf_valownwork") = "yes")
       Dim tableLoaded As Boolean
+      Dim retryQuery As Boolean
 
       sText = String.Empty
       Dim fcpairDept As NameValuePair = CType(cboWorkflowFilterDept.SelectedItem, NameValuePair)
@@ -56,6 +57,7 @@ Partial Public Class frmStartPage
       tableLoaded = False
       While Not tableLoaded
          Try
+            retryQuery = False
             i += 1
             GetWorkflowGridData(WorkflowTaskID, validateOwnWork, sText, dataCommand, dataAdapter, newdt)
             tableLoaded = True
@@ -66,10 +68,12 @@ Partial Public Class frmStartPage
                ' The first five deadlocks each wait 4 seconds and retry, about 20 seconds in all.
                ' The sixth shows the manual refresh bar and leaves without filling the grid.
                If i <= 5 Then
+                  retryQuery = True
                   Thread.Sleep(New TimeSpan(0, 0, 4))
                Else
                   'Block people from working for a while before next attempting to refresh
-                  If Cursor = Cursors.WaitCursor Then Cursor = orgCursor
+                  gvWorkflow.EndUpdate()
+                  Cursor = Cursors.Default
                   ShowManualWorkflowRefresh()
                   Exit Sub
                End If
@@ -77,13 +81,18 @@ Partial Public Class frmStartPage
          Catch ex As Exception
             ' Any other error leaves without touching the grid, so it keeps showing the rows from
             ' the last load.
+            gvWorkflow.EndUpdate()
+            Cursor = Cursors.Default
+            MessageBox.Show(ex.Message, "Workflow", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Exit Sub
          Finally
             'Close connection, clean things up
-            dataAdapter.Dispose()
-            dataCommand.Dispose()
-            conn.Close()
-            conn.Dispose()
+            If Not retryQuery Then
+               dataAdapter.Dispose()
+               dataCommand.Dispose()
+               conn.Close()
+               conn.Dispose()
+            End If
          End Try
       End While
 
@@ -173,7 +182,7 @@ Partial Public Class frmStartPage
                   "LEFT JOIN Parties AS Grantors ON Documents.DocID = Grantors.DocID AND Grantors.PartyType = 1 AND Grantors.SortOrder = 1 " &
                   "LEFT JOIN Parties AS Grantees ON Documents.DocID = Grantees.DocID AND Grantees.PartyType = 2 AND Grantees.SortOrder = 1 " &
                   "LEFT JOIN (SELECT Users.UserName AS CreatedBy, Users.UserID FROM Users) AS Creator ON Documents.CreatorID = Creator.UserID " &
-                  "LEFT JOIN DocumentCheckout ON Documents.DocID = DocumentCheckout.DocID AND (DocumentCheckout.CheckedIn = 0 OR DocumentCheckout.CheckedIn IS NULL) AND DocumentCheckout.Expires > '" & Now.ToString() & "' " &
+                  "LEFT JOIN DocumentCheckout ON Documents.DocID = DocumentCheckout.DocID AND (DocumentCheckout.CheckedIn = 0 OR DocumentCheckout.CheckedIn IS NULL) AND DocumentCheckout.Expires > '" & Now.ToString("yyyy-MM-dd'T'HH:mm:ss", Globalization.CultureInfo.InvariantCulture) & "' " &
                   "LEFT JOIN Users ON DocumentCheckout.UserID = Users.UserID " &
                   "LEFT JOIN (SELECT Users.UserName AS IndexedBy, Eventlog.WorkflowTaskID, Eventlog.ItemID " &
                   "FROM Eventlog " &
@@ -508,7 +517,7 @@ Partial Public Class frmStartPage
          DocID = CInt(gvMain.GetRowCellDisplayText(gvMain.GetSelectedRows(0), "DocID"))
          OpenDocument(DocID, DocOpenSource.None, Nothing)
          ' The row is flagged as viewed only after the document is opened.
-         MarkSelectedAsRead()
+         gvMain.SetRowCellValue(gvMain.GetSelectedRows(0), "Viewed", 1)
          Cursor = Cursors.Default
       End If
    End Sub
