@@ -462,6 +462,12 @@ Partial Public Class frmStartPage
         foo = "SELECT LockDeptFilter FROM Users WHERE UserID = ?"
         cmd.CommandText = foo
         cmd.Parameters.AddWithValue("@UserID", UserID)
-        Return CBool(IIf(IsDBNull(cmd.ExecuteScalar), False, cmd.ExecuteScalar))
+        Try
+            Return CBool(IIf(IsDBNull(cmd.ExecuteScalar), False, cmd.ExecuteScalar))
+        Finally
+            cmd.Dispose()
+            cn.Close()
+            cn.Dispose()
+        End Try
     End Function
 End Class
