@@ -536,23 +536,27 @@ Partial Public Class frmStartPage
         Next
 
 
-        sSQL = "SELECT CityName, SubdivisionName, Block, Lot, Custom1, Custom2, Custom3 FROM (Legals LEFT JOIN Cities on Cities.CityID = Legals.CityID) LEFT JOIN Subdivisions ON Subdivisions.SubdivisionID = Legals.SubdivisonID WHERE DocID IN (" & strList & ") AND Sort = 1"
+        sSQL = "SELECT Legals.DocID, CityName, SubdivisionName, Block, Lot, Custom1, Custom2, Custom3 FROM (Legals LEFT JOIN Cities on Cities.CityID = Legals.CityID) LEFT JOIN Subdivisions ON Subdivisions.SubdivisionID = Legals.SubdivisionID WHERE Legals.DocID IN (" & strList & ") AND Sort = 1"
         cmd.Connection = SharedConnection
         cmd.CommandText = sSQL
         dr = cmd.ExecuteReader
-        Do While dr.Read
-            For Each rowTemp In dt.Rows
-                If rowTemp.Item("DocID") = dr.Item("DocID") Then
-                    If dr.Item("PartyType") = 1 Then
-                        rowTemp.Item("Grantor") = dr.Item("PartyName")
-                    Else
-                        rowTemp.Item("Grantee") = dr.Item("PartyName")
+        Try
+            Do While dr.Read
+                For Each rowTemp In dt.Rows
+                    If rowTemp.Item("DocID") = dr.Item("DocID") Then
+                        rowTemp.Item("CityName") = dr.Item("CityName")
+                        rowTemp.Item("SubdivisionName") = dr.Item("SubdivisionName")
+                        rowTemp.Item("Block") = dr.Item("Block")
+                        rowTemp.Item("Lot") = dr.Item("Lot")
+                        rowTemp.Item("Custom1") = dr.Item("Custom1")
+                        rowTemp.Item("Custom2") = dr.Item("Custom2")
+                        rowTemp.Item("Custom3") = dr.Item("Custom3")
                     End If
-                End If
-            Next
-        Loop
-
-        dr.Close()
+                Next
+            Loop
+        Finally
+            dr.Close()
+        End Try
         cmd.Dispose()
     End Sub
 #End Region
