@@ -362,6 +362,9 @@ Public Class frmSubdivisionUnits
                 lstItm.Text = txtBlock.Text
                 lstItm.SubItems(1).Text = txtLot.Text
                 lstItm.SubItems(2).Text = txtNotes.Text
+                sBlock = lstItm.Text
+                sLot = lstItm.SubItems(1).Text
+                sNotes = lstItm.SubItems(2).Text
                 CancelEdit()
             Else
                 MessageBox.Show("A unit with this block and lot combination already exists.")
@@ -429,7 +432,7 @@ Public Class frmSubdivisionUnits
     End Sub
 
     Private Sub btnEdit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnEdit.Click
-        bEditMode = True
+        If lvwUnits.SelectedItems.Count = 1 Then bEditMode = True
         EditSelectedUnit()
 
     End Sub
@@ -458,6 +461,8 @@ Public Class frmSubdivisionUnits
             result = MessageBox.Show("Units have been changed. Would you like to save your changes now?", "List Updated", MessageBoxButtons.OKCancel, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1)
             If result = Windows.Forms.DialogResult.OK Then
                 SaveSubUnits()
+            Else
+                bGridChanged = False
             End If
         End If
 
