@@ -37,8 +37,8 @@ Public Class frmTorrensCertificate : Inherits DocuPro.DocuproFormTemplate : Impl
     End Enum
     Private _editType As EditType
     ''' <summary>
-    ''' Starts False and LoadTorrensCertificate does not set it. Closing a certificate that was
-    ''' opened but never changed still asks whether to save.
+    ''' Starts False; LoadTorrensCertificate sets it for a stored certificate, so closing one that
+    ''' was opened but never changed does not ask whether to save.
     ''' </summary>
     Private _isSaved As Boolean
 
@@ -92,6 +92,7 @@ Public Class frmTorrensCertificate : Inherits DocuPro.DocuproFormTemplate : Impl
         Else
             ChangeState(LockableState.Locked)
             SetToolBarAccess(EditType.Locked)
+            _isSaved = True
         End If
 
         ' Uses the same setting as the Record command, so the caption matches what the button will
@@ -200,6 +201,7 @@ Public Class frmTorrensCertificate : Inherits DocuPro.DocuproFormTemplate : Impl
             Dim wl As New frmWarnList
             wl.AddWarning(String.Format("Failed to Open the requested Document because: {0}", ex.Message), False, -1)
             wl.ShowDialog(Me)
+            wl.Dispose()
             LockRecordingButton(False)
         End Try
     End Sub
@@ -229,6 +231,7 @@ Public Class frmTorrensCertificate : Inherits DocuPro.DocuproFormTemplate : Impl
             Dim form As New frmTorrensTransferring(transfer, TorrensCertificateControl.TorrensCertificate.Memorials)
             AddHandler form.CloseTransferDialog, AddressOf completingTransfer
             form.ShowDialog(Me)
+            form.Dispose()
         Else
             Dim result As DialogResult = MessageBox.Show("That transferrable item does not exist.", "Torrens Transfer Error", MessageBoxButtons.OKCancel, MessageBoxIcon.Warning)
             If result = Windows.Forms.DialogResult.Cancel Then
@@ -272,6 +275,7 @@ Public Class frmTorrensCertificate : Inherits DocuPro.DocuproFormTemplate : Impl
 
             LockForm(Me, Nothing)
         End If
+        wl.Dispose()
     End Sub
 
     ''' <summary>
@@ -302,6 +306,7 @@ Public Class frmTorrensCertificate : Inherits DocuPro.DocuproFormTemplate : Impl
         Dim memorialForm = New frmTorrensMemorialEdit(e)
         AddHandler memorialForm.EditFinished, AddressOf MemorialEdit_Complete
         memorialForm.ShowDialog()
+        memorialForm.Dispose()
     End Sub
 
     Private Sub OpenDocumentEdit(ByVal sender As Object, ByVal e As TorrensEventArgs(Of Integer))
@@ -311,6 +316,7 @@ Public Class frmTorrensCertificate : Inherits DocuPro.DocuproFormTemplate : Impl
             Dim wl As New frmWarnList
             wl.AddWarning(String.Format("Failed to Open the requested Document because: {0}", ex.Message), False, -1)
             wl.ShowDialog(Me)
+            wl.Dispose()
             LockRecordingButton(False)
         End Try
     End Sub
@@ -330,6 +336,7 @@ Public Class frmTorrensCertificate : Inherits DocuPro.DocuproFormTemplate : Impl
             TorrensCertificateControl.Save(TorrensSaveType.Record)
             LockRecordingButton(True)
         End If
+        TorrensAttachForm.Dispose()
     End Sub
 
     ''' <summary>
@@ -456,7 +463,7 @@ Public Class frmTorrensCertificate : Inherits DocuPro.DocuproFormTemplate : Impl
 
     'Start 1.5.0.7 Check for unsaved modification before closing.
     Private Sub frmTorrensCertificate_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
-        ' Answering Yes cancels the close and runs Save, so the form stays open afterwards.
+        ' Answering Yes runs Save; the form closes only when the save completes.
         ' TorrensCertificateControl.Closing runs on every path, including a cancelled close.
         If Not _isSaved Then
             Dim result As DialogResult = _
@@ -470,6 +477,7 @@ Public Class frmTorrensCertificate : Inherits DocuPro.DocuproFormTemplate : Impl
             If result = Windows.Forms.DialogResult.Yes Then
                 e.Cancel = True
                 toolcode("Save")
+                e.Cancel = Not _isSaved
             ElseIf result = Windows.Forms.DialogResult.No Then
                 e.Cancel = False
             Else
@@ -482,6 +490,7 @@ Public Class frmTorrensCertificate : Inherits DocuPro.DocuproFormTemplate : Impl
     'End 1.5.0.7 Check for unsaved modification before closing.
 
     Private Sub frmTorrensCertificate_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
+        If _docuProNotifier IsNot Nothing Then RemoveHandler _docuProNotifier.DocumentDeleted, AddressOf DocDeleted
         Me.Events.Dispose()
         Dispose(True)
         Me.Finalize()
@@ -500,8 +509,11 @@ Public Class frmTorrensCertificate : Inherits DocuPro.DocuproFormTemplate : Impl
     Private Sub btnRecord_ItemClick(ByVal sender As System.Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles btnRecord.ItemClick
         If Not _runningExclusiveProcess Then
             _runningExclusiveProcess = True
-            toolcode("Record")
-            _runningExclusiveProcess = False
+            Try
+                toolcode("Record")
+            Finally
+                _runningExclusiveProcess = False
+            End Try
         End If
     End Sub
     Private Sub btnProcess_ItemClick(ByVal sender As System.Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles btnProcess.ItemClick
@@ -805,7 +817,7 @@ Public Class frmTorrensCertificate : Inherits DocuPro.DocuproFormTemplate : Impl
 
 
     ''' <summary>
-    ''' DocDeleted stays attached to the notifier, because this class never removes it. The
+    ''' DocDeleted is removed from the notifier when the form closes. The
     ''' IsDisposed check stops a call that arrives after the form is gone. A deleted document that
     ''' is this certificate's recording is cleared and saved.
     ''' </summary>
