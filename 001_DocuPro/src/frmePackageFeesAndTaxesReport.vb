@@ -34,6 +34,7 @@ Public Class frmePackageFeesAndTaxesReport
         dsReportData = New DataSet
 
         cnSQL.ConnectionString = DBConStr
+        Try
         cnSQL.Open()
 
         Dim iPackageID As Integer
@@ -65,7 +66,7 @@ Public Class frmePackageFeesAndTaxesReport
             ' an end of the 5th becomes "< the 6th", which keeps a receipt at 23:59 on the 5th.
             TempEndDate = DateAdd(DateInterval.Day, 1, TempEndDate)
 
-            If DateValue(TempStartDate) = DateValue(TempEndDate) Then
+            If DateValue(TempStartDate) = DateValue(DateAdd(DateInterval.Day, -1, TempEndDate)) Then
                 sCriteria = "Date: " & sStartDate
             Else
                 sCriteria = "Date Range: " & sStartDate & " - " & sEndDate
@@ -231,10 +232,9 @@ Public Class frmePackageFeesAndTaxesReport
 
             dtDocuments.TableName = "Documents"
             dsReportData.Tables.Add(dtDocuments)
-            ' Adding this relation puts a unique constraint on Packages.ePackageID and a foreign
-            ' key on Documents.ePackageID, so each package must appear once in Packages and every
-            ' document's package must be there, or Add throws.
-            dsReportData.Relations.Add("DocSubreport", dsReportData.Tables("Packages").Columns("ePackageID"), dsReportData.Tables("Documents").Columns("ePackageID"))
+            ' This relation is added without constraints, because a package receipted on more
+            ' than one receipt appears more than once in Packages.
+            dsReportData.Relations.Add("DocSubreport", dsReportData.Tables("Packages").Columns("ePackageID"), dsReportData.Tables("Documents").Columns("ePackageID"), False)
 
         Else
             ' Style 112 turns the receipt time into yyyymmdd text and back into a datetime, which
@@ -247,7 +247,7 @@ Public Class frmePackageFeesAndTaxesReport
                    "ISNULL(CAST(SUM(ePackageDocumentTaxes.PublicTrustTax) AS MONEY),0) AS TrustTax " &
                    "FROM ePackage INNER JOIN ePackageDocuments ON ePackage.ePackageID = ePackageDocuments.ePackageID " &
                    "INNER JOIN eVendors ON ePackage.eVendorID = eVendors.eVendorID " &
-                   "INNER JOIN ReceiptItems ON ePackageDocuments.DocID = ReceiptItems.DocID " &
+                   "INNER JOIN (SELECT DocID, ReceiptID, SUM(ChargeTotal) AS ChargeTotal FROM ReceiptItems GROUP BY DocID, ReceiptID) ReceiptItems ON ePackageDocuments.DocID = ReceiptItems.DocID " &
                    "INNER JOIN Receipts ON Receipts.ReceiptID = ReceiptItems.ReceiptID " &
                    "LEFT JOIN ePackageDocumentTaxes ON ePackage.ePackageID = ePackageDocumentTaxes.ePackageID " &
                    "AND ePackageDocuments.DocumentSequence = ePackageDocumentTaxes.DocSequence " &
@@ -270,10 +270,12 @@ Public Class frmePackageFeesAndTaxesReport
         ' Lets the form repaint after the long run of queries.
         Application.DoEvents()
 
+        Finally
         'Close all reader and database connections.
         cmdSQL.Dispose()
         cnSQL.Close()
         cnSQL.Dispose()
+        End Try
 
         Return dsReportData
     End Function
@@ -369,7 +371,7 @@ Public Class frmePackageFeesAndTaxesReport
             MessageBox.Show("Please enter an end date")
             EndDatePicker.Focus()
             Exit Sub
-        ElseIf DateValue(EndDatePicker.Text) < DateValue(StartDatePicker.Text) Then
+        ElseIf Not IsDate(StartDatePicker.Text) OrElse Not IsDate(EndDatePicker.Text) OrElse DateValue(EndDatePicker.Text) < DateValue(StartDatePicker.Text) Then
             MessageBox.Show("Please enter a valid date range")
             Exit Sub
         End If
