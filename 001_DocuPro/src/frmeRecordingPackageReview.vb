@@ -116,7 +116,9 @@ Public Class frmeRecordingPackageReview
         RemoveHandler Me.ERecPackageReview1.DocList.GotFocus, AddressOf ClearSelection
         ' This is the PackageBinding that _loader_RunWorkerCompleted set as the DataContext.
         Dim package = DirectCast(ERecPackageReview1.DataContext, eRecording.UI.PackageBinding)
-        package.Dispose()
+        If package IsNot Nothing Then
+            package.Dispose()
+        End If
         GC.Collect()
         GC.WaitForPendingFinalizers()
         GC.Collect()
@@ -144,6 +146,13 @@ Public Class frmeRecordingPackageReview
     ''' that started the worker.
     ''' </summary>
     Private Sub _loader_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles _loader.RunWorkerCompleted
+        If e.Error IsNot Nothing Then
+            If Not Me.IsDisposed Then
+                MessageBox.Show(Me, e.Error.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
+                Me.Close()
+            End If
+            Exit Sub
+        End If
         Me.ERecPackageReview1.DataContext = Me._packageBinding
         Me.ERecPackageReview1.PackageInfo.DataContext = Me._package
         Me.ERecPackageReview1.PackageInfo.ProcessButton.DataContext = Me._packageBinding
