@@ -282,6 +282,8 @@ Partial Module modMain
         End If
 
         If canDelete Then
+            Dim _con As OleDb.OleDbConnection = Nothing
+            Dim _tran As OleDb.OleDbTransaction = Nothing
             Try
                 ' Ensure that the document isn't locked
                 ForceCloseDocument(docID)
@@ -290,7 +292,6 @@ Partial Module modMain
                 Dim docExportFolder As String = exportPath & Now.ToString("yyyy-MM-dd Hmmss") & " " & CurrentUser.UserName & " " & docID & "\"
                 System.IO.Directory.CreateDirectory(docExportFolder)
 
-                Dim _con As OleDb.OleDbConnection
                 ' Connect to Database
                 If con IsNot Nothing Then
                     _con = con
@@ -307,7 +308,6 @@ Partial Module modMain
                     .IncludeParties = True
                     .IncludeRelating = True
                 End With
-                Dim _tran As OleDb.OleDbTransaction
                 ' A caller-supplied transaction is never committed here. The caller owns it, and
                 ' the delete only lands when the caller commits.
                 If transaction IsNot Nothing Then
@@ -351,6 +351,16 @@ Partial Module modMain
 
             Catch ex As Exception
                 processed = False
+                If transaction Is Nothing AndAlso _tran IsNot Nothing Then
+                    Try
+                        _tran.Rollback()
+                    Catch
+                    End Try
+                End If
+                If con Is Nothing AndAlso _con IsNot Nothing Then
+                    _con.Close()
+                    _con.Dispose()
+                End If
                 Throw ex
             End Try
 
@@ -407,10 +417,10 @@ Partial Module modMain
                     Dim st As String
                     st = Trim(stTmp.Substring(stTmp.LastIndexOf(" "), stTmp.Length - stTmp.LastIndexOf(" ")))
                     stTmp = stTmp.Substring(0, stTmp.LastIndexOf(" "))
-                    st = UCase(st.Substring(0, 1)) & st.Substring(1, st.Length - 1)
+                    If st <> "" Then st = UCase(st.Substring(0, 1)) & st.Substring(1, st.Length - 1)
                     instrument = st & " " & instrument
                 Loop
-                stTmp = UCase(stTmp.Substring(0, 1)) & stTmp.Substring(1, stTmp.Length - 1)
+                If stTmp <> "" Then stTmp = UCase(stTmp.Substring(0, 1)) & stTmp.Substring(1, stTmp.Length - 1)
                 instrument = stTmp & " " & instrument
             End If
         End If
@@ -450,6 +460,10 @@ Partial Module modMain
         strSQL = "DELETE FROM Images WHERE DocID = ?"
         comm.CommandText = strSQL
         comm.ExecuteNonQuery()
+        reader.Dispose()
+        comm.Dispose()
+        con.Close()
+        con.Dispose()
         LogEvent("Imaged Deleted", "Deleted the document image while voiding receipt.", EventItemType.Document, DocID)
 
     End Sub
