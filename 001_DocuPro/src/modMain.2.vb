@@ -77,9 +77,9 @@ Partial Module modMain
 
         For Each Match In r.Matches(Source)
             s2 = Match.Value
-            ' The width is the first run of digits in the matched tag. With [inc:6] and a value of
-            ' 42 the result is 000042; a value longer than the width is left whole.
-            i = Val(RE.Match(s2).Value)
+            ' The width is the run of digits after the colon in the matched tag. With [inc:6] and a
+            ' value of 42 the result is 000042; a value longer than the width is left whole.
+            i = Val(RE.Match(Match.Groups(1).Value).Value)
             If i > 0 Then
                 s2 = Value.PadLeft(i, "0")
             Else
@@ -132,9 +132,11 @@ Partial Module modMain
         ' DBMode; any other mode leaves them untouched.
         If bEscapeWildcards Then
             If DBMode = DataServer.Jet Then
+                s = s.Replace("[", "[[]")
                 s = s.Replace("*", "[*]")
                 s = s.Replace("?", "[?]")
             ElseIf DBMode = DataServer.MSSQL Then
+                s = s.Replace("[", "[[]")
                 s = s.Replace("%", "[%]")
                 s = s.Replace("_", "[_]")
             End If
