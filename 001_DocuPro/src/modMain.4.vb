@@ -30,6 +30,7 @@ Partial Module modMain
                 ' The exception is not rethrown. The only recovery is re-merging the main form's
                 ' tool strips, and only when MainForm is a frmMain.
                 If TypeOf MainForm Is frmMain Then CType(MainForm, frmMain).RemergeTools()
+                MsgBox(ex.Message, MsgBoxStyle.Exclamation)
             End Try
         Else
             InsRightsMessage()
@@ -340,6 +341,7 @@ Partial Module modMain
         If s.Substring(0, 1).ToUpper() = "T" Then
             s = s.Substring(1, s.Length - 1)
         End If
+        If s.Length <= 0 Then Return ""
         ' Only N or S is treated as a direction. Any other trailing text stays in s, and Val drops
         ' it, so "12X" becomes 12.
         sSuffix = s.Substring(s.Length - 1).ToUpper()
@@ -454,6 +456,7 @@ Partial Module modMain
         If s.Substring(0, 1).ToUpper() = "R" Then
             s = s.Substring(1, s.Length - 1)
         End If
+        If s.Length <= 0 Then Return ""
         sSuffix = s.Substring(s.Length - 1).ToUpper()
         ' Only E or W is treated as a direction; other trailing text is dropped by Val below.
         If sSuffix = "E" Or sSuffix = "W" Then
