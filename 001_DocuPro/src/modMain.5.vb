@@ -358,6 +358,7 @@ Partial Module modMain
         dtReport.Columns.Add("Pages")
         dtReport.Columns.Add("Fees")
         Conn.ConnectionString = DBConStr
+        Try
         Conn.Open()
         Cmd.Connection = Conn
 
@@ -487,9 +488,11 @@ Partial Module modMain
         Cmd.CommandText = SQLCompat(sSQL)
         Cmd.ExecuteNonQuery()
 
-        Cmd.Dispose()
-        Conn.Close()
-        Conn.Dispose()
+        Finally
+            Cmd.Dispose()
+            Conn.Close()
+            Conn.Dispose()
+        End Try
 
         ' Print the report
         dReceipt.DataSource = dtReport
@@ -601,11 +604,17 @@ Partial Module modMain
         oConn.Open()
         ' Everything the overload deletes commits together, and only after it returns.
         Dim oTrans As OleDbTransaction = oConn.BeginTransaction
-        DeleteDocument(DocID, oConn, oTrans)
-        oTrans.Commit()
-        oTrans.Dispose()
-        oConn.Close()
-        oConn.Dispose()
+        Try
+            DeleteDocument(DocID, oConn, oTrans)
+            oTrans.Commit()
+        Catch
+            oTrans.Rollback()
+            Throw
+        Finally
+            oTrans.Dispose()
+            oConn.Close()
+            oConn.Dispose()
+        End Try
     End Sub
 
 End Module
