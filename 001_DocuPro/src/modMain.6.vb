@@ -146,13 +146,18 @@ Partial Module modMain
         Dim g As Graphics = Graphics.FromImage(bmp)
         g.Clear(Color.White)
 
-        g.DrawString("X", New Font("Tahoma", 128, FontStyle.Bold, GraphicsUnit.Point), New SolidBrush(Color.FromArgb(255, 240, 180, 180)), 260, 30)
+        Using xFont As New Font("Tahoma", 128, FontStyle.Bold, GraphicsUnit.Point), xBrush As New SolidBrush(Color.FromArgb(255, 240, 180, 180))
+            g.DrawString("X", xFont, xBrush, 260, 30)
+        End Using
         g.DrawRectangle(pen, New Rectangle(4, 4, 392, 192))
 
-        g.DrawString("File Not Found:", New Font("Tahoma", 14, FontStyle.Bold, GraphicsUnit.Point), New SolidBrush(Color.Silver), 10, 10)
-        g.DrawString(Filename, New Font("Tahoma", 8, FontStyle.Regular, GraphicsUnit.Point), New SolidBrush(Color.Silver), 10, 30)
+        Using titleFont As New Font("Tahoma", 14, FontStyle.Bold, GraphicsUnit.Point), nameFont As New Font("Tahoma", 8, FontStyle.Regular, GraphicsUnit.Point), textBrush As New SolidBrush(Color.Silver)
+            g.DrawString("File Not Found:", titleFont, textBrush, 10, 10)
+            g.DrawString(Filename, nameFont, textBrush, 10, 30)
+        End Using
 
         g.Dispose()
+        pen.Dispose()
 
         Return bmp
     End Function
@@ -182,14 +187,19 @@ Partial Module modMain
         Dim g As Graphics = Graphics.FromImage(bmp)
         g.Clear(Color.White)
 
-        g.DrawString("X", New Font("Tahoma", 48, FontStyle.Bold, GraphicsUnit.Point), New SolidBrush(Color.FromArgb(255, 240, 180, 180)), 30, 45)
+        Using xFont As New Font("Tahoma", 48, FontStyle.Bold, GraphicsUnit.Point), xBrush As New SolidBrush(Color.FromArgb(255, 240, 180, 180))
+            g.DrawString("X", xFont, xBrush, 30, 45)
+        End Using
         g.DrawRectangle(pen, New Rectangle(2, 2, 81, 106))
 
         ' For example, 85x110 gives a text area of 77x80 inside the border, so the text wraps.
         Dim rect As New RectangleF(8, 8, bmp.Width - 8, bmp.Height - 30)
-        g.DrawString("File Not Found", New Font("Tahoma", 11, FontStyle.Bold, GraphicsUnit.Point), New SolidBrush(Color.Silver), rect)
+        Using textFont As New Font("Tahoma", 11, FontStyle.Bold, GraphicsUnit.Point), textBrush As New SolidBrush(Color.Silver)
+            g.DrawString("File Not Found", textFont, textBrush, rect)
+        End Using
 
         g.Dispose()
+        pen.Dispose()
 
         Return bmp
     End Function
