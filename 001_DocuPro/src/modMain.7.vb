@@ -239,9 +239,8 @@ Partial Module modMain
         Dim sw As System.IO.StreamWriter
         Dim pt55line As String
 
-        ' Parsed with the current culture, so "M/1/yyyy" comes out as the first of the month only
-        ' where that culture reads month first.
-        CurrMonth = DateTime.Parse(Month & "/1/" & Year)
+        ' Built directly from the parts, so it is the first of the month whatever the culture.
+        CurrMonth = New Date(Year, Month, 1)
 
         NextMonth = CurrMonth.AddMonths(1)
 
@@ -270,16 +269,18 @@ Partial Module modMain
                  "FROM Documents INNER JOIN PT55 ON Documents.DocID = PT55.DocID " & _
                  "INNER JOIN DocInstruments ON Documents.DocID = DocInstruments.DocID AND IsPrimary = 1 " & _
                  "INNER JOIN Instruments ON DocInstruments.InstrumentID = Instruments.InstrumentID " & _
-                 "WHERE Documents.RecordDateTime BETWEEN '" & CurrMonth.ToString() & "' AND '" & NextMonth.ToString() & "' " & _
+                 "WHERE Documents.RecordDateTime >= ? AND Documents.RecordDateTime < ? " & _
                  "ORDER BY RecordDateTime"
 
         cmd.CommandText = sqlstr
+        cmd.Parameters.AddWithValue("@CurrMonth", CurrMonth)
+        cmd.Parameters.AddWithValue("@NextMonth", NextMonth)
 
         dr = cmd.ExecuteReader()
 
         While dr.Read
 
-            ' The BETWEEN filter excludes NULL RecordDateTime, so this parse always gets a value.
+            ' The date filter excludes NULL RecordDateTime, so this parse always gets a value.
             RecordDate = DateTime.Parse(dr("RecordDateTime") & "")
 
             ' A missing or unparseable instrument date leaves that column empty instead of failing
@@ -402,14 +403,14 @@ Partial Module modMain
 
         ' Unset strings concatenate as "", so a document with no parties of this type yields eight
         ' empty quoted fields.
-        str = """" & fname & ""","
-        str = str & """" & lname & ""","
-        str = str & """" & otherstr & ""","
-        str = str & """" & add1 & ""","
-        str = str & """" & add2 & ""","
-        str = str & """" & city & ""","
-        str = str & """" & state & ""","
-        str = str & """" & zip & ""","
+        str = """" & (fname & "").Replace("""", """""") & ""","
+        str = str & """" & (lname & "").Replace("""", """""") & ""","
+        str = str & """" & (otherstr & "").Replace("""", """""") & ""","
+        str = str & """" & (add1 & "").Replace("""", """""") & ""","
+        str = str & """" & (add2 & "").Replace("""", """""") & ""","
+        str = str & """" & (city & "").Replace("""", """""") & ""","
+        str = str & """" & (state & "").Replace("""", """""") & ""","
+        str = str & """" & (zip & "").Replace("""", """""") & ""","
 
         Return str
     End Function
@@ -503,7 +504,7 @@ Partial Module modMain
 
         ' Always exactly one quoted field with a trailing comma; it is "" when the document has no
         ' legals.
-        str2 = """" & str2 & ""","
+        str2 = """" & (str2 & "").Replace("""", """""") & ""","
 
         Return str2
     End Function
