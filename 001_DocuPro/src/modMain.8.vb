@@ -99,7 +99,8 @@ Partial Module modMain
         con.ConnectionString = DBConStr
         con.Open()
         cmd.Connection = con
-        Dim rst As OleDbDataReader
+        Dim rst As OleDbDataReader = Nothing
+        Try
         Dim sSQL As String = "SELECT * FROM PartyLookup WHERE PartyCode = ?"
         cmd.CommandText = sSQL
         ' OleDb binds ? markers by position, so the parameter name is not used. Appending ""
@@ -108,17 +109,19 @@ Partial Module modMain
         rst = cmd.ExecuteReader
         If rst.Read Then
             GetPartyFromCode = New PartyDetails
-            GetPartyFromCode.PartyName = rst("PartyName")
-            GetPartyFromCode.Address1 = rst("Address1")
-            GetPartyFromCode.Address2 = rst("Address2")
-            GetPartyFromCode.City = rst("City")
-            GetPartyFromCode.State = rst("State")
-            GetPartyFromCode.Zip = rst("Zip")
+            GetPartyFromCode.PartyName = rst("PartyName") & ""
+            GetPartyFromCode.Address1 = rst("Address1") & ""
+            GetPartyFromCode.Address2 = rst("Address2") & ""
+            GetPartyFromCode.City = rst("City") & ""
+            GetPartyFromCode.State = rst("State") & ""
+            GetPartyFromCode.Zip = rst("Zip") & ""
         End If
-        rst.Close()
-        cmd.Dispose()
-        con.Close()
-        con.Dispose()
+        Finally
+            If rst IsNot Nothing Then rst.Close()
+            cmd.Dispose()
+            con.Close()
+            con.Dispose()
+        End Try
     End Function
 
     ''' <summary>
@@ -240,8 +243,9 @@ Partial Module modMain
             'automatically create the next task instance
             If nextTaskID > 0 And auto = True Then
                 sSQL = "SELECT EntryID FROM EventLog WHERE ItemID = " & docID & " AND WorkflowTaskID = " & nextTaskID
+                cmd.CommandText = sSQL
                 eventID = Val(cmd.ExecuteScalar & "")
-                If eventID <> 0 Then
+                If eventID = 0 Then
                     userID = 0
                     dteTime = "NULL"
                     sMachine = ""
