@@ -23,6 +23,8 @@ Partial Module modMain
             db = dataContext
         End If
 
+        Try
+
         Dim ptr As IQueryable(Of Document)
         Dim eRecorded As Boolean
         Dim beginProcess As Boolean = False
@@ -191,6 +193,12 @@ Partial Module modMain
         If beginProcess Then
             BeginAutomatedTask(docID, taskKey, db)
         End If
+
+        Finally
+            If dataContext Is Nothing Then
+                db.Dispose()
+            End If
+        End Try
 
 
     End Sub
