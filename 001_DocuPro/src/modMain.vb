@@ -411,17 +411,19 @@ Partial Module modMain
     ''' committed apart from any work open on the shared connection.
     ''' </summary>
     Public Sub LogEvent(ByVal Title As String, ByVal Details As String, ByVal ItemType As EventItemType, ByVal ItemID As Integer)
-        Dim connection As New OleDbConnection()
-        connection.ConnectionString = DBConStr
-        connection.Open()
+        Using connection As New OleDbConnection()
+            connection.ConnectionString = DBConStr
+            connection.Open()
 
-        Dim transaction As OleDbTransaction = connection.BeginTransaction()
-        LogEvent(Title, Details, ItemType, ItemID, connection, transaction)
-        transaction.Commit()
-        transaction.Dispose()
+            Using transaction As OleDbTransaction = connection.BeginTransaction()
+                LogEvent(Title, Details, ItemType, ItemID, connection, transaction)
+                transaction.Commit()
+                transaction.Dispose()
+            End Using
 
-        connection.Close()
-        connection.Dispose()
+            connection.Close()
+            connection.Dispose()
+        End Using
     End Sub
 
     Public Sub LogEvent(ByVal Title As String, ByVal Details As String, ByVal ItemType As EventItemType, ByVal ItemID As Integer, ByVal con As System.Data.Common.DbConnection, ByVal trans As OleDbTransaction)
@@ -600,11 +602,13 @@ Partial Module modMain
         MySql = "SELECT UseAutoNumber FROM Departments WHERE DeptID = " & DeptID
 
         cmd.CommandText = MySql
-        AutoNumber = cmd.ExecuteScalar & ""
-
-        cmd.Dispose()
-        conn.Close()
-        conn.Dispose()
+        Try
+            AutoNumber = cmd.ExecuteScalar & ""
+        Finally
+            cmd.Dispose()
+            conn.Close()
+            conn.Dispose()
+        End Try
 
         ' The bit column reads back as "True". Any other value, including no matching department,
         ' means disabled.
