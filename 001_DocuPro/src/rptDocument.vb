@@ -127,7 +127,7 @@ Public Class rptDocument
 		Dim intCharCount As Integer = 1
 		Do While drDocument.Read
 			If drDocument!FieldValue & "" <> "" Then
-				strLine &= "\b " & drDocument!FieldName & ":\b0 " & " " & drDocument!FieldValue
+				strLine &= "\b " & drDocument!FieldName & ":\b0 " & " " & (drDocument!FieldValue & "").Replace("\", "\\").Replace("{", "\{").Replace("}", "\}")
 				strExtended &= strLine
 				' The width test runs on a copy with the RTF bold and paragraph codes removed, so
 				' only visible characters count toward the 124 limit.
@@ -145,7 +145,7 @@ Public Class rptDocument
 					Do Until (CInt(strThisLine.Length) / intCharCount) <= intCharWidth
 						strTempLine = Microsoft.VisualBasic.Right(strExtended, (strExtended.Length - strExtended.LastIndexOf(" ")))
 						strExtended = Microsoft.VisualBasic.Left(strExtended, strExtended.LastIndexOf(" "))
-						strThisLine = Microsoft.VisualBasic.Left(strThisLine, strThisLine.LastIndexOf(" "))
+						strThisLine = strExtended.Replace("\b ", "").Replace(":\b0 ", ":").Replace("\par", "")
 						strCipher = strTempLine & strCipher
 					Loop
 					' The moved words start with a space, and that space ends the \par control
@@ -171,15 +171,15 @@ Public Class rptDocument
 		' back in the same row as the document.
 		strSQL = "SELECT Documents.*, DocInstruments.Book, DocInstruments.Page, DocInstruments.VolCert, " & _
 		"Instruments.Name AS Instrument, Instruments.Party1 AS Party1, " & _
-		"Instruments.Party2 AS Party2, '" & SQLSafe(strAssessorNumbers, False) & "' As AssessorNumbers, " & _
-		"'" & SQLSafe(strCollateralInfo, False) & "' AS CollateralInfo, '" & SQLSafe(strExtendedRTF, False) & "' AS Extended" & _
+		"Instruments.Party2 AS Party2, '" & strAssessorNumbers & "' As AssessorNumbers, " & _
+		"'" & strCollateralInfo & "' AS CollateralInfo, '" & SQLSafe(strExtendedRTF, False) & "' AS Extended" & _
 		" FROM (Documents LEFT JOIN DocInstruments ON Documents.DocID = DocInstruments.DocID AND DocInstruments.IsPrimary = <TRUE />) " & _
-		"INNER JOIN Instruments ON DocInstruments.InstrumentID = " & _
+		"LEFT JOIN Instruments ON DocInstruments.InstrumentID = " & _
 		"Instruments.InstrumentID WHERE Documents.DocID = " & DocID
 		cmdDocument.CommandText = SQLCompat(strSQL)
 		drDocument = cmdDocument.ExecuteReader
-		' With no matching row, for example no primary instrument to satisfy the inner join, every
-		' header label keeps its designer text.
+		' With no matching row, for example an unknown DocID, every header label keeps its
+		' designer text.
 		If drDocument.Read Then
 			lblDocNum.Text = drDocument!DocNumber & ""
 			If IsDate(drDocument!DocumentDate) Then
@@ -318,7 +318,7 @@ Public Class rptDocument
 			"SELECT RelatedDocs.DocID, Documents.DocNumber, DocInstruments.Book, DocInstruments.Page, " & _
 			"Instruments.Name AS Instrument, RelatedDocs.SortOrder " & _
 			"FROM ((RelatedDocs INNER JOIN Documents ON RelatedDocs.RelatedDocID = Documents.DocID) " & _
-			"LEFT JOIN DocInstruments ON Documents.DocID = DocInstruments.DocID AND DocInstruments.IsPrimary = <TRUE />) INNER JOIN Instruments " & _
+			"LEFT JOIN DocInstruments ON Documents.DocID = DocInstruments.DocID AND DocInstruments.IsPrimary = <TRUE />) LEFT JOIN Instruments " & _
 			"ON DocInstruments.InstrumentID = Instruments.InstrumentID WHERE RelatedDocs.DocID = " & DocID & strSortInstruments
 			cmdDocument.CommandText = SQLCompat(strSQL)
 			drDocument = cmdDocument.ExecuteReader
@@ -352,7 +352,7 @@ Public Class rptDocument
 			"RIGHT('0000000000' + RelatedDocs.RelatedPage, 10) AS PageOrder " & _
 			"FROM ((RelatedDocs INNER JOIN Documents ON RelatedDocs.DocID = Documents.DocID) " & _
 			"LEFT JOIN DocInstruments ON Documents.DocID = DocInstruments.DocID AND DocInstruments.IsPrimary = <TRUE />) " & _
-			"INNER JOIN Instruments ON DocInstruments.InstrumentID = Instruments.InstrumentID " & _
+			"LEFT JOIN Instruments ON DocInstruments.InstrumentID = Instruments.InstrumentID " & _
 			"WHERE RelatedDocs.RelatedDocID = " & DocID & strSortLegals
 			cmdDocument.CommandText = SQLCompat(strSQL)
 			drDocument = cmdDocument.ExecuteReader
