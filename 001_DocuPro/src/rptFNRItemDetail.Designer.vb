@@ -373,7 +373,7 @@ Partial Class rptFNRItemDetail
         Me.TextBox1.OutputFormat = resources.GetString("TextBox1.OutputFormat")
         Me.TextBox1.Style = "font-family: Tahoma; font-size: 9pt; text-align: right"
         Me.TextBox1.SummaryGroup = "GroupHeader2"
-        Me.TextBox1.SummaryType = DataDynamics.ActiveReports.SummaryType.SubTotal
+        Me.TextBox1.SummaryType = DataDynamics.ActiveReports.SummaryType.GrandTotal
         Me.TextBox1.Text = Nothing
         Me.TextBox1.Top = -9.313226E-10!
         Me.TextBox1.Width = 1.0!
@@ -411,7 +411,7 @@ Partial Class rptFNRItemDetail
         Me.TextBox6.OutputFormat = resources.GetString("TextBox6.OutputFormat")
         Me.TextBox6.Style = "font-family: Tahoma; font-size: 8.25pt; text-align: right"
         Me.TextBox6.SummaryGroup = "GroupHeader2"
-        Me.TextBox6.SummaryType = DataDynamics.ActiveReports.SummaryType.GrandTotal
+        Me.TextBox6.SummaryType = DataDynamics.ActiveReports.SummaryType.SubTotal
         Me.TextBox6.Text = Nothing
         Me.TextBox6.Top = 0!
         Me.TextBox6.Width = 1.0!
