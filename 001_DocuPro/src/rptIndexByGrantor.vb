@@ -80,6 +80,7 @@ Public Class rptIndexByGrantor
         ' The counter restarts here so a rerun of the same instance numbers its first page 1,
         ' since PageStart adds one before anything reads it.
         iCurrentPageNumber = 0
+        mRow = 0
 
 
 		'Check whether to add seconds
@@ -182,7 +183,7 @@ Public Class rptIndexByGrantor
 				 "FROM RelatedDocs " & _
 				 "WHERE RelatedDocs.DocID = " & lDocID & " AND RelatedDocs.RelatedDocID <= 0 UNION " & _
 				   "SELECT RelatedDocs.DocID, Documents.DocNumber, DocInstruments.Book, DocInstruments.Page, Instruments.Name AS InstrumentName, PrimaryID " & _
-					 "FROM RelatedDocs INNER JOIN Documents ON RelatedDocs.RelatedDocID = Documents.DocID LEFT JOIN DocInstruments ON Documents.DocID = DocInstruments.DocID AND DocInstruments.IsPrimary = <TRUE /> INNER JOIN Instruments ON DocInstruments.InstrumentID = Instruments.InstrumentID " & _
+					 "FROM RelatedDocs INNER JOIN Documents ON RelatedDocs.RelatedDocID = Documents.DocID LEFT JOIN DocInstruments ON Documents.DocID = DocInstruments.DocID AND DocInstruments.IsPrimary = <TRUE /> LEFT JOIN Instruments ON DocInstruments.InstrumentID = Instruments.InstrumentID " & _
 					"WHERE RelatedDocs.DocID = " & lDocID
 			oComm.CommandText = SQLCompat(SQL)
 			oDA.SelectCommand = oComm
@@ -197,7 +198,7 @@ Public Class rptIndexByGrantor
 							"RIGHT('0000000000' + RelatedDocs.RelatedPage, 10) AS PageOrder " & _
 					"FROM RelatedDocs INNER JOIN Documents ON RelatedDocs.DocID = Documents.DocID " & _
 							"LEFT JOIN DocInstruments ON Documents.DocID = DocInstruments.DocID AND DocInstruments.IsPrimary = <TRUE /> " & _
-								"INNER JOIN Instruments ON DocInstruments.InstrumentID = Instruments.InstrumentID " & _
+								"LEFT JOIN Instruments ON DocInstruments.InstrumentID = Instruments.InstrumentID " & _
 					"WHERE RelatedDocs.RelatedDocID = " & lDocID & " " & _
 					"ORDER BY Documents.RecordDateTime, DocOrder, RelatedDocOrder, BookOrder, PageOrder"
 
@@ -253,7 +254,7 @@ Public Class rptIndexByGrantor
 		End If
 
 		'Collateral
-		If ShowCollateralInfo And (oRow("Collateral") & "" <> "") Then
+		If ShowCollateralInfo AndAlso oRow IsNot Nothing AndAlso (oRow("Collateral") & "" <> "") Then
 			txtCollateral.Visible = True
 			lblCollateral.Visible = True
 		Else
