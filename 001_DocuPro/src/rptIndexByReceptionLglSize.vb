@@ -66,6 +66,7 @@ Public Class rptIndexByReceptionLglSize
 
             conn.ConnectionString = DBConStr
             conn.Open()
+            Try
             cmd.Connection = conn
 
             ' PartyType 2 is used for grantees and 1 for grantors.
@@ -86,9 +87,11 @@ Public Class rptIndexByReceptionLglSize
             da.SelectCommand = cmd
             da.Fill(dtLegals)
 
+            Finally
             cmd.Dispose()
             conn.Close()
             conn.Close()
+            End Try
 
             'Bind Grantee Subreport
             Me.subGrantees.Report = New rptSubParty
@@ -149,7 +152,7 @@ Public Class rptIndexByReceptionLglSize
         End If
 
         'Add Bookmarks
-        Me.Detail1.AddBookmark("Doc #" & drDocs.Item("DocNumber"))
+        If drDocs IsNot Nothing Then Me.Detail1.AddBookmark("Doc #" & drDocs.Item("DocNumber"))
 
     End Sub
 
