@@ -62,6 +62,7 @@ Public Class rptMortgageRegistrationDetail
         dtDocs.Columns.Add("HeritageTax")
 
         con.ConnectionString = DBConStr
+        Try
         con.Open()
         cmd.Connection = con
         cmdLegals.Connection = con
@@ -164,6 +165,7 @@ Public Class rptMortgageRegistrationDetail
         DataSource = ds
         DataMember = "Documents"
 
+        Finally
         'Clean up and close.
         da.Dispose()
         cmd.Dispose()
@@ -171,6 +173,7 @@ Public Class rptMortgageRegistrationDetail
         cmd2.Dispose()
         con.Close()
         con.Dispose()
+        End Try
     End Sub
 
 
