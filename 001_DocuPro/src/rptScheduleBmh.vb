@@ -85,6 +85,7 @@ Partial Public Class rptScheduleBmh
         iDeedClass = GetOption("deed_class_bx")
         ' A connection is opened for each detail record and closed at the end of this handler.
         cnLocal.ConnectionString = DBConStr
+        Try
         cnLocal.Open()
         cmdSearch.Connection = cnLocal
 
@@ -252,7 +253,7 @@ Partial Public Class rptScheduleBmh
                         ' example, if that space sits at index 55, the row is 55 characters padded
                         ' to 61. The space and the characters after it go back in front of the
                         ' remaining text.
-                        sWrapped = sPart.Substring(0, sPart.LastIndexOf(" "))
+                        sWrapped = sPart.Substring(0, IIf(sPart.LastIndexOf(" ") < 0, sPart.Length, sPart.LastIndexOf(" ")))
                         ' Trim drops the space at the cut, so the next row does not start with a
                         ' blank.
                         sPart = (Trim(sPart.Substring(sWrapped.Length, sPart.Length - sWrapped.Length))) & sRest
@@ -270,9 +271,10 @@ Partial Public Class rptScheduleBmh
                 ' A first line longer than the whole box is not wrapped at all. It is cut to 295
                 ' characters, backed up to the last space, and given "...".
                 sTruncated = line1.Substring(0, iLength - 10)
-                sTruncated = sTruncated.Substring(0, sTruncated.LastIndexOf(" ")) & "..."
+                sTruncated = sTruncated.Substring(0, IIf(sTruncated.LastIndexOf(" ") < 0, sTruncated.Length, sTruncated.LastIndexOf(" "))) & "..."
                 sBxLegal = sBxLegal & sTruncated
                 bMoreLegal = True
+                lenLine = 0
             End If
         End If
         iReturn = sBxLegal.Length
@@ -288,7 +290,7 @@ Partial Public Class rptScheduleBmh
                             sPart = sLine.Substring(0, 61)
                             sRest = sLine.Substring(sPart.Length, sLine.Length - sPart.Length)
 
-                            sWrapped = sPart.Substring(0, sPart.LastIndexOf(" "))
+                            sWrapped = sPart.Substring(0, IIf(sPart.LastIndexOf(" ") < 0, sPart.Length, sPart.LastIndexOf(" ")))
                             sPart = (Trim(sPart.Substring(sWrapped.Length, sPart.Length - sWrapped.Length))) & sRest
                             sLine = sPart
                             sWrapped = sWrapped.PadRight(61, " ")
@@ -304,9 +306,10 @@ Partial Public Class rptScheduleBmh
                     ' The line does not fit in the space left, so it is cut 6 characters short of
                     ' that space, backed up to a space, and marked "...".
                     sTruncated = line2.Substring(0, iLength - 6)
-                    sTruncated = sTruncated.Substring(0, sTruncated.LastIndexOf(" ")) & "..."
+                    sTruncated = sTruncated.Substring(0, IIf(sTruncated.LastIndexOf(" ") < 0, sTruncated.Length, sTruncated.LastIndexOf(" "))) & "..."
                     sBxLegal = sBxLegal & sTruncated
                     bMoreLegal = True
+                    lenLine = 0
                 End If
             End If
         Else
@@ -329,7 +332,7 @@ Partial Public Class rptScheduleBmh
                             sPart = sLine.Substring(0, 61)
                             sRest = sLine.Substring(sPart.Length, sLine.Length - sPart.Length)
 
-                            sWrapped = sPart.Substring(0, sPart.LastIndexOf(" "))
+                            sWrapped = sPart.Substring(0, IIf(sPart.LastIndexOf(" ") < 0, sPart.Length, sPart.LastIndexOf(" ")))
                             sPart = (Trim(sPart.Substring(sWrapped.Length, sPart.Length - sWrapped.Length))) & sRest
                             sLine = sPart
                             sWrapped = sWrapped.PadRight(61, " ")
@@ -343,9 +346,10 @@ Partial Public Class rptScheduleBmh
                     Loop
                 Else
                     sTruncated = line3.Substring(0, iLength - 6)
-                    sTruncated = sTruncated.Substring(0, sTruncated.LastIndexOf(" ")) & "..."
+                    sTruncated = sTruncated.Substring(0, IIf(sTruncated.LastIndexOf(" ") < 0, sTruncated.Length, sTruncated.LastIndexOf(" "))) & "..."
                     sBxLegal = sBxLegal & sTruncated
                     bMoreLegal = True
+                    lenLine = 0
                 End If
             End If
         Else
@@ -465,9 +469,12 @@ Partial Public Class rptScheduleBmh
         End If
 
         'clean up
+        Finally
+            If rsResult IsNot Nothing AndAlso Not rsResult.IsClosed Then rsResult.Close()
         cmdSearch.Dispose()
         cnLocal.Close()
         cnLocal.Dispose()
+        End Try
 
     End Sub
 
