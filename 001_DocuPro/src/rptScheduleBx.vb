@@ -57,6 +57,7 @@ Partial Public Class rptScheduleBx
         Dim iDocID As Integer = Val(txtDocID.Text)
         Dim iBXDefPref As Integer = GetOption("deed_class_bx")
 
+        Try
         cnn.ConnectionString = DBConStr
         cnn.Open()
         cmd.Connection = cnn
@@ -256,7 +257,7 @@ Partial Public Class rptScheduleBx
                         ' Each row breaks at the last space within its first 61 characters. The
                         ' cut word is trimmed and carried to the front of the remainder, and the
                         ' row is padded to 61 so the next row starts aligned.
-                        temp = temp1.Substring(0, temp1.LastIndexOf(" "))
+                        temp = temp1.Substring(0, IIf(temp1.LastIndexOf(" ") < 0, temp1.Length, temp1.LastIndexOf(" ")))
                         temp1 = Trim(temp1.Substring(temp.Length, temp1.Length - temp.Length)) & temp2
                         sLegalT = temp1 'chop off the beginning
                         temp = temp.PadRight(61, " ")
@@ -270,10 +271,11 @@ Partial Public Class rptScheduleBx
             Else
                 'delete last chars, add elipses
                 Dim suba As String = line1.Substring(0, spaceAvailable - 6) 'this should leave at least 3 open spaces for elipses
-                temp = suba.Substring(0, suba.LastIndexOf(" ")) & "..."
+                temp = suba.Substring(0, IIf(suba.LastIndexOf(" ") < 0, suba.Length, suba.LastIndexOf(" "))) & "..."
                 Legals += temp
                 ' The legal was shortened, so the overflow notice must be shown.
                 bDoneWithChild = True
+                strToAdd = 0
             End If
 
         End If
@@ -282,7 +284,7 @@ Partial Public Class rptScheduleBx
         spaceAvailable = (305 - CutLine) '305 characters hold 5 lines of 61 - find out how much room is left
 
         ' A legal is started only if at least one full 61-character row is free. When there is no
-        ' room and a third legal exists, it is dropped and the notice is flagged.
+        ' room and a further legal exists, it is dropped and the notice is flagged.
         If (spaceAvailable >= 61) Then
             If Not String.IsNullOrEmpty(line2) Then
                 strToAdd = line2.Length
@@ -293,7 +295,7 @@ Partial Public Class rptScheduleBx
                         If sLegalT.Length >= 61 Then
                             temp1 = sLegalT.Substring(0, 61)
                             temp2 = sLegalT.Substring(temp1.Length, sLegalT.Length - temp1.Length)
-                            temp = temp1.Substring(0, temp1.LastIndexOf(" "))
+                            temp = temp1.Substring(0, IIf(temp1.LastIndexOf(" ") < 0, temp1.Length, temp1.LastIndexOf(" ")))
                             temp1 = Trim(temp1.Substring(temp.Length, temp1.Length - temp.Length)) & temp2
                             sLegalT = temp1 'chop off the beginning
                             temp = temp.PadRight(61, " ")
@@ -306,13 +308,14 @@ Partial Public Class rptScheduleBx
                     End While
                 Else
                     Dim suba As String = line2.Substring(0, spaceAvailable - 6)
-                    temp = suba.Substring(0, suba.LastIndexOf(" ")) & "..."
+                    temp = suba.Substring(0, IIf(suba.LastIndexOf(" ") < 0, suba.Length, suba.LastIndexOf(" "))) & "..."
                     Legals += temp
                     bDoneWithChild = True
+                    strToAdd = 0
                 End If
             End If
 
-        ElseIf Not String.IsNullOrEmpty(line3) Then
+        ElseIf Not String.IsNullOrEmpty(line2) OrElse Not String.IsNullOrEmpty(line3) Then
             bDoneWithChild = True
         End If
 
@@ -332,7 +335,7 @@ Partial Public Class rptScheduleBx
                         If sLegalT.Length >= 61 Then
                             temp1 = sLegalT.Substring(0, 61)
                             temp2 = sLegalT.Substring(temp1.Length, sLegalT.Length - temp1.Length)
-                            temp = temp1.Substring(0, temp1.LastIndexOf(" "))
+                            temp = temp1.Substring(0, IIf(temp1.LastIndexOf(" ") < 0, temp1.Length, temp1.LastIndexOf(" ")))
                             temp1 = Trim(temp1.Substring(temp.Length, temp1.Length - temp.Length)) & temp2
                             sLegalT = temp1 'chop off the beginning
                             temp = temp.PadRight(61, " ")
@@ -345,12 +348,15 @@ Partial Public Class rptScheduleBx
                     End While
                 Else
                     Dim suba As String = line3.Substring(0, spaceAvailable - 6)
-                    temp = suba.Substring(0, suba.LastIndexOf(" ")) & "..."
+                    temp = suba.Substring(0, IIf(suba.LastIndexOf(" ") < 0, suba.Length, suba.LastIndexOf(" "))) & "..."
                     Legals += temp
                     bDoneWithChild = True
+                    strToAdd = 0
                 End If
             End If
 
+        ElseIf Not String.IsNullOrEmpty(line3) Then
+            bDoneWithChild = True
         End If
 
         ' strToAdd holds only what the last wrapping loop could not place. Six characters are
@@ -457,10 +463,13 @@ Partial Public Class rptScheduleBx
         txtAssessorList.Text = svList
         If bMoreThanTwenty Then txtMoreAssessor.Text = "*** SEE DOCUMENT FOR MORE PARCEL NUMBERS ***" Else txtMoreAssessor.Text = ""
 
-        ' Both readers are already closed at this point, so the connection can be closed.
+        Finally
+        ' Any reader still open is closed before the connection is closed.
+        If rs IsNot Nothing AndAlso Not rs.IsClosed Then rs.Close()
         cmd.Dispose()
         cnn.Close()
         cnn.Dispose()
+        End Try
 
     End Sub
 
