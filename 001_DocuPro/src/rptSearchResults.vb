@@ -80,9 +80,11 @@ Public Class rptSearchResults
                         legalsOffset = 0
                     Else
                         subLegals.Visible = False
-                        ' Unless ShowLegals is set, legalsOffset keeps its default of 0.
+                        ' Hidden legals free their space whether or not ShowLegals is set.
                         legalsOffset = 1.5 / 12
                     End If
+                Else
+                    legalsOffset = 1.5 / 12
                 End If
 
                 If ShowRelated Then
@@ -214,6 +216,7 @@ Public Class rptSearchResults
         lblDate.Text = Format(Now, "Long Date") & " " & Format(Now, "Short Time")
         lblCriteria.Text = CriteriaString
         Label5.Text = sTitle
+        Label14.Visible = ShowConsideration
         Dim myRep As rptSubFNRLegals
         Dim myRepMetes As rptSubFNRLegalsMetes
         If noResults Then
