@@ -1203,6 +1203,7 @@ Public Class rptSearchResultsLglSize
         lblDateLgl.Text = Format(Now, "Long Date") & " " & Format(Now, "Short Time")
         lblCriteriaLgl.Text = CriteriaString
         Label5Lgl.Text = sTitle
+        Label11.Visible = ShowConsideration
 
         If noResults Then
             ' The header grows to 2 so the no-data message, placed at 1.5 and about 0.2 tall, fits
