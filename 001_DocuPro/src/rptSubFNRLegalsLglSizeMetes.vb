@@ -54,7 +54,7 @@ Public Class rptSubFNRLegalsLglSizeMetes
             ' Advanced once per formatted row so the next Format call reads the next record.
             mRow = mRow + 1
 
-            If MyRow("Notes") = "" Then
+            If MyRow("Notes") & "" = "" Then
                 Me.lblNotes.Visible = False
                 Me.txtNotes.Visible = False
             Else
