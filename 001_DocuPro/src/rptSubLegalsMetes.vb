@@ -60,14 +60,14 @@ Public Class rptSubLegalsMetes
           lblNotes.Visible = False
           txtNotes.Visible = False
         End If
+      End If
 
-        If drLegals("Legal") & "" <> "" Then
-          lblLegal.Visible = True
-          txtLegal.Visible = True
-        Else
-          txtLegal.Visible = False
-          lblLegal.Visible = False
-        End If
+      If drLegals("Legal") & "" <> "" Then
+        lblLegal.Visible = True
+        txtLegal.Visible = True
+      Else
+        txtLegal.Visible = False
+        lblLegal.Visible = False
       End If
 
       mRow = mRow + 1
