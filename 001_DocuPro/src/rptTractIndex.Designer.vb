@@ -679,7 +679,7 @@ Partial Public Class rptTractIndex
         'txtCust2
         '
         Me.txtCust2.CanShrink = True
-        Me.txtCust2.DistinctField = "custom2"
+        Me.txtCust2.DataField = "custom2"
         Me.txtCust2.Height = 0.1875!
         Me.txtCust2.Left = 6.8125!
         Me.txtCust2.Name = "txtCust2"
