@@ -90,6 +90,7 @@ Public Class rptTractIndex
             ' Do the related snub report if needed 
             If ShowRelated Then
                 Conn.ConnectionString = DBConStr
+                Try
                 Conn.Open()
 
                 Cmd.Connection = Conn
@@ -104,7 +105,7 @@ Public Class rptTractIndex
                                                & "SELECT RelatedDocs.DocID, Documents.DocNumber, DocInstruments.Book, DocInstruments.Page, Instruments.Name AS InstrumentName, PrimaryID " _
                                                    & "FROM RelatedDocs INNER JOIN Documents ON RelatedDocs.RelatedDocID = Documents.DocID LEFT JOIN " _
                                                                        & "DocInstruments ON Documents.DocID = DocInstruments.DocID AND " _
-                                                                       & "DocInstruments.IsPrimary = <TRUE /> INNER JOIN " _
+                                                                       & "DocInstruments.IsPrimary = <TRUE /> LEFT JOIN " _
                                                                        & "Instruments ON DocInstruments.InstrumentID = Instruments.InstrumentID " _
                                                    & "WHERE RelatedDocs.DocID = " & DocID _
                                                & " ORDER BY PrimaryID"
@@ -126,7 +127,7 @@ Public Class rptTractIndex
                                         & "FROM RelatedDocs INNER JOIN " _
                                         & "Documents ON RelatedDocs.DocID = Documents.DocID LEFT JOIN " _
                                         & "DocInstruments ON Documents.DocID = DocInstruments.DocID AND " _
-                                                          & "DocInstruments.IsPrimary = <TRUE /> INNER JOIN " _
+                                                          & "DocInstruments.IsPrimary = <TRUE /> LEFT JOIN " _
                                         & "Instruments ON DocInstruments.InstrumentID = Instruments.InstrumentID " _
                                         & "WHERE RelatedDocs.RelatedDocID IN (" & DocID & ") ORDER BY PrimaryID"
 
@@ -139,10 +140,12 @@ Public Class rptTractIndex
                     subRelateFrom.Visible = False
                 End If
 
+                Finally
                 Cmd.Dispose()
                 Conn.Close()
 
                 Conn.Close()
+                End Try
                 ' Report is only assigned in ReportStart when ShowRelated is set, which is the
                 ' only way this block runs. Each row replaces the data of the same two subreport
                 ' instances.
