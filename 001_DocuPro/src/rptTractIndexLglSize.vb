@@ -53,6 +53,7 @@ Public Class rptTractIndexLglSize
             End If
             If ShowRelated Then
                 conn.ConnectionString = DBConStr
+                Try
                 conn.Open()
                 cmd.Connection = conn
 
@@ -70,7 +71,7 @@ Public Class rptTractIndexLglSize
                 "INNER JOIN Documents ON RelatedDocs.RelatedDocID = Documents.DocID " &
                 "LEFT JOIN DocInstruments ON Documents.DocID = DocInstruments.DocID " &
                 "AND DocInstruments.IsPrimary = <TRUE /> " &
-                "INNER JOIN Instruments ON DocInstruments.InstrumentID = Instruments.InstrumentID WHERE " &
+                "LEFT JOIN Instruments ON DocInstruments.InstrumentID = Instruments.InstrumentID WHERE " &
                 "RelatedDocs.DocID = " & DocID & " ORDER BY PrimaryID"
 
                 cmd.CommandText = SQLCompat(SQL)
@@ -87,7 +88,7 @@ Public Class rptTractIndexLglSize
                 "DocInstruments.Page, Instruments.Name as InstrumentName, PrimaryID FROM RelatedDocs " &
                 "INNER JOIN Documents ON RelatedDocs.DocID = Documents.DocID " &
                 "LEFT JOIN DocInstruments ON Documents.DocID = DocInstruments.DocID " &
-                "AND DocInstruments.IsPrimary = <TRUE /> INNER JOIN Instruments ON " &
+                "AND DocInstruments.IsPrimary = <TRUE /> LEFT JOIN Instruments ON " &
                 "DocInstruments.InstrumentID = Instruments.InstrumentID " &
                 "WHERE RelatedDocs.RelatedDocID IN (" & DocID & ") " &
                 "ORDER BY PrimaryID"
@@ -99,9 +100,11 @@ Public Class rptTractIndexLglSize
                 Else
                     subRelateFrom.Visible = False
                 End If
+                Finally
                 cmd.Dispose()
                 conn.Close()
                 conn.Close()
+                End Try
                 ' Report is only set in ReportStart when ShowRelated is true, which is the same
                 ' condition that guards this block.
                 subRelateTo.Report.DataSource = dtRelatedTo
