@@ -60,6 +60,7 @@ Public Class rptWorkFlow
         dtReport.Columns.Add("UserName")
 
         DBConnection.ConnectionString = modMain.DBConStr
+        Try
         DBConnection.Open()
 
         DBCommand.Connection = DBConnection
@@ -161,7 +162,9 @@ Public Class rptWorkFlow
 
             nAmount = Val(DBReader.Item("Total") & "")
 
-            dr.Item(sCol) += nAmount
+            If dtReport.Columns.Contains(sCol) Then
+                dr.Item(sCol) += nAmount
+            End If
 
 
         Loop
@@ -201,29 +204,29 @@ Public Class rptWorkFlow
 
 
                 Case sTask1
-                    If sTask = "All Tasks" Or sTask = sTask1 Then
+                    If sTask = "" Or sTask = "All Tasks" Or sTask = sTask1 Then
                         iTask1 += Val(DBReader.Item("Total") & "")
                     End If
 
 
                 Case sTask2
-                    If sTask = "All Tasks" Or sTask = sTask2 Then
+                    If sTask = "" Or sTask = "All Tasks" Or sTask = sTask2 Then
                         iTask2 += Val(DBReader.Item("Total") & "")
                     End If
 
 
                 Case sTask3
-                    If sTask = "All Tasks" Or sTask = sTask3 Then
+                    If sTask = "" Or sTask = "All Tasks" Or sTask = sTask3 Then
                         iTask3 += Val(DBReader.Item("Total") & "")
                     End If
 
                 Case sTask4
-                    If sTask = "All Tasks" Or sTask = sTask4 Then
+                    If sTask = "" Or sTask = "All Tasks" Or sTask = sTask4 Then
                         iTask4 += Val(DBReader.Item("Total") & "")
                     End If
 
                 Case sTask5
-                    If sTask = "All Tasks" Or sTask = sTask5 Then
+                    If sTask = "" Or sTask = "All Tasks" Or sTask = sTask5 Then
                         iTask5 += Val(DBReader.Item("Total") & "")
                     End If
 
@@ -232,12 +235,14 @@ Public Class rptWorkFlow
 
         Loop
 
-        DBReader.Close()
-        da.Dispose()
-        DBCommand.Dispose()
-        DBCommand2.Dispose()
-        DBConnection.Close()
-        DBConnection.Dispose()
+        Finally
+            If DBReader IsNot Nothing Then DBReader.Close()
+            da.Dispose()
+            DBCommand.Dispose()
+            DBCommand2.Dispose()
+            DBConnection.Close()
+            DBConnection.Dispose()
+        End Try
 
     End Sub
 
