@@ -550,7 +550,7 @@ Partial Public Class rptePackageFeesAndTaxes
         Me.txtTotalDeedTax.OutputFormat = resources.GetString("txtTotalDeedTax.OutputFormat")
         Me.txtTotalDeedTax.Style = "font-family: Tahoma; font-size: 8.25pt; text-align: right"
         Me.txtTotalDeedTax.SummaryGroup = "GroupHeader2"
-        Me.txtTotalDeedTax.SummaryType = DataDynamics.ActiveReports.SummaryType.PageTotal
+        Me.txtTotalDeedTax.SummaryType = DataDynamics.ActiveReports.SummaryType.SubTotal
         Me.txtTotalDeedTax.Text = Nothing
         Me.txtTotalDeedTax.Top = 0!
         Me.txtTotalDeedTax.Width = 0.6461654!
@@ -564,7 +564,7 @@ Partial Public Class rptePackageFeesAndTaxes
         Me.txtTotalMortgageTax.OutputFormat = resources.GetString("txtTotalMortgageTax.OutputFormat")
         Me.txtTotalMortgageTax.Style = "font-family: Tahoma; font-size: 8.25pt; text-align: right"
         Me.txtTotalMortgageTax.SummaryGroup = "GroupHeader2"
-        Me.txtTotalMortgageTax.SummaryType = DataDynamics.ActiveReports.SummaryType.PageTotal
+        Me.txtTotalMortgageTax.SummaryType = DataDynamics.ActiveReports.SummaryType.SubTotal
         Me.txtTotalMortgageTax.Text = Nothing
         Me.txtTotalMortgageTax.Top = 0!
         Me.txtTotalMortgageTax.Width = 0.6230001!
@@ -578,7 +578,7 @@ Partial Public Class rptePackageFeesAndTaxes
         Me.txtTotalRecordingFees.OutputFormat = resources.GetString("txtTotalRecordingFees.OutputFormat")
         Me.txtTotalRecordingFees.Style = "font-family: Tahoma; font-size: 8.25pt; text-align: right"
         Me.txtTotalRecordingFees.SummaryGroup = "GroupHeader2"
-        Me.txtTotalRecordingFees.SummaryType = DataDynamics.ActiveReports.SummaryType.PageTotal
+        Me.txtTotalRecordingFees.SummaryType = DataDynamics.ActiveReports.SummaryType.SubTotal
         Me.txtTotalRecordingFees.Text = Nothing
         Me.txtTotalRecordingFees.Top = 0!
         Me.txtTotalRecordingFees.Width = 0.72925!
@@ -605,7 +605,7 @@ Partial Public Class rptePackageFeesAndTaxes
         Me.txtTotalTrustTax.OutputFormat = resources.GetString("txtTotalTrustTax.OutputFormat")
         Me.txtTotalTrustTax.Style = "font-family: Tahoma; font-size: 8.25pt; text-align: right"
         Me.txtTotalTrustTax.SummaryGroup = "GroupHeader2"
-        Me.txtTotalTrustTax.SummaryType = DataDynamics.ActiveReports.SummaryType.PageTotal
+        Me.txtTotalTrustTax.SummaryType = DataDynamics.ActiveReports.SummaryType.SubTotal
         Me.txtTotalTrustTax.Text = Nothing
         Me.txtTotalTrustTax.Top = 0!
         Me.txtTotalTrustTax.Width = 0.6249995!
