@@ -177,7 +177,7 @@ Namespace Global.System.Data.OleDb
 
         Public Overrides ReadOnly Property IsClosed As Boolean
             Get
-                Return _inner.IsClosed
+                Return _inner Is Nothing OrElse _inner.IsClosed
             End Get
         End Property
 
