@@ -86,6 +86,21 @@ Public Class DocumentTests
     End Sub
 
     <Fact>
+    Public Sub ADocumentWhoseDepartmentIsGoneStillOpens()
+        Prepare()
+        Dim id = AddDocument("2024-0002", #1/5/2024#)
+        TestDatabase.Scalar("UPDATE Documents SET DepartmentID = 9 WHERE DocID = ?", id)
+        Dim f As New frmDocument
+        f.OpenDoc(id)
+        f.Show()
+        Try
+            Assert.Equal("2024-0002", f.txtDocID.Text)
+        Finally
+            Discard(f)
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub TheGovernmentLotDisplayShowsTheLotsOfTheSectionBeingKeyed()
         Dim f = NewDocument(Prepare())
         TestDatabase.Scalar("INSERT INTO TRS (Township, Range, Section) VALUES ('139', '80', '12')")
