@@ -103,6 +103,28 @@ Public Class ReceiptTests
         rec.Close()
     End Sub
 
+    ' A document date typed on the item is stored as the new document's date.
+    <Fact>
+    Public Sub TheDocumentDateOfAnItemIsStoredWithItsDocument()
+        TestDatabase.Connect()
+        AddInstruments()
+        TestDatabase.Scalar("INSERT INTO FeeInputs (Name, Type, Code, InternalType, MaxLength, SortOrder) VALUES ('Document Date', 'd', '', 'docdate', 10, 2)")
+        Dim rec = NewReceipt()
+        rec.cboInstrumentType.SelectedIndex = rec.cboInstrumentType.FindStringExact("Warranty Deed")
+        Answer(Sub(d)
+                   d.Controls.Find("inp1", True)(0).Text = "3"
+                   d.Controls.Find("inp2", True)(0).Text = New Date(2025, 3, 4).ToShortDateString
+                   DirectCast(d, frmReceiptDetail).btnOK.PerformClick()
+               End Sub)
+        rec.btnAddInstrument.PerformClick()
+        PayCash(rec, "16")
+        rec.chkPrintReceipt.Checked = False
+        rec.chkPrintLabels.Checked = False
+        Assert.True(rec.ProcessReceipt())
+        Assert.Equal(New Date(2025, 3, 4), CDate(TestDatabase.Scalar("SELECT DocumentDate FROM Documents WHERE ReceiptID = ?", rec.iReceiptID)))
+        rec.Close()
+    End Sub
+
     ' A customer on file has its credit checked when the receipt is saved.
     <Fact>
     Public Sub AReceiptForACustomerOnFileSaves()
@@ -179,6 +201,34 @@ Public Class ReceiptTests
         Assert.Equal("Suspended", TestDatabase.Scalar("SELECT Type FROM Receipts WHERE ReceiptNumber = '500'"))
         Assert.Equal("501", modMain.GetOption("next_receipt_tracking_number"))
         Assert.Equal("", modMain.GetOption("next_receipt_number"))
+    End Sub
+
+    ' Without tracking numbers, suspended receipts all carry the "<-auto->" number; suspending the
+    ' older one again keeps its document and inputs on it and leaves the newer one's alone.
+    <Fact>
+    Public Sub ASuspendedReceiptSuspendedAgainKeepsItsOwnDocument()
+        TestDatabase.Connect()
+        AddInstruments()
+        Dim ids As New List(Of Integer)
+        For Each pages In {"3", "2"}
+            Dim rec = NewReceipt()
+            AddItem(rec, pages)
+            rec.chkPrintReceipt.Checked = False
+            rec.btnSuspend.PerformClick()
+            ids.Add(rec.iReceiptID)
+        Next
+
+        Dim older As New frmReceipt
+        older.OpenReceipt(ids(0))
+        older.Show()
+        older.ChangeReceipt()
+        older.chkPrintReceipt.Checked = False
+        older.btnSuspend.PerformClick()
+
+        For Each id In ids
+            Assert.Equal(1L, CLng(TestDatabase.Scalar("SELECT COUNT(*) FROM Documents WHERE ReceiptID = ?", id)))
+            Assert.Equal(1L, CLng(TestDatabase.Scalar("SELECT COUNT(*) FROM ReceiptInputs WHERE ReceiptItemID IN (SELECT ReceiptItemID FROM ReceiptItems WHERE ReceiptID = ?)", id)))
+        Next
     End Sub
 
     <Fact>
