@@ -139,4 +139,18 @@ Public Class StateReportTests
         f.Close()
     End Sub
 
+    <Fact>
+    Public Sub ThePT55ExportOfAMonthLeavesTheFirstMidnightOfTheNextToThatMonth()
+        TestDatabase.Connect()
+        Seed()
+        Dim folder = IO.Path.Combine(IO.Path.GetTempPath(), "docupro-pt55-" & Guid.NewGuid.ToString("N"))
+        modMain.SetOption(DocuProResourcePath, folder)
+        TestDatabase.Scalar("UPDATE Documents SET RecordDateTime = ? WHERE DocNumber = '1001'", New Date(2025, 7, 1))
+        modMain.ExportPT55(6, 2025)
+        modMain.ExportPT55(7, 2025)
+        Dim rows = Function(month As String) IO.File.ReadAllLines(IO.Directory.GetFiles(IO.Path.Combine(folder, "PT55"), "*" & month & ".csv").Single())
+        Assert.DoesNotContain(rows("June 2025"), Function(r) r.EndsWith("""1001"""))
+        Assert.Contains(rows("July 2025"), Function(r) r.EndsWith("""1001"""))
+    End Sub
+
 End Class
