@@ -47,4 +47,17 @@ Public Class OptionsTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub AStoredDepartmentThatNoLongerExistsLeavesTheOtherOptionsLoaded()
+        TestDatabase.Connect()
+        modMain.SetOption(Tyler.BirthAndDeath.Options.Keys.Department, "99")
+        modMain.SetOption(CSA.Titles.Options.Keys.RecordedTitleDepartment, "1")
+        NewMain()
+        Using f As New frmOptions
+            f.Show()
+            Assert.Equal("", f.BirthDeathDepartmentComboBox.Text)
+            Assert.Equal("Recording", f.TitlesTitleDepartmentCombo.Text)
+        End Using
+    End Sub
+
 End Class
