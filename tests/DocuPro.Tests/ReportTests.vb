@@ -23,6 +23,18 @@ Public Class ReportTests
         preview.Close()
     End Sub
 
+    <Fact>
+    Public Sub TheItemDetailTotalsEachInstrumentAndTheWholeReport()
+        TestDatabase.Connect()
+        Seed()
+        Dim preview = New frmFeeAndReceptionReport_II With {.ReportKind = 2}.ShowReport()
+        Dim text = Texts(preview)
+        Assert.Equal("$25.00", text(text.IndexOf("Total fees for Mortgage:") + 1))
+        Assert.Equal("$20.00", text(text.IndexOf("Total fees for Warranty Deed:") + 1))
+        Assert.Equal("$45.00", text(text.IndexOf("Grand Total:") - 1))
+        preview.Close()
+    End Sub
+
     ''' <summary>A printer that keeps the job's paper and each page as a picture in points (72 dpi), as Mono's printer draws.</summary>
     Private Class PageRecorder
         Inherits Drawing.Printing.PrintController

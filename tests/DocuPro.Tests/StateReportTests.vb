@@ -101,6 +101,21 @@ Public Class StateReportTests
     End Sub
 
     <Fact>
+    Public Sub ScheduleBmhWrapsALegalWithNoSpaceInARow()
+        TestDatabase.Connect()
+        Seed()
+        TestDatabase.Scalar("INSERT INTO DocClasses (DocID, ClassID) VALUES (?, 2)", DocId("1002"))
+        modMain.SetOption("deed_class_schedulebmh", "2")
+        modMain.SetOption("bxLegalFormat", "[legal]")
+        TestDatabase.Scalar("UPDATE Legals SET Legal = ? WHERE DocID = ?", New String("X"c, 70), DocId("1002"))
+        Dim f As New frmBxReport
+        f.cboSchedule.SelectedIndex = 1
+        Dim text = Texts(f.ShowReport())
+        Assert.True(text.Any(Function(t) t.Contains(New String("X"c, 61))))
+        f.LastPreview.Close()
+    End Sub
+
+    <Fact>
     Public Sub MortgageRegistrationShowsTheIndebtednessAndRegistrationFee()
         TestDatabase.Connect()
         Seed()
