@@ -107,6 +107,21 @@ Public Class ReportTests
     End Sub
 
     <Fact>
+    Public Sub DocumentStatisticsCountTheImagesOnceForADocumentOfTwoInstruments()
+        TestDatabase.Connect()
+        Seed()
+        Dim d1 = CInt(TestDatabase.Scalar("SELECT DocID FROM Documents WHERE DocNumber = '1001'"))
+        Insert("INSERT INTO DocInstruments (DocID, InstrumentID, IsPrimary, Book, Page) VALUES (?, ?, 0, '', '')", d1, CInt(TestDatabase.Scalar("SELECT InstrumentID FROM Instruments WHERE Code = 'MTG'")))
+        Insert("INSERT INTO Images (DocID, PageNumber, ImageTypeID) VALUES (?, 1, 1)", d1)
+        Insert("INSERT INTO Images (DocID, PageNumber, ImageTypeID) VALUES (?, 2, 1)", d1)
+        Dim preview = New DocumentStatisticsReportForm().ShowReport()
+        Dim text = Texts(preview)
+        ' The totals of documents and of images.
+        Assert.Equal({"2", "2"}, text.Skip(text.IndexOf("Totals:") + 1).Take(2))
+        preview.Close()
+    End Sub
+
+    <Fact>
     Public Sub TheInstrumentListShowsTheInstrumentsWithTheirBookTypes()
         TestDatabase.Connect()
         Seed()
@@ -130,6 +145,21 @@ Public Class ReportTests
         Dim text = Texts(preview)
         ' The user's counts under Created, Scanned, Indexed, Validated and Returned.
         Assert.Equal({"1", "0", "0", "2", "0"}, text.Skip(text.IndexOf("docupro") + 1).Take(5))
+        preview.Close()
+    End Sub
+
+    <Fact>
+    Public Sub WorkflowStatisticsLeaveOutATaskWithoutAReportColumn()
+        TestDatabase.Connect()
+        ' A task the office added without a report sort, logged beside Validated.
+        Insert("INSERT INTO WorkflowTasks (TaskID, TaskKey, TaskName, Type, ReportSort) VALUES (8, 8, 'Archived', 1, NULL)")
+        For Each task In {4, 8}
+            Insert("INSERT INTO EventLog (Title, UserID, EventDateTime, ItemType, ItemID, WorkflowTaskID) VALUES ('Workflow', 1, ?, 2, 1, ?)", Now, task)
+        Next
+        Dim preview = New frmWorkFlowReport().ShowReport()
+        Dim text = Texts(preview)
+        Assert.Equal({"0", "0", "0", "1", "0"}, text.Skip(text.IndexOf("docupro") + 1).Take(5))
+        Assert.DoesNotContain("Archived", text)
         preview.Close()
     End Sub
 

@@ -86,6 +86,22 @@ Public Class StateReportTests
     End Sub
 
     <Fact>
+    Public Sub TheLegalSizeSearchReportShowsMetesLegalsWithoutNotes()
+        TestDatabase.Connect()
+        Seed()
+        modMain.SetOption("use_metes", "yes")
+        Dim colDocs As New Collection
+        colDocs.Add(DocId("1001"))
+        Dim f As New frmSearchResultsReport With {.colDocs = colDocs}
+        f.Show()
+        f.chkLegalSize.Checked = True
+        Dim text = Texts(f.ShowReport())
+        Assert.Contains("LOT 7 BLOCK 3", text)
+        f.LastPreview.Close()
+        f.Close()
+    End Sub
+
+    <Fact>
     Public Sub ScheduleBmhListsTheDocumentsOfItsDeedClass()
         TestDatabase.Connect()
         Seed()
