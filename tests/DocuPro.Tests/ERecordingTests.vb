@@ -122,6 +122,23 @@ Public Class ERecordingTests
     End Sub
 
     <Fact>
+    Public Sub ClosingTheReviewBeforeItHasLoadedChecksThePackageIn()
+        Prepare()
+        Dim id = AddPackage("P-6", ReviewQueue)
+        Dim package = Repository.Packages.GetSinglePackageForViewing(id, New PRIA_Conversion.ConversionController)
+        Dim form As New frmeRecordingPackageReview(package)
+        Repository.Checkouts.CheckOut(package)
+        form.Show()
+        form.Close()
+
+        Assert.True(form.IsDisposed)
+        Assert.True(CBool(TestDatabase.Scalar("SELECT CheckedIn FROM ePackageCheckouts WHERE ePackageID = ?", id)))
+        ' The load still finishes on the closed window.
+        WaitFor(Function() Field(form, "_packageBinding") IsNot Nothing)
+        Application.DoEvents()
+    End Sub
+
+    <Fact>
     Public Sub ViewDetailsListsThePackagesHistory()
         Prepare()
         Dim id = AddPackage("P-8", ReviewQueue)
