@@ -231,6 +231,20 @@ Public Class TorrensTests
         End Using
     End Sub
 
+    ' A stored certificate opens locked; closed without a change, it asks nothing and closes.
+    <Fact>
+    Public Sub AStoredCertificateOpenedAndClosedUnchangedClosesWithoutAskingToSave()
+        TestDatabase.Connect()
+        Dim stored As New TorrensCertificate With {.Number = "101", .Owner = "JANE ROE", .CertificateDate = Today, .Status = CertificateStatus.Active}
+        AutoTorrensModule.Repository.Torrens.Save(stored)
+        Dim f As New frmTorrensCertificate
+        f.LoadTorrensCertificate(AutoTorrensModule.Repository.Torrens.GetById(stored.Id))
+        f.Show()
+        Application.DoEvents()
+        Assert.Empty(Dismissing(Sub() f.Close()))
+        Assert.True(f.IsDisposed)
+    End Sub
+
     <Fact>
     Public Sub TheTorrensPaneListsNoMoreCertificatesThanItsMaximum()
         TestDatabase.Connect()

@@ -222,6 +222,29 @@ Public Class ReportTests
         criteria.Dispose()
     End Sub
 
+    ' A document's image e-mailed before the sender's address is set (Tools > Email Settings): the
+    ' error is shown and the window is ready for another try.
+    <Fact>
+    Public Sub AnImageMailWithoutASenderAddressShowsTheErrorAndCanBeTriedAgain()
+        TestDatabase.Connect()
+        TestDatabase.Scalar("INSERT INTO Options (OptionKey, OptionValue, UserID) VALUES ('email_server', '127.0.0.1', 1)")
+        Dim image = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid.ToString & ".tif")
+        Using b As New Drawing.Bitmap(8, 8)
+            b.Save(image, Drawing.Imaging.ImageFormat.Tiff)
+        End Using
+        Using f As New frmEmailImage With {.DocumentNumber = "2024-0001"}
+            f.Images.Add(image)
+            f.Show()
+            f.txtTo.Text = "owner@example.com"
+            Dim shown = Dismissing(Sub()
+                                       f.btnSend.PerformClick()
+                                       WaitFor(Function() f.btnSend.Enabled)
+                                   End Sub)
+            Assert.Equal(Assert.ThrowsAny(Of ArgumentException)(Function() New Net.Mail.MailAddress("", "")).Message, shown)
+        End Using
+        IO.File.Delete(image)
+    End Sub
+
     ''' <summary>A tiny SMTP server: accepts every message and keeps its text.</summary>
     Private Shared Sub Serve(ByVal listener As TcpListener, ByVal mails As Concurrent.ConcurrentQueue(Of String))
         Try
