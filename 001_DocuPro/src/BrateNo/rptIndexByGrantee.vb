@@ -1052,7 +1052,7 @@ Public Class rptIndexByGrantee
             "? AND RelatedDocs.RelatedDocID <= 0 UNION SELECT RelatedDocs.DocID, Documents.DocNumber, " & _
             "DocInstruments.Book, DocInstruments.Page, Instruments.Name AS InstrumentName, PrimaryID " & _
             "FROM RelatedDocs INNER JOIN Documents ON RelatedDocs.RelatedDocID = Documents.DocID LEFT JOIN DocInstruments ON Documents.DocID = DocInstruments.DocID AND " & _
-            "DocInstruments.IsPrimary = <TRUE /> INNER JOIN Instruments ON DocInstruments.InstrumentID = Instruments.InstrumentID " & _
+            "DocInstruments.IsPrimary = <TRUE /> LEFT JOIN Instruments ON DocInstruments.InstrumentID = Instruments.InstrumentID " & _
             "WHERE RelatedDocs.DocID = ?"
             cmd.CommandText = SQLCompat(sSQL)
             cmd.Parameters.Clear()
@@ -1071,7 +1071,7 @@ Public Class rptIndexByGrantee
             "RIGHT('000000000000000000000000000000' + RelatedDocs.RelatedBook, 30) AS BookOrder, " & _
             "RIGHT('0000000000' + RelatedDocs.RelatedPage, 10) AS PageOrder " & _
             "FROM RelatedDocs INNER JOIN Documents ON RelatedDocs.DocID = Documents.DocID LEFT JOIN DocInstruments ON Documents.DocID = DocInstruments.DocID AND " & _
-            "DocInstruments.IsPrimary = <TRUE /> INNER JOIN Instruments ON DocInstruments.InstrumentID = Instruments.InstrumentID " & _
+            "DocInstruments.IsPrimary = <TRUE /> LEFT JOIN Instruments ON DocInstruments.InstrumentID = Instruments.InstrumentID " & _
             "WHERE RelatedDocs.RelatedDocID IN (?) " & _
             "ORDER BY Documents.RecordDateTime, DocOrder, RelatedDocOrder, BookOrder, PageOrder"
             cmd.CommandText = SQLCompat(sSQL)
