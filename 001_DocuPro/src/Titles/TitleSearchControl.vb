@@ -89,6 +89,7 @@ Public Class TitleSearchControl
     Public Sub StartSearch(Optional criteria As TitleCriteria = Nothing)
         If searcher.IsBusy Then Return
 
+        SearchButton.Enabled = False
         ClearResults()
         RaiseEvent SearchStarted()
 
@@ -111,7 +112,6 @@ Public Class TitleSearchControl
         End If
         TitleCriteria = criteria
 
-        SearchButton.Enabled = False
         searcher.RunWorkerAsync(criteria)
     End Sub
 
