@@ -1,4 +1,4 @@
-' The receipt's payments dialog (BrateNo/frmReceipt.vb btnPayments_Click): the customer, the return-to
+' The receipt's payments dialog (frmReceipt.Validation.vb btnPayments_Click): the customer, the return-to
 ' address, the payments (cash, check, charge, ... from PaymentTypes; "On Account" for a customer on
 ' file) and the change due. On OK it writes them into the owning frmReceipt: ciCustomer, ciReturnTo,
 ' dtPayments (an overpayment adds one negative change row, last) and dChange/sChangeType/sChangeRef.

@@ -1,6 +1,6 @@
 ' Stand-in for Telerik's WPF grid (RadGridView with its columns, column collection, item collection,
 ' filter descriptors and event data), written from the calls in DocuPro (SearchResults.xaml and its code,
-' DocumentSearch.xaml.vb, BrateNo/frmDocument.vb search-grid navigation). WPF does not run on Mono: these
+' DocumentSearch.xaml.vb, frmDocument.Instruments.vb search-grid navigation). WPF does not run on Mono: these
 ' only need to compile; the grid keeps its rows, columns and current row plainly.
 
 Imports System.Collections.ObjectModel
