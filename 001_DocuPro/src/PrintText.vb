@@ -1,5 +1,5 @@
 ' A short text printed as one page inside a box of PrintWidth x PrintHeight (hundredths of an inch)
-' at the given margins: the check endorsement on an Epson slip printer (modMain.5.vb SendValidationText).
+' at the given margins: the check endorsement on an Epson slip printer (modMain.ReceiptPrinting.vb SendValidationText).
 Imports System.Drawing.Printing
 
 Public Class PrintText

@@ -1,4 +1,4 @@
-' The receipt/validation printer of the cash drawer (modMain.5.vb PrintValidation, PopCashDrawer,
+' The receipt/validation printer of the cash drawer (modMain.ReceiptPrinting.vb PrintValidation, PopCashDrawer,
 ' SendValidationText): a print job is started, raw output and commands are collected, and Print
 ' sends the job to SpoolPrinter. A plain device: the text (control codes dropped) is printed as one
 ' page on that printer, or the machine's default printer when it is not installed; a drawer-open

@@ -1,4 +1,4 @@
-' The MULTI receipt item dialog (frmReceipt.vb AddMultiInstrument, frmReceipt.8.vb "Add Multi"):
+' The MULTI receipt item dialog (frmReceipt.vb AddMultiInstrument, frmReceipt.ToolbarHandlers.vb "Add Multi"):
 ' one item carrying the fees of several instruments of the department. The instruments checked
 ' give the fee lines and inputs in ReceiptItemDetail1; its DataContext is what the receipt reads
 ' back on OK.

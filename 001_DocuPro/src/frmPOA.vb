@@ -1,8 +1,8 @@
-' The pay-on-account window (modMain.4.vb NewPOA and NewRefund, modMain.3.vb OpenPOA, frmMain.7.vb
+' The pay-on-account window (modMain.NewDocuments.vb NewPOA and NewRefund, modMain.GeneralProcedures.vb OpenPOA, frmMain.AfterLogin.vb
 ' ChangeCashDrawer). A customer on file pays money onto the account: a Receipts row of Type 'POA'
 ' with one Transactions row per payment (TransactionType 'POA', POAReceiptID its own ReceiptID),
 ' the balance then paying off the customer's charges still owed, oldest first, as 'On Account'
-' rows of the same receipt that carry the charged item and POAReceiptID (what modMain.6.vb
+' rows of the same receipt that carry the charged item and POAReceiptID (what modMain.CustomerBalances.vb
 ' GetOpenPOAs, frmReceipt RelatedPOAStatus and ReceiptBuilder read back). NewRefund pays money
 ' back off the account: a Receipts row of Type 'ROA' whose 'ROA' rows draw on the open POAs.
 ' A saved POA opens read-only, to print or void.

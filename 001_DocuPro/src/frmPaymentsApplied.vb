@@ -1,4 +1,4 @@
-' The POA payments applied to a receipt's items (frmReceipt.7.vb linkDetails): dt holds the POA
+' The POA payments applied to a receipt's items (frmReceipt.DocumentHelpers.vb linkDetails): dt holds the POA
 ' transactions RelatedPOAStatus read (ReceiptNumber, ReceiptDateTime, Amount).
 Public Class frmPaymentsApplied
     Inherits DocuproFormTemplate

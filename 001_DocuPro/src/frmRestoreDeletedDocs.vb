@@ -1,5 +1,5 @@
 ' Tools ▸ Restore Deleted Documents (shown to the "docupro" administrator only): DeleteDocument
-' (modMain.10.vb) exports each document it deletes into its own folder under
+' (modMain.Types.vb) exports each document it deletes into its own folder under
 ' <resource_path>\DeletedDocs ("<yyyy-MM-dd Hmmss> <user> <DocID>"). Restoring imports that folder
 ' back (DocuPro.Export.Importer: the document, its index rows and its pages) and moves the folder
 ' into DeletedDocs\Restored so it is not offered again.

@@ -1,4 +1,4 @@
-' The reason asked for before a void (frmReceipt.6.vb VoidReceipt): the caller sets the prompt
+' The reason asked for before a void (frmReceipt.EditingCommands.vb VoidReceipt): the caller sets the prompt
 ' (Label1), the button text (btnVoid), the opening words of the reason (sVoidReason) and what is
 ' voided (sVoidType); OK is possible only once a reason is typed, and sResult is the whole reason.
 Public Class frmVoidReason

@@ -1,6 +1,6 @@
 ' Stand-in for the maker's DocuProSecUtil library (BrateNoSecUtil is the same library): Security.Decrypt
 ' decodes nothing and Security.GetHash hashes with the framework's MD5, written from the calls in DocuPro
-' (modMain.7.vb LicenseDaysRemaining/OverrideDaysRemaining, EmailCustomerStatementsForm.vb SMTP password).
+' (modMain.PT55Export.vb LicenseDaysRemaining/OverrideDaysRemaining, EmailCustomerStatementsForm.vb SMTP password).
 
 Namespace DocuProSecUtil
 

@@ -1,6 +1,6 @@
 ' Stand-in for the maker's ExpEval library: mcCalc.evaluate hands the expression on to NCalc (package
-' NCalcSync), written from the calls in DocuPro (frmReceipt.7.vb HasAutoFileNumber, Automation/Documents/
-' Document.vb getAutoFileNumber, LabelDefinition.vb ReplaceCalculatedFields, modMain.4.vb CalcFee).
+' NCalcSync), written from the calls in DocuPro (frmReceipt.DocumentHelpers.vb HasAutoFileNumber, Automation/Documents/
+' Document.vb getAutoFileNumber, LabelDefinition.vb ReplaceCalculatedFields, modMain.NewDocuments.vb CalcFee).
 
 Namespace ExpEval
 

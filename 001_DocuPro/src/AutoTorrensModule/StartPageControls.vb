@@ -1,7 +1,7 @@
 ' AutoTorrensModule start-page controls: TorrensTaskControl (the navigation pane's task links),
 ' TorrensGridControl (the certificate list with expandable memorials, on AGridControl's saved
 ' layouts) and TorrensSearchControl (the search bar), written from the calls in frmStartPage
-' (frmStartPage.12.vb, .14, .8 and the designer) and frmMain.7.
+' (frmStartPage.ModulePanes.vb, .TitleMenu.vb, .Navigation.vb and the designer) and frmMain.AfterLogin.vb.
 Imports AutoTorrensModule.Domain
 Imports AutoTorrensModule.Model.Data
 

@@ -1,4 +1,4 @@
-' A receipt layout file (*.dpr in <resource_path>\Receipts; modMain.5.vb GetReceiptList,
+' A receipt layout file (*.dpr in <resource_path>\Receipts; modMain.ReceiptPrinting.vb GetReceiptList,
 ' PrintReceipt, PrintTrackingReceipt, PrintPOA): XML of the form
 '   <ReceiptLayout DisplayName="Tracking Receipt" FontName="Courier New" FontSize="9">
 '     <Line>Receipt #[ReceiptNumber]</Line>

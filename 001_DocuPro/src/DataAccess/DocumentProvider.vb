@@ -1,5 +1,5 @@
 ' DataAccess.DocumentProvider: makes a Documents entity (ServerDataDC's Document) from a reader
-' over Documents rows, as DeleteDocument (modMain.10.vb) does to tell the notifier which document
+' over Documents rows, as DeleteDocument (modMain.Types.vb) does to tell the notifier which document
 ' it deleted. Each column that names a property of the entity sets it.
 Imports System.Data.Common
 

@@ -1,5 +1,5 @@
 ' DocuPro.Export.Exporter: writes documents to a folder, as Export Documents (frmExport), the
-' NDRIN export and DeleteDocument (modMain.10.vb, a copy of each deleted document under
+' NDRIN export and DeleteDocument (modMain.Types.vb, a copy of each deleted document under
 ' <resource_path>\DeletedDocs) do. Each document becomes "<DocNumber>.xml", a DataSet of its
 ' Documents row with its department and instrument names, and, as the Include* flags say, its
 ' parties, legals, related documents, extended field values and the rest of its index rows; each

@@ -1,7 +1,7 @@
 ' Run-time stand-in for ClickOnce's System.Deployment on Mono (which has none): the program is never
 ' network-deployed here, so IsNetworkDeployed is False, there is no CurrentDeployment, and the
-' ClickOnce branches (desktop shortcut, deployed version) are skipped (modMain.10.vb AddDesktopShortcut, frmMain.5.vb, frmAbout.vb,
-' frmDocument.5.vb). Put on MONO_PATH at run time only; never referenced by the build.
+' ClickOnce branches (desktop shortcut, deployed version) are skipped (modMain.Types.vb AddDesktopShortcut, frmMain.ToolbarEvents.vb, frmAbout.vb,
+' frmDocument.KeyboardShortcuts.vb). Put on MONO_PATH at run time only; never referenced by the build.
 
 <Assembly: System.Reflection.AssemblyVersion("4.0.0.0")>
 

@@ -1,6 +1,6 @@
 ' Run-time stand-in for WPF's PresentationCore on Mono (which has none): a plain, inert UIElement/Visual
 ' base for hosted WPF elements, the routed-event and brush types their fields and handlers name, and the
-' alert sound player that frmMain makes (frmMain.2.vb, frmMain.5.vb accessPlayer: Open, Position, Play).
+' alert sound player that frmMain makes (frmMain.Constructor.vb, frmMain.ToolbarEvents.vb accessPlayer: Open, Position, Play).
 ' Put on MONO_PATH at run time only; never referenced by the build.
 
 <Assembly: System.Reflection.AssemblyVersion("4.0.0.0")>

@@ -1,8 +1,8 @@
 ' Run-time stand-in for WPF's PresentationFramework on Mono (which has none): plain, inert element types
 ' (FrameworkElement, the controls, panels and text elements the views name) and
 ' Application.LoadComponent, so that a WPF user control hosted in a Windows Forms window (the start
-' page's NewsList, frmStartPage.2.Designer.vb; the document search's views, frmDocSearch.Designer.vb)
-' can be constructed and given its items and values (frmStartPage.6.vb LoadNews, Vroosl.BuildCells).
+' page's NewsList, frmStartPage.InitializeComponent.Designer.vb; the document search's views, frmDocSearch.Designer.vb)
+' can be constructed and given its items and values (frmStartPage.Loading.vb LoadNews, Vroosl.BuildCells).
 ' Put on MONO_PATH at run time only; never referenced by the build.
 
 <Assembly: System.Reflection.AssemblyVersion("4.0.0.0")>

@@ -1,5 +1,5 @@
 ' Run-time stand-in for WPF's WindowsFormsIntegration on Mono (which has none): ElementHost is a blank
-' Windows Forms control that keeps its WPF Child without showing it (frmStartPage.2.Designer.vb NewsListHost,
+' Windows Forms control that keeps its WPF Child without showing it (frmStartPage.InitializeComponent.Designer.vb NewsListHost,
 ' frmeRecordingPackageReview.Designer.vb ElementHost1). Put on MONO_PATH at run time only; never
 ' referenced by the build.
 

@@ -1,4 +1,4 @@
-' Receipts made by code rather than in the receipt window (titles, eRecording; TitleForm.5.vb
+' Receipts made by code rather than in the receipt window (titles, eRecording; TitleForm.Receipting.vb
 ' CreateReceipt, ERecordingController.Record, eRecording DocumentBinding): a receipt with its
 ' customer and return-to address and its items, each an instrument with its fee inputs, fees
 ' (fee formulas as in the receipt window) and, for a document instrument, the document to record.

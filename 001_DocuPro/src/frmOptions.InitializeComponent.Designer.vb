@@ -1,4 +1,4 @@
-' frmOptions' InitializeComponent: creates every control the pieces declare (BrateNo/frmOptions.vb),
+' frmOptions' InitializeComponent: creates every control the pieces declare (frmOptions.Declarations.vb),
 ' lays out what no other part configures (OK and Cancel, the tab control and the Popular page:
 ' general, office, imported-document-date, e-mail, search and data-entry settings), then runs
 ' InitializeComponentPart2..6, which configure the other pages and the form itself.
