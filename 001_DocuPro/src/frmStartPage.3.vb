@@ -1,5 +1,0 @@
-Partial Public Class frmStartPage
-    Inherits DocuproFormTemplate
-
-
-End Class
