@@ -453,7 +453,7 @@ Partial Public Class SearchCriteria
 
     Private Sub SearchCriteria_Loaded(ByVal sender As System.Object, ByVal e As System.Windows.RoutedEventArgs) Handles Me.Loaded
         ' Read each time the control is loaded, so a changed option takes effect on the next load.
-        Vroosl.UseSixtyFouthsSections = GetOption(Utilities.OptionKeys.GlobalKeys.Instance.UseSixtyFourthSections) = "yes"
+        Vroosl.UseSixtyFourthsSections = GetOption(Utilities.OptionKeys.GlobalKeys.Instance.UseSixtyFourthSections) = "yes"
     End Sub
 
     Private Sub ToggleGovernmentLotSearch()

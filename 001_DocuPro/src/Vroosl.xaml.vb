@@ -31,7 +31,7 @@ Public Class Vroosl
     End Property
 
     ''' <summary>True draws 8 x 8 sixty-fourths, False 4 x 4 sixteenths.</summary>
-    Public Property UseSixtyFouthsSections As Boolean
+    Public Property UseSixtyFourthsSections As Boolean
         Get
             Return _sixtyFourths
         End Get
