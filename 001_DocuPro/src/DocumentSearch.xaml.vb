@@ -166,7 +166,7 @@ Public Class DocumentSearch
             SearchCriteria1.Township.Visibility = Windows.Visibility.Collapsed
             SearchCriteria1.RangeLabel.Visibility = Windows.Visibility.Collapsed
             SearchCriteria1.Range.Visibility = Windows.Visibility.Collapsed
-            SearchCriteria1.Vroosl.Visibility = Windows.Visibility.Collapsed
+            SearchCriteria1.SectionPicker.Visibility = Windows.Visibility.Collapsed
             SearchCriteria1.AbstractNumberLabel.Visibility = Windows.Visibility.Visible
             SearchCriteria1.AbstractNumber.Visibility = Windows.Visibility.Visible
             SearchCriteria1.AbstractNumber.Width = 183.257

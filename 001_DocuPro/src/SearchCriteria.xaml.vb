@@ -264,13 +264,13 @@ Partial Public Class SearchCriteria
     End Sub
 
     Private Sub Legal_ValueChanged(ByVal sender As System.Object, ByVal e As Telerik.Windows.RadRoutedEventArgs) Handles Legal.ValueChanged
-        ' Keeps Vroosl's current legal in step with the text box. Vroosl_LegalUpdated carries
+        ' Keeps SectionPicker's current legal in step with the text box. SectionPicker_LegalUpdated carries
         ' changes back the other way.
-        Vroosl.CurrentLegal = Legal.Value
+        SectionPicker.CurrentLegal = Legal.Value
 
     End Sub
 
-    Private Sub Vroosl_LegalUpdated(ByVal legalText As String) Handles Vroosl.LegalUpdated
+    Private Sub SectionPicker_LegalUpdated(ByVal legalText As String) Handles SectionPicker.LegalUpdated
         Me.Legal.Value = legalText
 
     End Sub
@@ -453,7 +453,7 @@ Partial Public Class SearchCriteria
 
     Private Sub SearchCriteria_Loaded(ByVal sender As System.Object, ByVal e As System.Windows.RoutedEventArgs) Handles Me.Loaded
         ' Read each time the control is loaded, so a changed option takes effect on the next load.
-        Vroosl.UseSixtyFourthsSections = GetOption(Utilities.OptionKeys.GlobalKeys.Instance.UseSixtyFourthSections) = "yes"
+        SectionPicker.UseSixtyFourthsSections = GetOption(Utilities.OptionKeys.GlobalKeys.Instance.UseSixtyFourthSections) = "yes"
     End Sub
 
     Private Sub ToggleGovernmentLotSearch()

@@ -2,7 +2,7 @@
 ' (FrameworkElement, the controls, panels and text elements the views name) and
 ' Application.LoadComponent, so that a WPF user control hosted in a Windows Forms window (the start
 ' page's NewsList, frmStartPage.InitializeComponent.Designer.vb; the document search's views, frmDocSearch.Designer.vb)
-' can be constructed and given its items and values (frmStartPage.Loading.vb LoadNews, Vroosl.BuildCells).
+' can be constructed and given its items and values (frmStartPage.Loading.vb LoadNews, SectionPicker.BuildCells).
 ' Put on MONO_PATH at run time only; never referenced by the build.
 
 <Assembly: System.Reflection.AssemblyVersion("4.0.0.0")>

@@ -1,10 +1,10 @@
-' The section picker of the search criteria (Vroosl.xaml): clicking cells of the section builds its
+' The section picker of the search criteria (SectionPicker.xaml): clicking cells of the section builds its
 ' aliquot legal (e.g. "N2, SE4") with LegalUtil's patterns and raises LegalUpdated; setting
 ' CurrentLegal shows a typed legal on the cells. Used by SearchCriteria.
 Imports System.Windows
 Imports System.Windows.Controls.Primitives
 
-Public Class Vroosl
+Public Class SectionPicker
 
     ''' <summary>Raised when the user clicks a cell, with the legal the cells now make.</summary>
     Public Event LegalUpdated(ByVal legalText As String)
