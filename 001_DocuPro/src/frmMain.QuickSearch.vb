@@ -37,7 +37,7 @@ Partial Public Class frmMain
     ''' This runs on a worker thread, so it must not touch form controls. Results go back through
     ''' e.Result.
     ''' </summary>
-    Private Sub _quickSearcher_DoWorkSon(sender As Object, e As System.ComponentModel.DoWorkEventArgs) Handles _quickSearcher.DoWork
+    Private Sub _quickSearcher_DoWork(sender As Object, e As System.ComponentModel.DoWorkEventArgs) Handles _quickSearcher.DoWork
         Dim searchText As String = CStr(e.Argument)
         Dim searchResults As List(Of Integer) = DoQuickSearch(searchText)
         e.Result = searchResults
