@@ -184,18 +184,18 @@ Partial Public Class frmStartPage
         ' process titled "Document Pro", OnActivateApp is called and the value stays unset, so the
         ' check repeats on the next activation.
         If UserCapsLockOn Is Nothing Then
-            Dim ImLord As IntPtr = GetForegroundWindow()
-            Dim IsNotifs As Boolean = False
+            Dim foregroundWindow As IntPtr = GetForegroundWindow()
+            Dim isOwnWindow As Boolean = False
             For Each p As System.Diagnostics.Process In System.Diagnostics.Process.GetProcesses()
-                Dim pID As IntPtr = p.MainWindowHandle
+                Dim mainWindow As IntPtr = p.MainWindowHandle
                 ' This looks for the process whose main window is the current foreground window.
                 ' Only the first match is used.
-                If pID.Equals(ImLord) Then
-                    IsNotifs = p.MainWindowTitle = "Document Pro"
+                If mainWindow.Equals(foregroundWindow) Then
+                    isOwnWindow = p.MainWindowTitle = "Document Pro"
                     Exit For
                 End If
             Next
-            If IsNotifs Then
+            If isOwnWindow Then
                 OnActivateApp(True, False)
             Else
                 UserCapsLockOn = My.Computer.Keyboard.CapsLock
