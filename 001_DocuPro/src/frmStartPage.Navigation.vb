@@ -217,7 +217,7 @@ Partial Public Class frmStartPage
 
     '---Get department list by user
     Public Function GetDeptListByUser(ByVal UserID As Integer) As String
-        Dim foo, s As String
+        Dim sSQL, s As String
         Dim datreader As OleDb.OleDbDataReader
         Dim cn As New OleDb.OleDbConnection
         Dim cmd As New OleDb.OleDbCommand
@@ -225,8 +225,8 @@ Partial Public Class frmStartPage
         cn.ConnectionString = DBConStr
         cn.Open()
         cmd.Connection = cn
-        foo = "SELECT DeptID FROM UserDept WHERE UserID = ?"
-        cmd.CommandText = foo
+        sSQL = "SELECT DeptID FROM UserDept WHERE UserID = ?"
+        cmd.CommandText = sSQL
         ' OleDb binds parameters by position to the "?" markers, so the name given here is not
         ' used for matching.
         cmd.Parameters.AddWithValue("@UserID", UserID)
@@ -453,14 +453,14 @@ Partial Public Class frmStartPage
     ''' ExecuteScalar then returns Nothing and CBool(Nothing) is False.
     ''' </summary>
     Public Function DoFilterLock(ByVal UserID As Integer) As Boolean
-        Dim foo As String
+        Dim sSQL As String
         Dim cn As New OleDb.OleDbConnection
         Dim cmd As New OleDb.OleDbCommand
         cn.ConnectionString = DBConStr
         cn.Open()
         cmd.Connection = cn
-        foo = "SELECT LockDeptFilter FROM Users WHERE UserID = ?"
-        cmd.CommandText = foo
+        sSQL = "SELECT LockDeptFilter FROM Users WHERE UserID = ?"
+        cmd.CommandText = sSQL
         cmd.Parameters.AddWithValue("@UserID", UserID)
         Try
             Return CBool(IIf(IsDBNull(cmd.ExecuteScalar), False, cmd.ExecuteScalar))
