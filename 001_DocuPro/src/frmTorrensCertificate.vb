@@ -722,14 +722,14 @@ Public Class frmTorrensCertificate : Inherits DocuPro.DocuproFormTemplate : Impl
     Private Sub SetToolBarAccess(ByVal type As EditType)
         Dim accessCertificate As ITorrensCertificate = TorrensCertificateControl.TorrensCertificate
         Dim accessControl As Boolean = False
-        Dim deliveranceEnabled As Boolean = False
+        Dim lockPrinting As Boolean = False
         Dim lockRecording As Boolean = False
 
-        ' The flag holds IsNumberAssigned. Recording is locked when that is False or when a
-        ' recorded document already exists. In Edit mode, True selects EditOfProcessedItem, which
-        ' turns Process off.
-        Dim certIsNew As Boolean = accessCertificate.IsNumberAssigned
-        If Not certIsNew OrElse accessCertificate.HasRecordedDocument Then
+        ' Recording is locked when no number is assigned or when a recorded document already
+        ' exists. In Edit mode, an assigned number selects EditOfProcessedItem, which turns Process
+        ' off.
+        Dim numberAssigned As Boolean = accessCertificate.IsNumberAssigned
+        If Not numberAssigned OrElse accessCertificate.HasRecordedDocument Then
             lockRecording = True
         End If
 
@@ -742,7 +742,7 @@ Public Class frmTorrensCertificate : Inherits DocuPro.DocuproFormTemplate : Impl
                 SetToolbarMode(EditType.Locked)
                 accessControl = True
             Case EditType.Edit
-                If certIsNew Then
+                If numberAssigned Then
                     SetToolbarMode(EditType.EditOfProcessedItem)
                 Else
                     SetToolbarMode(EditType.Edit)
@@ -752,8 +752,8 @@ Public Class frmTorrensCertificate : Inherits DocuPro.DocuproFormTemplate : Impl
         ' The number field gets True only in Locked mode.
         TorrensCertificateControl.AccessNumberField(accessControl)
         LockRecordingButton(lockRecording)
-        ' deliveranceEnabled is never set to True, so every call to this method enables btnPrint.
-        LockPrintingButton(deliveranceEnabled)
+        ' lockPrinting is never set to True, so every call to this method enables btnPrint.
+        LockPrintingButton(lockPrinting)
         _editType = type
     End Sub
 
