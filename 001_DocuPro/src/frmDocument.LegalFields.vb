@@ -182,23 +182,23 @@ Partial Public Class frmDocument
     End Sub
 
     Public Sub UpdateTools()
-        ' bUnlocked holds the inverse of IsUnlocked, so it is True while the document is locked;
+        ' bLocked is True while the document is locked;
         ' unlock, department change, delete and the PT55 report depend on it.
-        Dim bUnlocked As Boolean = Not IsUnlocked
+        Dim bLocked As Boolean = Not IsUnlocked
         BarManager1.BeginUpdate()
-        tbbUnlock.Enabled = bUnlocked
-        tbbSave.Enabled = Not bUnlocked
+        tbbUnlock.Enabled = bLocked
+        tbbSave.Enabled = Not bLocked
         tbbSaveAndNew.Enabled = bIsNewDoc
-        tbbCancel.Enabled = Not bUnlocked
-        tbbChangeDepartment.Enabled = bUnlocked And CurrentUser.HasRights("doc_mod_dept")
-        tbbCopyFields.Enabled = Not (bUnlocked Or (OpenedFrom = DocOpenSource.ValidationQueue))
-        tbbDeleteDoc.Enabled = bUnlocked And CurrentUser.HasRights("doc_delete")
-        tbbScan.Enabled = Not bUnlocked
-        tbbScanMenu.Enabled = Not bUnlocked
+        tbbCancel.Enabled = Not bLocked
+        tbbChangeDepartment.Enabled = bLocked And CurrentUser.HasRights("doc_mod_dept")
+        tbbCopyFields.Enabled = Not (bLocked Or (OpenedFrom = DocOpenSource.ValidationQueue))
+        tbbDeleteDoc.Enabled = bLocked And CurrentUser.HasRights("doc_delete")
+        tbbScan.Enabled = Not bLocked
+        tbbScanMenu.Enabled = Not bLocked
         tbbViewDetails.Enabled = CurrentUser.HasRights("doc_view_details")
         mnuDirectIndexing.Enabled = bIsNewDoc
         tbbDIIncrementDocNum.Enabled = Not UseAutoDocNumber()
-        tbbPT55Report.Enabled = bUnlocked AndAlso CurrentUser.HasRights("rep_re_transfer")
+        tbbPT55Report.Enabled = bLocked AndAlso CurrentUser.HasRights("rep_re_transfer")
         tbbShowAnnotations.Enabled = CurrentUser.HasRights("hide_ann")
         tbbEmail.Enabled = CurrentUser.HasRights("email_images") And _viewValidatedImage
         tbbLabels.Enabled = CurrentUser.HasRights("print_doc_labels")
