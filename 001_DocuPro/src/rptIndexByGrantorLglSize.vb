@@ -148,7 +148,7 @@ Partial Public Class rptIndexByGrantorLglSize
 
         Dim dtParties, dtPartiesReversed As New DataTable
         Dim dtLegals As New DataTable
-        Dim dtRelatedToo As New DataTable
+        Dim dtRelatedTo As New DataTable
         Dim dtRelatedFrom As New DataTable
 
 
@@ -210,7 +210,7 @@ Partial Public Class rptIndexByGrantorLglSize
             cm.CommandText = modMain.SQLCompat(sGrantors)
             da.SelectCommand = cm
 
-            da.Fill(dtRelatedToo)
+            da.Fill(dtRelatedTo)
 
             ' The zero-padded keys make text numbers sort by value: "9" and "10" become "...0009"
             ' and "...0010" at 20 characters, so 9 sorts first.
@@ -242,7 +242,7 @@ Partial Public Class rptIndexByGrantorLglSize
             Me.subGrantors.Report = New rptSubParty
             Me.subGrantors.Report.DataSource = dtParties
 
-            Me.subRelateTo.Report.DataSource = dtRelatedToo
+            Me.subRelateTo.Report.DataSource = dtRelatedTo
 
             Me.subRelateFrom.Report.DataSource = dtRelatedFrom
 
@@ -260,7 +260,7 @@ Partial Public Class rptIndexByGrantorLglSize
 
             End If
 
-            If dtRelatedToo.Rows.Count > 0 Then
+            If dtRelatedTo.Rows.Count > 0 Then
                 Me.subRelateTo.Visible = True
             Else
                 Me.subRelateTo.Visible = False
