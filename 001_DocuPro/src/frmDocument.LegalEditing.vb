@@ -88,7 +88,7 @@ Partial Public Class frmDocument
         Dim workflowTaskID As Integer = Val(MainForm.fStart.tvwWorkflowTasks.SelectedNode.Tag)
 
         logItem = From e In db.EventLogs _
-          Where e.ItemID = docID And e.ItemType = 2 And e.WorkflowTaskID = workflowTaskID
+          Where e.ItemID = docID And e.ItemType = EventItemType.Document And e.WorkflowTaskID = workflowTaskID
 
         ' Only the first matching log row is checked, and a match whose EventDateTime is null does
         ' not count as handled.

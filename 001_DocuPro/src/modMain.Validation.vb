@@ -63,7 +63,7 @@ Partial Module modMain
             ' CurrentUser must be set before this runs.
             Log.UserID = CInt(CurrentUser.UserID)
             Log.EventDateTime = Now
-            Log.ItemType = 2
+            Log.ItemType = EventItemType.Document
             Log.ItemID = DocID
             Log.Workstation = GetMachineName()
             Log.WorkflowTaskID = 2

@@ -73,7 +73,7 @@ Partial Module modMain
 
             ' Creation always adds a fresh event. Other tasks first reuse a pending event for the
             ' same task.
-            If taskKey = 1 Then
+            If taskKey = WorkflowTaskKeys.Created Then
                 ' Add a new event
                 Dim ev As New EventLog
                 With ev

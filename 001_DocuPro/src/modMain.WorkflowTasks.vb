@@ -180,7 +180,7 @@ Partial Module modMain
 
 
         If nSchema > 0 Then
-            If taskKey = 1 Then 'Created
+            If taskKey = WorkflowTaskKeys.Created Then
                 'Log this Event
                 sTaskName = "Created"
                 userID = CurrentUser.UserID
