@@ -43,7 +43,7 @@ Partial Public Class frmDocument
             Do While rs.Read()
                 lstItem = New ListViewItem
                 ' Year, like the other columns, uses & "" so DBNull becomes empty text.
-                lstItem.Text = CStr(rs("Year") & "")
+                lstItem.Text = rs("Year") & ""
                 lstItem.SubItems.Add(rs("Make") & "")
                 lstItem.SubItems.Add(rs("VIN") & "")
                 lstItem.SubItems.Add(rs("Notes") & "")

@@ -655,7 +655,7 @@ Partial Public Class frmDocument
         If File.Exists(Filename) Then
             oStream = New FileStream(Filename, FileMode.Open, FileAccess.Read, FileShare.ReadWrite)
             Try
-                b = New Bitmap(CType(oStream, Global.System.IO.Stream))
+                b = New Bitmap(oStream)
             Finally
                 oStream.Close()
             End Try
