@@ -147,11 +147,11 @@ Public Class frmPayOrderReport
         Me.Close()
     End Sub
 
-    Private Sub txtDateStart_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles StartDatePicker.Leave
+    Private Sub StartDatePicker_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles StartDatePicker.Leave
         StartDatePicker.Text = AutoFormatDate(StartDatePicker.Text)
     End Sub
 
-    Private Sub txtDateEnd_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles EndDatePicker.LostFocus
+    Private Sub EndDatePicker_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles EndDatePicker.LostFocus
         EndDatePicker.Text = AutoFormatDate(EndDatePicker.Text)
     End Sub
 

@@ -154,7 +154,7 @@ Partial Public Class frmReceipt
         End If
     End Sub
 
-    Private Sub deReceiptDate_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles ReceiptDatePicker.Leave
+    Private Sub ReceiptDatePicker_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles ReceiptDatePicker.Leave
 
         ' Only new receipts get a default time, and it comes from the server clock, not the
         ' workstation.

@@ -395,11 +395,11 @@ Public Class frmePackageFeesAndTaxesReport
 
     End Sub
 
-    Private Sub txtDateStart_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles StartDatePicker.Leave
+    Private Sub StartDatePicker_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles StartDatePicker.Leave
         StartDatePicker.Text = AutoFormatDate(StartDatePicker.Text)
     End Sub
 
-    Private Sub txtDateEnd_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles EndDatePicker.Leave
+    Private Sub EndDatePicker_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles EndDatePicker.Leave
         EndDatePicker.Text = AutoFormatDate(EndDatePicker.Text)
     End Sub
 
