@@ -173,7 +173,7 @@ Public Class EmailCustomerStatementsForm
 
     Private Sub CustomerListView_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles CustomerListView.SelectedIndexChanged
 
-        'Bug #1648: The selected item was being cleared when the mouse pointer was moved beyond the borders of 
+        'The selected item was being cleared when the mouse pointer was moved beyond the borders of 
         'the DocuPro window, allowing the form to lose an selected customer. With the form in this "selection hysteria"  
         'and a customer listed without an email address, the form would throw exception and close if the user tried to preview
         'that customer's report. 

@@ -289,7 +289,7 @@ Partial Module modMain
         bfound = False
         bFromWorkflow = False
 
-        'Fix #2016 Check this first thing to avoid wasted disk i/o.
+        'Check this first thing to avoid wasted disk i/o.
         If Source = modMain.DocOpenSource.IndexQueue Or Source = modMain.DocOpenSource.ReturnQueue Or Source = modMain.DocOpenSource.ScanQueue Or Source = modMain.DocOpenSource.ValidationQueue Or Source = modMain.DocOpenSource.OtherWorkflow Then
             bFromWorkflow = True
             If DocCheckedOutToOther(iDocID, True) Then

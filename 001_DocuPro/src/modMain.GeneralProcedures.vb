@@ -198,7 +198,7 @@ Partial Module modMain
 
         SQL = "SELECT Instruments.Restricted" &
               " FROM DocInstruments INNER JOIN Instruments ON DocInstruments.InstrumentID = Instruments.InstrumentID" &
-              " WHERE DocInstruments.DocID = " & DocID & " AND DocInstruments.IsPrimary = <TRUE />"   '#11220 Add is primary instrument check
+              " WHERE DocInstruments.DocID = " & DocID & " AND DocInstruments.IsPrimary = <TRUE />"   'Add is primary instrument check
         cmd.CommandText = SQLCompat(SQL)
         ' Only the primary instrument decides. No matching row gives "", which counts as not
         ' restricted.
