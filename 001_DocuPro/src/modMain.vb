@@ -418,11 +418,7 @@ Partial Module modMain
             Using transaction As OleDbTransaction = connection.BeginTransaction()
                 LogEvent(Title, Details, ItemType, ItemID, connection, transaction)
                 transaction.Commit()
-                transaction.Dispose()
             End Using
-
-            connection.Close()
-            connection.Dispose()
         End Using
     End Sub
 
