@@ -68,9 +68,9 @@ Public Class rptMortgageRegistrationDetail
         cmdLegals.Connection = con
         cmd2.Connection = con
 
-        ' Only the exact value "yes" drops the MortgageRegistration filter and lets every
-        ' instrument through.
-        If GetOption("exclude_optional_mortgages") <> "yes" Then
+        ' Only the exact value "yes" adds the MortgageRegistration filter; otherwise every
+        ' instrument goes through.
+        If GetOption("exclude_optional_mortgages") = "yes" Then
             insCondition = "Instruments.MortgageRegistration = <TRUE /> AND "
         End If
 

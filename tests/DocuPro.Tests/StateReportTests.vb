@@ -154,6 +154,25 @@ Public Class StateReportTests
     End Sub
 
     <Fact>
+    Public Sub MortgageRegistrationSetToReportOnlyFeeInstrumentsLeavesOutTheDeed()
+        TestDatabase.Connect()
+        Seed()
+        ' Both documents took an indebtedness; only the mortgage's instrument requires the fee.
+        For Each n In {"1001", "1002"}
+            Dim item = TestDatabase.Scalar("SELECT ReceiptItemID FROM ReceiptItems WHERE DocID = ?", DocId(n))
+            TestDatabase.Scalar("INSERT INTO ReceiptInputs (ReceiptItemID, FeeInputID, Value) VALUES (?, 5, '120000')", item)
+        Next
+        For Each o In {({"mortgage_fee_input", "5"}), ({"mortgage_reg_fee_inst", "0"}), ({"exclude_optional_mortgages", "yes"})}
+            modMain.SetOption(o(0), o(1))
+        Next
+        Dim f As New frmMortgageRegistrationReport
+        Dim text = Texts(f.ShowReport())
+        Assert.Contains("1002", text)
+        Assert.DoesNotContain("1001", text)
+        f.LastPreview.Close()
+    End Sub
+
+    <Fact>
     Public Sub ThePT55FromTheDocumentWindowPrintsItsParcelAndNames()
         TestDatabase.Connect()
         Seed()
