@@ -2,7 +2,8 @@ Imports System.Data.OleDb
 
 ''' <summary>
 ''' Lists documents whose ValidatedDate is null, filtered by the optional date and document number
-''' bounds. Empty strings mean no bound.
+''' bounds and, when asked, leaving out restricted documents and those without images. Empty
+''' strings mean no bound.
 ''' </summary>
 Public Class DocumentsNotValidatedReport
     Private _dateFrom As String = ""
@@ -101,6 +102,8 @@ Public Class DocumentsNotValidatedReport
                     "INNER JOIN DocInstruments DI ON DI.DocID = DOC.DocID " & _
                     "INNER JOIN Instruments INS ON INS.InstrumentID = DI.InstrumentID " & _
                     "WHERE DOC.ValidatedDate IS NULL " & _
+                    If(_excludeRestricted, "AND DOC.DocID NOT IN (SELECT PDI.DocID FROM DocInstruments PDI INNER JOIN Instruments PINS ON PINS.InstrumentID = PDI.InstrumentID WHERE PDI.IsPrimary = 1 AND PINS.Restricted = 1) ", "") & _
+                    If(_excludeDocsWithoutImage, "AND DOC.DocID IN (SELECT IMG.DocID FROM Images IMG) ", "") & _
                     GetDynamicWhereClause(command, "AND ") & _
                     " ORDER BY DOC.DocNumber, RecordDateTime"
 

@@ -122,6 +122,27 @@ Public Class ReportTests
     End Sub
 
     <Fact>
+    Public Sub DocumentsNotValidatedLeaveOutRestrictedAndImagelessDocumentsWhenAsked()
+        TestDatabase.Connect()
+        Seed()
+        ' 1001 has an image; 1002 has none, and a third with an image is of a restricted instrument.
+        Insert("INSERT INTO Images (DocID, PageNumber, ImageTypeID) VALUES (?, 1, 1)", CInt(TestDatabase.Scalar("SELECT DocID FROM Documents WHERE DocNumber = '1001'")))
+        Dim restricted = Insert("INSERT INTO Instruments (Name, Code, IsDocumentType, Active, Restricted) VALUES ('Military Discharge', 'DD', 1, 1, 1)")
+        Dim d3 = Insert("INSERT INTO Documents (DocNumber, DepartmentID, RecordDateTime, Pages) VALUES ('1003', 1, ?, 1)", Now)
+        Insert("INSERT INTO DocInstruments (DocID, InstrumentID, IsPrimary, Book, Page) VALUES (?, ?, 1, '', '')", d3, restricted)
+        Insert("INSERT INTO Images (DocID, PageNumber, ImageTypeID) VALUES (?, 1, 1)", d3)
+        Dim f As New DocumentStatisticsReportForm With {.ReportKind = 1}
+        CType(Field(f, "chkWithImages"), CheckBox).Checked = True
+        CType(Field(f, "chkRestricted"), CheckBox).Checked = True
+        Dim preview = f.ShowReport()
+        Dim text = Texts(preview)
+        Assert.Contains("1001", text)
+        Assert.DoesNotContain("1002", text)
+        Assert.DoesNotContain("1003", text)
+        preview.Close()
+    End Sub
+
+    <Fact>
     Public Sub TheInstrumentListShowsTheInstrumentsWithTheirBookTypes()
         TestDatabase.Connect()
         Seed()
