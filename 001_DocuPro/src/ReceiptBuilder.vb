@@ -203,6 +203,7 @@ Public Class ReceiptBuilder
         Dim receiptSuspend As String
         Dim voidStatus As Integer = 0
         Dim voidFilterStat As String = ""
+        Dim transVoidFilter As String = ""
         Dim dcSql As String = ""
 
                 RaiseEvent ProcessStarting(Me, New DoWorkEventArgs(100))
@@ -216,13 +217,17 @@ Public Class ReceiptBuilder
                 ' Appending to receiptSuspend narrows every later query to voided receipts,
                 ' because all of them inline this subquery. For the appended clause to parse,
                 ' ReceiptSubQuery must end in a WHERE condition that can reference Receipts.Void.
+                ' The later queries then read the voided receipts' items and the transactions
+                ' voided with the receipt (ReceiptVoid), rather than the live ones.
                 If VoidFilter = True Then
                     voidFilterStat = "<TRUE />"
                     voidStatus = 1
                     receiptSuspend &= " AND Receipts.Void = <TRUE />"
+                    transVoidFilter = "Transactions.ReceiptVoid = <TRUE />"
                 Else
                     voidFilterStat = "<FALSE />"
                     voidStatus = 0
+                    transVoidFilter = "Transactions.Void = <FALSE />"
                 End If
 
 
@@ -276,10 +281,10 @@ Public Class ReceiptBuilder
 
                 For Each rw In tbl.Rows
 
-                    ' Fees are the non-void Charge transactions for the receipt.
+                    ' Fees are the Charge transactions for the receipt that transVoidFilter keeps.
                     sql = "SELECT Sum(Amount) FROM Transactions WHERE ReceiptID = " & rw("ReceiptID") & " " & _
                           "AND " & whereItems & "AND PaymentType = 'Charge' " & _
-                          "AND Void = <FALSE />"
+                          "AND " & transVoidFilter
 
                     cmd.CommandText = SQLCompat(sql)
                     ' An empty match makes Sum return NULL. Concatenating with "" turns NULL or
@@ -306,7 +311,7 @@ Public Class ReceiptBuilder
                           "AND PaymentType <> 'On Account' " & _
                           "AND TransactionType <> 'Change' " & _
                           "AND TransactionType <> 'Refund' " & _
-                          "AND Void = <FALSE />"
+                          "AND " & transVoidFilter
 
                     cmd.CommandText = SQLCompat(sql)
                     Try
@@ -327,7 +332,7 @@ Public Class ReceiptBuilder
                           "AND " & whereItems & "AND PaymentType = 'On Account' " & _
                           "AND TransactionType <> 'Change' " & _
                           "AND TransactionType <> 'Refund' " & _
-                          "AND Void = <FALSE />"
+                          "AND " & transVoidFilter
 
                     cmd.CommandText = SQLCompat(sql)
 
@@ -350,7 +355,7 @@ Public Class ReceiptBuilder
 
                     sql = "SELECT SUM(Amount) AS Posted FROM Transactions WHERE Transactions.ReceiptID = " & rw("ReceiptID") & " " & _
                           "AND " & whereItems & "AND TransactionType = 'POA' " & _
-                          "AND Void = <FALSE />"
+                          "AND " & transVoidFilter
 
                     cmd.CommandText = SQLCompat(sql)
                     Try
@@ -401,7 +406,7 @@ Public Class ReceiptBuilder
                           "DocInfo.ReceiptID = ReceiptItems.ReceiptID WHERE (ReceiptItems.ReceiptID " & _
                           "IN(" & receiptSuspend & ")) AND (Receipts.Type <> 'Suspended') " & _
                           receiptDeptStr & _
-                          "AND Receipts.Void = <FALSE />"
+                          "AND Receipts.Void = " & voidFilterStat
 
 
                 Else
@@ -419,7 +424,7 @@ Public Class ReceiptBuilder
                           "ON ReceiptItems.DocID = Documents.DocID WHERE ReceiptItems.ReceiptID IN (" & _
                           receiptSuspend & ") AND Receipts.Type <> 'Suspended'  " & _
                           receiptDeptStr & _
-                          "AND Receipts.Void = <FALSE />"
+                          "AND Receipts.Void = " & voidFilterStat
 
                 End If
 
@@ -453,7 +458,7 @@ Public Class ReceiptBuilder
                           "AND PaymentType <> 'On Account' " & _
                           "AND TransactionType <> 'Change' " & _
                           "AND TransactionType <> 'Refund' " & _
-                          "AND Void = <FALSE />"
+                          "AND " & transVoidFilter
 
                     cmd.CommandText = SQLCompat(sql)
 
@@ -476,7 +481,7 @@ Public Class ReceiptBuilder
                           "AND PaymentType = 'On Account' " & _
                           "AND TransactionType <> 'Change' " & _
                           "AND TransactionType <> 'Refund' " & _
-                          "AND Void = <FALSE />"
+                          "AND " & transVoidFilter
 
                     cmd.CommandText = SQLCompat(sql)
 
@@ -548,7 +553,7 @@ Public Class ReceiptBuilder
                     'Get orginal posted amount of POA
                     sql = "SELECT SUM(Amount) AS Posted FROM Transactions WHERE Transactions.ReceiptID = " & rw("ReceiptID") & " " & _
                           "AND TransactionType = 'POA' " & _
-                          "AND Void = <FALSE />"
+                          "AND " & transVoidFilter
 
                     cmd.CommandText = SQLCompat(sql)
                     Try
@@ -570,7 +575,7 @@ Public Class ReceiptBuilder
                     'Get amount of POA applied
                     sql = "SELECT SUM(Amount) AS Posted FROM Transactions WHERE Transactions.ReceiptID = " & rw("ReceiptID") & " " & _
                           "AND (PaymentType = 'On Account') " & _
-                          "AND Void = <FALSE />"
+                          "AND " & transVoidFilter
 
                     cmd.CommandText = SQLCompat(sql)
                     Debug.WriteLine("Applied amount: " & SQLCompat(sql))
@@ -598,7 +603,7 @@ Public Class ReceiptBuilder
                     'Get amount of POA refunded
                     sql = "SELECT SUM(Amount) AS Refunded FROM Transactions WHERE Transactions.ReceiptID = " & rw("ReceiptID") & " " & _
                           "AND (TransactionType = 'ROA') " & _
-                          "AND Void = <FALSE />"
+                          "AND " & transVoidFilter
 
                     cmd.CommandText = SQLCompat(sql)
                     Debug.WriteLine("Refunded amount: " & SQLCompat(sql))
@@ -638,7 +643,7 @@ Public Class ReceiptBuilder
                       "DocInstruments.InstrumentID = Instruments.InstrumentID LEFT JOIN Documents ON " & _
                       "Transactions.DocumentID = Documents.DocID WHERE Transactions.ReceiptID IN (" & _
                       receiptIDs & ") AND Transactions.PaymentType = 'On Account' " & _
-                      "AND Transactions.Void = <FALSE /> " & _
+                      "AND " & transVoidFilter & " " & _
                       "GROUP BY Transactions.ReceiptID, Transactions.ReceiptItemID, Transactions.TransactionType, Instruments.Name, Documents.DocNumber"
 
                 cmd.CommandText = SQLCompat(sql)
@@ -682,7 +687,7 @@ Public Class ReceiptBuilder
                       "AND Transactions.PaymentType <> 'On Account' " & _
                       "AND Transactions.TransactionType <> 'ROA' " & _
                       "AND Transactions.TransactionType <> 'Refund' " & _
-                      "AND Transactions.Void = <FALSE /> " & _
+                      "AND " & transVoidFilter & " " & _
                       "GROUP BY Transactions.ReceiptID, PaymentType, PaymentReference " & _
                       "UNION " & _
                       "SELECT Transactions.ReceiptID, SUM(Amount) AS PaidAmount, " & _
@@ -695,7 +700,7 @@ Public Class ReceiptBuilder
                       "AND Transactions.PaymentType <> 'Charge' " & _
                       "AND Transactions.PaymentType <> 'On Account' " & _
                       "AND Transactions.TransactionType = 'Refund' " & _
-                      "AND Transactions.Void = <FALSE /> " & _
+                      "AND " & transVoidFilter & " " & _
                       "GROUP BY  Transactions.ReceiptID, PaymentType, PaymentReference " & _
                       "UNION " & _
                       "SELECT Transactions.ReceiptID, SUM(-Amount) AS PaidAmount, " & _
@@ -705,7 +710,7 @@ Public Class ReceiptBuilder
                       whereItems & _
                       "AND Transactions.PaymentType <> 'Charge' " & _
                       "AND Transactions.TransactionType = 'ROA' " & _
-                      "AND Transactions.Void = <FALSE /> " & _
+                      "AND " & transVoidFilter & " " & _
                       "GROUP BY Transactions.ReceiptID, PaymentType " & _
                       "UNION " & _
                       "SELECT Transactions.ReceiptID, SUM(0) AS PaidAmount, " & _
@@ -715,7 +720,7 @@ Public Class ReceiptBuilder
                       whereItems & _
                       "AND Transactions.PaymentType = 'On Account' " & _
                       "AND Transactions.TransactionType <> 'Change' " & _
-                      "AND Transactions.Void = <FALSE /> GROUP BY Transactions.ReceiptID, PaymentType " & _
+                      "AND " & transVoidFilter & " GROUP BY Transactions.ReceiptID, PaymentType " & _
                       "ORDER BY PaymentType"
 
                 cmd.CommandText = SQLCompat(sql)
@@ -749,7 +754,7 @@ Public Class ReceiptBuilder
                       "[PaymentType] + ' ' + [PaymentReference] AS PaymentType " & _
                       "FROM Transactions WHERE Transactions.TransactionType = 'POA' AND " & _
                       "Transactions.ReceiptID IN(" & receiptSuspend & ") " & _
-                      "AND Transactions.Void = <FALSE />"
+                      "AND " & transVoidFilter
 
                 cmd.CommandText = SQLCompat(sql)
 
@@ -805,7 +810,7 @@ Public Class ReceiptBuilder
                       "AND Transactions.PaymentType <> 'On Account' " & _
                       "AND Transactions.TransactionType <> 'Refund' " & _
                       "AND Transactions.TransactionType <> 'ROA' " & _
-                      "AND Transactions.Void = <FALSE /> " & _
+                      "AND " & transVoidFilter & " " & _
                       "AND ((PaymentType <> 'On Account' AND Type <> 'Suspended') OR " & _
                       "(PaymentType = 'On Account' AND Type = 'Receipt')) " & _
                       "GROUP BY PaymentType " & _
@@ -814,13 +819,13 @@ Public Class ReceiptBuilder
                       "FROM Transactions WHERE Transactions.ReceiptID IN (" & receiptSuspend & ") " & _
                       "AND Transactions.PaymentType <> 'Charge' " & _
                       "AND Transactions.TransactionType = 'Refund' " & _
-                      "AND Transactions.Void = <FALSE /> GROUP BY  PaymentType " & _
+                      "AND " & transVoidFilter & " GROUP BY  PaymentType " & _
                       "UNION " & _
                       "SELECT SUM(-Amount) AS Total, [PaymentType] + ' (POA Refund)' AS PaymentType " & _
                       "FROM Transactions WHERE Transactions.ReceiptID IN (" & receiptSuspend & ") " & _
                       "AND Transactions.PaymentType <> 'Charge' " & _
                       "AND Transactions.TransactionType = 'ROA' " & _
-                      "AND Transactions.Void = <FALSE /> " & _
+                      "AND " & transVoidFilter & " " & _
                       "GROUP BY PaymentType ORDER BY PaymentType"
 
                 cmd.CommandText = SQLCompat(sql)
@@ -860,7 +865,7 @@ Public Class ReceiptBuilder
                           "Transactions.ReceiptID = Receipts.ReceiptID LEFT OUTER JOIN Accounts " & _
                           "ON Transactions.AccountID = Accounts.AccountID WHERE " & _
                           "(Transactions.ReceiptID IN (" & receiptSuspend & ")) AND (Transactions.PaymentType <> 'Charge') AND " & whereItems & _
-                          "AND (Transactions.Void = <FALSE />) " & _
+                          "AND (" & transVoidFilter & ") " & _
                           "AND (Transactions.TransactionType <> 'Change') AND (Transactions.TransactionType <> 'Refund')" & _
                           " AND (Transactions.Amount <> 0) AND (Receipts.Type = 'Receipt') AND (Accounts.AccountType = 1)" & _
                           " GROUP BY Accounts.Name, Accounts.AccountNumber, Accounts.SortOrder, " & _
@@ -871,7 +876,7 @@ Public Class ReceiptBuilder
                           "Transactions.ReceiptID = Receipts.ReceiptID INNER JOIN " & _
                           "ReceiptItems ON Transactions.ReceiptItemID = ReceiptItems.ReceiptItemID LEFT OUTER " & _
                           "JOIN Accounts ON Transactions.AccountID = Accounts.AccountID " & _
-                          "WHERE (Transactions.PaymentType <> 'Charge') AND (Transactions.Void = <FALSE />) " & _
+                          "WHERE (Transactions.PaymentType <> 'Charge') AND (" & transVoidFilter & ") " & _
                           "AND (Transactions.TransactionType <> 'POA') AND (Transactions.ReceiptID IN(" & receiptSuspend & "))" & _
                           " AND (Accounts.AccountType = 1) " & _
                           receiptDeptStr & _
@@ -886,7 +891,7 @@ Public Class ReceiptBuilder
                           whereItems & "AND Transactions.PaymentType = 'Charge' " & _
                           "AND Transactions.TransactionType <> 'Change' " & _
                           "AND Transactions.TransactionType <> 'Refund' " & _
-                          "AND Transactions.Void = <FALSE /> " & _
+                          "AND " & transVoidFilter & " " & _
                           "AND Transactions.Amount <> 0 GROUP BY Transactions.AccountID, " & _
                           "Accounts.Name, Accounts.AccountNumber, Accounts.SortOrder, Accounts.AccountType ORDER BY " & _
                           "Accounts.SortOrder, Accounts.AccountNumber, Accounts.Name"
@@ -937,7 +942,7 @@ Public Class ReceiptBuilder
                                   " ON Transactions.ReceiptID = Receipts.ReceiptID WHERE Transactions.ReceiptID IN(" & receiptSuspend & _
                                   ") AND Transactions.AccountID = " & acctID & " AND Transactions.PaymentType <> 'On Account' " & _
                                   "AND Transactions.PaymentType <> 'Charge' AND Transactions.TransactionType " & _
-                                  "<> 'Change' AND Transactions.TransactionType <> 'Refund' AND Transactions.Void = <FALSE /> AND " & _
+                                  "<> 'Change' AND Transactions.TransactionType <> 'Refund' AND " & transVoidFilter & " AND " & _
                                   "Receipts.Type NOT IN ('POA', 'ROA')"
 
                             cmd.CommandText = SQLCompat(sql)
@@ -947,7 +952,7 @@ Public Class ReceiptBuilder
                             sql = "SELECT SUM(Transactions.Amount) AS Debited FROM Transactions INNER JOIN Receipts" & _
                                   " ON Transactions.ReceiptID = Receipts.ReceiptID WHERE Transactions.ReceiptID IN(" & receiptSuspend & _
                                   ") AND Transactions.AccountID = " & acctID & " AND Transactions.PaymentType = 'On Account' AND " & _
-                                  "Transactions.TransactionType <> 'Change' AND Transactions.TransactionType <> 'Refund' AND Transactions.Void = <FALSE /> AND " & _
+                                  "Transactions.TransactionType <> 'Change' AND Transactions.TransactionType <> 'Refund' AND " & transVoidFilter & " AND " & _
                                   "Receipts.Type NOT IN ('POA','ROA')"
 
                             cmd.CommandText = SQLCompat(sql)
@@ -970,7 +975,7 @@ Public Class ReceiptBuilder
                           "Transactions.PaymentType = PaymentTypes.Name WHERE Transactions.ReceiptID IN(" & receiptSuspend & _
                           ") AND " & _
                           "Transactions.TransactionType <> 'Refund' AND Transactions.TransactionType <> 'ROA' " & _
-                          "AND Transactions.Void = <FALSE /> AND PaymentTypes.NegativeRevenue = <TRUE /> GROUP BY " & _
+                          "AND " & transVoidFilter & " AND PaymentTypes.NegativeRevenue = <TRUE /> GROUP BY " & _
                           "Transactions.PaymentType, PaymentTypes.AccountNumber"
 
                     cmd.CommandText = SQLCompat(sql)
@@ -1049,7 +1054,7 @@ Public Class ReceiptBuilder
                             "ON ReceiptItems.DocID = Documents.DocID " & _
                             "WHERE ReceiptItems.ReceiptID IN (" & receiptSuspend & ") " & _
                             "AND Receipts.Type <> 'Suspended' AND ReceiptItems.Description <> 'Document' " & _
-                            "AND Receipts.Void = <FALSE /> " & receiptDeptStr & _
+                            "AND Receipts.Void = " & voidFilterStat & " " & receiptDeptStr & _
                             "GROUP BY ReceiptItems.Description, Receipts.CustomerName, " & _
                             "Receipts.ReceiptDateTime, Documents.DocNumber " & _
                             "UNION " & _
@@ -1068,7 +1073,7 @@ Public Class ReceiptBuilder
                             "ON ReceiptItems.DocID = Documents.DocID " & _
                             "WHERE ReceiptItems.ReceiptID IN (" & receiptSuspend & ") " & _
                             "AND Receipts.Type <> 'Suspended' AND Instruments.Name IS NOT NULL" & _
-                            " AND Receipts.Void = <FALSE /> " & receiptDeptStr & _
+                            " AND Receipts.Void = " & voidFilterStat & " " & receiptDeptStr & _
                             "GROUP BY  Instruments.Name, Receipts.CustomerName, " & _
                             "Receipts.ReceiptDateTime, Documents.DocNumber " & _
                             "ORDER BY Instrument, DocNumber"
@@ -1089,7 +1094,7 @@ Public Class ReceiptBuilder
                                 "ON ReceiptItems.DocID = Documents.DocID " & _
                                 "WHERE ReceiptItems.ReceiptID IN (" & receiptSuspend & ") " & _
                                 "AND Receipts.Type <> 'Suspended' AND ReceiptItems.Description <> 'Document'" & _
-                                " AND Receipts.Void = <FALSE /> " & receiptDeptStr & _
+                                " AND Receipts.Void = " & voidFilterStat & " " & receiptDeptStr & _
                                 "GROUP BY ReceiptItems.Description " & _
                                 "UNION " & _
                                 "SELECT Instruments.Name AS Instrument, " & _
@@ -1107,7 +1112,7 @@ Public Class ReceiptBuilder
                                 "ON ReceiptItems.DocID = Documents.DocID " & _
                                 "WHERE ReceiptItems.ReceiptID IN (" & receiptSuspend & ") " & _
                                 "AND Receipts.Type <> 'Suspended' AND Instruments.Name IS NOT NULL" & _
-                                " AND Receipts.Void = <FALSE /> " & receiptDeptStr & _
+                                " AND Receipts.Void = " & voidFilterStat & " " & receiptDeptStr & _
                                 "GROUP BY  Instruments.Name ORDER BY Instrument"
                     Else
                         ' For non-document reports only the description half is kept, so document
@@ -1127,7 +1132,7 @@ Public Class ReceiptBuilder
                        "ON ReceiptItems.DocID = Documents.DocID " & _
                        "WHERE ReceiptItems.ReceiptID IN (" & receiptSuspend & ") " & _
                        "AND Receipts.Type <> 'Suspended' AND ReceiptItems.Description <> 'Document' " & _
-                       "AND Receipts.Void = <FALSE /> " & receiptDeptStr & _
+                       "AND Receipts.Void = " & voidFilterStat & " " & receiptDeptStr & _
                        "GROUP BY ReceiptItems.Description"
                     End If
                 End If

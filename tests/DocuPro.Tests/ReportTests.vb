@@ -143,6 +143,25 @@ Public Class ReportTests
     End Sub
 
     <Fact>
+    Public Sub TheVoidedReceiptsReportShowsTheVoidedReceiptsItemsAndPayments()
+        TestDatabase.Connect()
+        Seed()
+        ' R101 voided as the receipt window voids one.
+        Dim rec = TestDatabase.Scalar("SELECT ReceiptID FROM Receipts WHERE ReceiptNumber = 'R101'")
+        TestDatabase.Scalar("UPDATE Receipts SET Void = 1 WHERE ReceiptID = ?", rec)
+        TestDatabase.Scalar("UPDATE Transactions SET Void = 1, ReceiptVoid = 1 WHERE ReceiptID = ?", rec)
+        Dim f As New frmReceiptReports With {.DetailChoice = 1}
+        CType(Field(f, "chkVoid"), CheckBox).Checked = True
+        Dim preview = f.ShowReport()
+        Dim text = Texts(preview)
+        Assert.Contains("R101", text)
+        Assert.DoesNotContain("R100", text)
+        Assert.Contains("Mortgage", text)
+        Assert.Contains("$25.00", text)
+        preview.Close()
+    End Sub
+
+    <Fact>
     Public Sub TheInstrumentListShowsTheInstrumentsWithTheirBookTypes()
         TestDatabase.Connect()
         Seed()
