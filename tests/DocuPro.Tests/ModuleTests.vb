@@ -231,6 +231,28 @@ Public Class TorrensTests
         End Using
     End Sub
 
+    ' Recording again replaces the document's images with the certificate's report pages; when a page
+    ' cannot be written, the document keeps the image it had.
+    <Fact>
+    Public Sub ARecordingWhoseSecondPageCannotBeWrittenKeepsTheDocumentsImage()
+        Dim folder = TestDatabase.Connect()
+        modMain.MainForm = New frmMain
+        modMain.SetOption("resource_path", folder)
+        Dim docID = AddDocument("101", Today)
+        Dim relativePath = String.Format("Recording\{0:yyyy}\{0:MMM}\{0:dd}", Now)
+        Dim dir = IO.Path.Combine(folder, "Images", relativePath.Replace("\", IO.Path.DirectorySeparatorChar))
+        IO.Directory.CreateDirectory(IO.Path.Combine(dir, "101-0002.tif"))
+        IO.File.WriteAllText(IO.Path.Combine(dir, "101-0001.tif"), "old page")
+        TestDatabase.Scalar("INSERT INTO Images (DocID, RelativePath, Filename, PageNumber, ImageTypeID) VALUES (?, ?, '101-0001.tif', 1, 1)", docID, relativePath)
+        Dim report As New DataDynamics.ActiveReports.ActiveReport
+        For n = 1 To 2
+            report.Document.Pages.Add(New DataDynamics.ActiveReports.Document.Page With {.Width = 1, .Height = 1, .PageNumber = n})
+        Next
+        Assert.False(New Automation.ReportToDocument().ReplaceDocumentImages(report, docID))
+        Assert.Equal("101-0001.tif", TestDatabase.Scalar("SELECT Filename FROM Images WHERE DocID = ?", docID))
+        Assert.Equal("old page", IO.File.ReadAllText(IO.Path.Combine(dir, "101-0001.tif")))
+    End Sub
+
     ' A stored certificate opens locked; closed without a change, it asks nothing and closes.
     <Fact>
     Public Sub AStoredCertificateOpenedAndClosedUnchangedClosesWithoutAskingToSave()

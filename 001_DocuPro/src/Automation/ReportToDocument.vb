@@ -6,13 +6,15 @@ Public Class ReportToDocument
 
     ''' <summary>
     ''' Old images are removed before the new ones are written, so nothing is saved if that removal
-    ''' fails.
+    ''' fails; they are put back if the new ones cannot be written.
     ''' </summary>
     Public Function ReplaceDocumentImages(ByVal report As ActiveReport, ByVal docID As Integer) As Boolean
 
         Dim success As Boolean = False
-        If deleteDocImages(docID) Then
+        Dim backups As New List(Of String)
+        If deleteDocImages(docID, backups) Then
             success = saveImages(report, docID, 1)
+            If success Then deleteBackups(backups) Else rollbackBackups(backups)
         End If
 
         Return success
@@ -33,6 +35,7 @@ Public Class ReportToDocument
                 Dim exp As New TiffExport
                 exp.CompressionScheme = CompressionScheme.Ccitt4
                 Dim count As Integer = 0
+                Dim written As New List(Of String)
                 For Each p In report.Document.Pages
                     count += 1
                     Dim dirPath As String = docRoot & "\" & relativePath & "\"
@@ -43,18 +46,22 @@ Public Class ReportToDocument
                         If Not IO.Directory.Exists(dirPath) Then
                             IO.Directory.CreateDirectory(dirPath)
                         End If
+                        written.Add(dirPath & imagename)
                         ' The page range is just this page's number, so each page becomes its own
                         ' TIFF file.
                         exp.Export(report.Document, dirPath & imagename, CStr(count))
                         db.Images.InsertOnSubmit(New Image With {.Filename = imagename, .ImageTypeID = 1, .PageNumber = count, .RelativePath = relativePath, .DocID = docID})
                     Catch ex As Exception
                         ' Returning here skips SubmitChanges, so none of the queued image rows are
-                        ' committed.
+                        ' committed and the old rows stay; the pages already written are removed.
+                        deleteBackups(written)
                         Return False
                     End Try
                 Next
                 ' The document's page count is set to the number of pages exported.
                 doc.Pages = count
+                ' The old image rows are deleted in the same submit that adds the new ones.
+                db.Images.DeleteAllOnSubmit(From i In db.Images Where i.DocID = docID)
                 db.SubmitChanges()
                 Return True
             End If
@@ -62,12 +69,11 @@ Public Class ReportToDocument
         Return False
     End Function
 
-    Private Function deleteDocImages(ByVal docID As Integer) As Boolean
+    Private Function deleteDocImages(ByVal docID As Integer, ByVal backups As List(Of String)) As Boolean
         Dim failed As Boolean = False
         ' Each file is copied to a .old backup and then deleted; the first failure stops the loop
-        ' and restores the files already moved.
+        ' and restores the files already moved. The backups are kept for the caller.
         If Not IsDocumentOpen(docID) AndAlso CanSaveDoc(docID) Then
-            Dim backups As New List(Of String)
             Using db As New ServerDataDC
                 Dim imgs = From i In db.Images Where i.DocID = docID
                 Dim docRoot As String = ResourcePath & "\Images"
@@ -94,15 +100,6 @@ Public Class ReportToDocument
                 Next
                 If failed Then
                     rollbackBackups(backups)
-                Else
-                    ' Image rows are deleted only after every file was backed up and removed.
-                    db.Images.DeleteAllOnSubmit(imgs)
-
-                    db.SubmitChanges()
-
-                    ' Backups are dropped only after the database change has been submitted.
-                    deleteBackups(backups)
-
                 End If
             End Using
         Else
