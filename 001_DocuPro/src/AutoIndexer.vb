@@ -12,6 +12,7 @@ Public Class AutoIndexer
     Private WithEvents imageLoader As New BackgroundWorker()
 
     Private _backgroundProcess As BackgroundProcess = Nothing
+    Private _checkoutID As Integer
     Public Sub ExportImagesForAutoIndex(ByVal docId As Integer, ByRef dataContext As ServerDataDC)
         _backgroundProcess = New BackgroundProcess
         _backgroundProcess.BackgroundWorker = imageLoader
@@ -36,6 +37,7 @@ Public Class AutoIndexer
                                                              .UserID = userID}
             dataContext.DocumentCheckouts.InsertOnSubmit(checkOutRecord)
             dataContext.SubmitChanges()
+            _checkoutID = checkOutRecord.CheckoutID
 
             ProcessesRunning.Add(_backgroundProcess)
             ' Argument order (path, docId) must match the indexes read in DoWork. Calling again
@@ -68,14 +70,23 @@ Public Class AutoIndexer
             exporter.ExportMultiPageImage(sh, path & docNumber & ".tif", False, False)
 
         Catch ex As Exception
-            ' Exceptions are swallowed here, so RunWorkerCompleted sees no error.
+            ' Rethrown, so RunWorkerCompleted sees the error.
             ProcessesRunning.Remove(_backgroundProcess)
+            Throw
         End Try
 
 
     End Sub
 
     Private Sub imageLoader_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles imageLoader.RunWorkerCompleted
+        ' A failed export releases the system user's checkout and is shown.
+        If e.Error IsNot Nothing Then
+            Using dc As New ServerDataDC
+                dc.DocumentCheckouts.DeleteAllOnSubmit(From c In dc.DocumentCheckouts Where c.CheckoutID = _checkoutID)
+                dc.SubmitChanges()
+            End Using
+            MessageBox.Show(e.Error.Message, _backgroundProcess.ProcessName, MessageBoxButtons.OK, MessageBoxIcon.Error)
+        End If
         ProcessesRunning.Remove(_backgroundProcess)
     End Sub
 End Class

@@ -3,7 +3,7 @@ Imports System.Reflection
 Imports Xunit
 
 ' The document window's other jobs: copy from the previous document, rotation of the auto-index
-' regions, navigation and delete.
+' regions, navigation, delete and the auto-index export.
 Public Class DocumentJobsTests
 
     ''' <summary>Indexes and saves a new document with one grantor; returns its DocID.</summary>
@@ -113,6 +113,25 @@ Public Class DocumentJobsTests
         Finally
             DocumentTests.Discard(f)
         End Try
+    End Sub
+
+    ' The auto-index step checks the document out to the system user and exports its pages to the
+    ' AutoIndexPath folder; when that folder cannot be made, the user is told and the document is free again.
+    <Fact>
+    Public Sub AnAutoIndexExportWhoseFolderCannotBeMadeIsReportedAndReleasesTheDocument()
+        TestDatabase.Connect()
+        modMain.MainForm = New frmMain
+        Dim blocked = Path.Combine(Path.GetTempPath(), "docupro-autoindex-" & Guid.NewGuid.ToString("N"))
+        File.WriteAllText(blocked, "")
+        modMain.SetOption("AutoIndexPath", Path.Combine(blocked, "Index"))
+        TestDatabase.Scalar("INSERT INTO Users (UserName, FullName, Password, Active, SystemUser) VALUES ('autoindex', 'Auto Index', '', 1, 1)")
+        Dim id = TestDatabase.AddDocument("2024-0100", Today)
+        Dim indexer As New AutoIndexer
+        Dim shown = Dismissing(Sub()
+                                   indexer.ExportImagesForAutoIndex(id, New ServerDataDC)
+                                   WaitFor(Function() CLng(TestDatabase.Scalar("SELECT COUNT(*) FROM DocumentCheckout WHERE DocID = ?", id)) = 0)
+                               End Sub)
+        Assert.NotEmpty(shown)
     End Sub
 
 End Class
