@@ -156,6 +156,37 @@ Public Class TitleTests
         Assert.Equal("FORD|1", TestDatabase.Scalar("SELECT Name || '|' || Active FROM TitleMakes WHERE Code = 'FO'"))
     End Sub
 
+    ''' <summary>A lien document recorded as the title's receipt records it, with its lien holder as grantor.</summary>
+    Private Shared Function RecordLien() As Automation.Documents.Document
+        TestDatabase.Connect()
+        AddInstrument(72, "LIEN")
+        Dim doc As New Automation.Documents.Document(72, 1, #1/6/2024#, 1, "Titles") With {.DocNumber = "2024-0100"}
+        doc.AddGrantor("FIRST BANK")
+        Return doc
+    End Function
+
+    <Fact>
+    Public Sub ALienDocumentSavedAgainKeepsTheAddressKeyedForItsLienHolder()
+        Dim doc = RecordLien()
+        doc.Save(New ServerDataDC, True)
+        TestDatabase.Scalar("INSERT INTO PartyAddresses (PartyID, Address1) SELECT PartyID, '1 MAIN ST' FROM Parties WHERE DocID = ?", doc.DocID)
+        ' The owner added once the receipt is made, and the lien saved again.
+        doc.AddGrantee("JANE ROE")
+        doc.Save(New ServerDataDC, True)
+        Assert.Equal("1 MAIN ST", TestDatabase.Scalar("SELECT Address1 FROM Parties INNER JOIN PartyAddresses ON Parties.PartyID = PartyAddresses.PartyID WHERE DocID = ? AND PartyName = 'FIRST BANK'", doc.DocID))
+    End Sub
+
+    <Fact>
+    Public Sub ALienDocumentSavedAgainStillMarksTheDocumentItReleases()
+        Dim doc = RecordLien()
+        Dim earlier = AddDocument("2023-0007", #1/5/2023#)
+        doc.RelatedDocs.Add(New Automation.Documents.RelatedDocument("2023-0007") With {.DocID = earlier, .FullRelease = True})
+        doc.Save(New ServerDataDC, True)
+        doc.AddGrantee("JANE ROE")
+        doc.Save(New ServerDataDC, True)
+        Assert.Equal("2024-0100", TestDatabase.Scalar("SELECT ReleasedBy FROM Documents WHERE DocID = ?", earlier))
+    End Sub
+
 End Class
 
 ' Torrens certificates: the certificate window as the start page's Torrens pane opens it.

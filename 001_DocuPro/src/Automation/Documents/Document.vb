@@ -143,6 +143,7 @@ Public Class Document
         Dim book As String = ""
         Dim page As String = ""
         Dim newBook As AutoBookInfo = Nothing
+        Dim addresses As New DataTable
 
         Dim doc As DocuPro.Document = Nothing
 
@@ -158,7 +159,8 @@ Public Class Document
                 End If
                 ' The deletion runs on its own OLE DB connection and commits before any change
                 ' below is submitted through db; the child rows it removes are all inserted again
-                ' further down.
+                ' further down, the party addresses (read here) to the party of the same type and name.
+                addresses = AdminDb.Table("SELECT Parties.PartyType, Parties.PartyName, PartyAddresses.* FROM Parties INNER JOIN PartyAddresses ON Parties.PartyID = PartyAddresses.PartyID WHERE Parties.DocID = ?", doc.DocID)
                 DeleteDocumentChildren(doc.DocID)
                 db.AssessorNumbers.DeleteAllOnSubmit(From a In db.AssessorNumbers Where a.DocID = doc.DocID)
             End If
@@ -278,6 +280,15 @@ Public Class Document
         Next
 
         db.SubmitChanges()
+        ' As the document window keeps them: at most one address per party, and this document's number
+        ' on each document it fully releases.
+        For Each a As DataRow In addresses.Rows
+            AdminDb.Execute("INSERT INTO PartyAddresses (PartyID, Address1, Address2, City, State, Zip) SELECT PartyID, ?, ?, ?, ?, ? FROM Parties WHERE DocID = ? AND PartyType = ? AND PartyName = ? AND PartyID NOT IN (SELECT PartyID FROM PartyAddresses)",
+                            a("Address1"), a("Address2"), a("City"), a("State"), a("Zip"), _DocID, a("PartyType"), a("PartyName"))
+        Next
+        For Each r In _RelatedDocs.Where(Function(x) x.FullRelease AndAlso x.DocID > 0)
+            AdminDb.Execute("UPDATE Documents SET ReleasedBy = ? WHERE DocID = ?", _DocNumber, r.DocID)
+        Next
         ' With a creation source the workflow note names the document number and source;
         ' e-recorded documents also log the scanning step.
         If _creationSource <> "" AndAlso logWorkflow Then
