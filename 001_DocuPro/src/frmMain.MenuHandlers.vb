@@ -49,7 +49,7 @@ Partial Public Class frmMain
     Private Sub tbbRefresh_ItemClick(ByVal sender As Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles tbbRefresh.ItemClick
         ' Refresh on the start page depends on the Tag of the selected nav pane. A Tag not listed
         ' here does nothing. Any other child window gets the "F5" tool code instead.
-        If ActiveMdiChild.Name = "frmStartPage" Then
+        If ActiveMdiChild IsNot Nothing AndAlso ActiveMdiChild.Name = "frmStartPage" Then
             Dim lDocID As Integer
             If fStart.navBar.SelectedPane.Tag = "documents" Then
                 fStart.LoadDocs()

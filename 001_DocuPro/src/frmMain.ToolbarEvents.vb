@@ -300,10 +300,9 @@ Partial Public Class frmMain
                     ' Toolbar.IsActiveTool doesn't always fire in time so we need to check our
                     '  form-level bool variable
                     If mStartPageVisible Then
-                        ' Once closed, fStart is set to Nothing. A later toggle creates a fresh
-                        ' start page as an MDI child.
-                        fStart.Close()
-                        fStart = Nothing
+                        ' The start page is hidden, not closed: it refuses a close the user
+                        ' starts, and the menus and other windows use fStart all session.
+                        fStart.Visible = False
                     Else
                         fStart = New frmStartPage
                         fStart.MdiParent = Me
